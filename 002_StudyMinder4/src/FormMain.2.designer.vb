@@ -1,0 +1,72 @@
+Partial Class FormMain
+    Inherits DevExpress.XtraEditors.XtraForm
+
+
+    Friend WithEvents SubjectColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents TopicColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DeadlineColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents PriorityColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents StatusColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents NotesColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ProgressColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DurationColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents StartTimeColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents EndTimeColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ReminderColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents TagsColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents CourseColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ExamDateColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents WeeklyGoalColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ChapterColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents PageCountColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ScoreColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents LastReviewedColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents NextReviewColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents AttemptsColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents OwnerColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents CreatedColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ModifiedColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ArchivedColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RoomColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents InstructorColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents LocationColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents IconCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents PriorityComboBox As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
+    Friend WithEvents StatusImageComboBox As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents ColorLabelColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DeadlineDateEditor As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
+    Friend WithEvents ReviewCountColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents StartTimeEditor As DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit
+    Friend WithEvents CompletedCheckEditor As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents ReminderCheckEditor As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents ArchiveCheckEditor As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents MainAppMenu As DevExpress.XtraBars.Ribbon.ApplicationMenu
+    Friend WithEvents MainGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents DescriptionColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents AuthorColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents EstimateColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SessionColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents MinutesColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents HoursColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RatingColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents StartDateEditor As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
+    Friend WithEvents EndTimeEditor As DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit
+    Friend WithEvents MainGridControl As DevExpress.XtraGrid.GridControl
+    Friend WithEvents CustomDataGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents SourceColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents CategoryImageComboBox As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents UrlColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents LevelImageComboBox As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents ExamTypeColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents WeightColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ExpiryDateEditor As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
+    Friend WithEvents ResultColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ReminderTimeEditor As DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit
+    Friend WithEvents ColorColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SortOrderColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents PinnedCheckEditor As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents KeyColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents HighlightCheckEditor As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents SaveButton As DevExpress.XtraEditors.SimpleButton
+
+End Class
