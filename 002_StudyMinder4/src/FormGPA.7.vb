@@ -1,3 +1,4 @@
+Imports App.MyShortcuts.AppSession
 Imports DevExpress.XtraScheduler
 
 Partial Public NotInheritable Class FormGPA

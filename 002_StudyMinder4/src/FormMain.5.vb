@@ -54,6 +54,8 @@ Partial Public NotInheritable Class FormMain
         ' The creation time of the Program Files folder gives a per-machine date that selects the
         ' decoding shifts below.
         strFolderPathProgramFiles = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
+        ' Mono has no Program Files folder (the path is ""): the root of the program's drive stands in.
+        If strFolderPathProgramFiles = "" Then strFolderPathProgramFiles = Path.GetPathRoot(My.Application.Info.DirectoryPath)
         fProgramFiles = My.Computer.FileSystem.GetDirectoryInfo(strFolderPathProgramFiles)
         dtFolderCreation = fProgramFiles.CreationTime
 
