@@ -1,0 +1,31 @@
+' Plain stand-in for DevExpress (which no registry serves), built on System.Windows.Forms:
+' tab control and tab pages.
+Imports System.ComponentModel
+
+Namespace DevExpress.XtraTab
+
+    Public Class XtraTabControl
+        Inherits TabControl
+        Implements ISupportInitialize
+
+        Public Property SelectedTabPage As XtraTabPage
+            Get
+                Return TryCast(SelectedTab, XtraTabPage)
+            End Get
+            Set(value As XtraTabPage)
+                SelectedTab = value
+            End Set
+        End Property
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+    Public Class XtraTabPage
+        Inherits TabPage
+    End Class
+
+End Namespace
