@@ -32,7 +32,7 @@ Partial Public NotInheritable Class FormAppointments
             ' offset label is built.
             Dim i = -1
             Try
-                For hour = localHour To localHour + 23
+                For hour As Integer = localHour To localHour + 23
                     i = i + 1
                     ' The start hour itself never flips the marker; only later passes whose hour
                     ' is 12, 24 or 36 do.
@@ -213,7 +213,7 @@ Partial Public NotInheritable Class FormAppointments
     ''' <summary>
     ''' The spell-check button runs the checker over the rich-text description.
     ''' </summary>
-    Private Sub OnSpellCheckClicked(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles spell.ItemClick
+    Private Sub OnSpellCheckClicked(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles ItemClickButton.ItemClick
         SpellCheckProvider.Check(DescriptionEdit)
     End Sub
 
@@ -238,19 +238,19 @@ Partial Public NotInheritable Class FormAppointments
         _isDirty = True
     End Sub
 
-    Private Sub OnNotesChanged(sender As Object, e As EventArgs) Handles NotesEdit.EditValueChanged
+    Private Sub OnNotesChanged(sender As Object, e As EventArgs) Handles SubjectEdit.EditValueChanged
         _isDirty = True
     End Sub
 
-    Private Sub OnTitleChanged(sender As Object, e As EventArgs) Handles TitleCombo.SelectedIndexChanged
+    Private Sub OnTitleChanged(sender As Object, e As EventArgs) Handles AssignmentTypeCombo.SelectedIndexChanged
         _isDirty = True
     End Sub
 
-    Private Sub OnRecurrenceChanged(sender As Object, e As EventArgs) Handles RecurrenceEdit.EditValueChanged
+    Private Sub OnRecurrenceChanged(sender As Object, e As EventArgs) Handles PriorityCombo.EditValueChanged
         _isDirty = True
     End Sub
 
-    Private Sub OnCategoryChanged(sender As Object, e As EventArgs) Handles CategoryEdit.EditValueChanged
+    Private Sub OnCategoryChanged(sender As Object, e As EventArgs) Handles ClassComboBox.EditValueChanged
         _isDirty = True
     End Sub
 

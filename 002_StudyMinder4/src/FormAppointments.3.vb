@@ -45,7 +45,7 @@ Partial Public NotInheritable Class FormAppointments
     ''' option again at every BeforeShow, so the change applies from the next hover without any
     ''' refresh.
     ''' </summary>
-    Private Sub ToggleOption(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItemToolTips.ItemClick
+    Private Sub ToggleOption(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles PlainButton.ItemClick
         If App.MyShortcuts.AppSession.AppOptions.ShowToolTips = True Then
             App.MyShortcuts.AppSession.AppOptions.ShowToolTips = False
             Exit Sub

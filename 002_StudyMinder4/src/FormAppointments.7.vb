@@ -106,7 +106,7 @@ Partial Public NotInheritable Class FormAppointments
 
     End Sub
 
-    Private Sub OnStartTimeComboChanged(sender As System.Object, e As System.EventArgs) Handles StartTimeEdit2.EditValueChanged
+    Private Sub OnStartTimeComboChanged(sender As System.Object, e As System.EventArgs) Handles StartTimeEdit.EditValueChanged
         If Not IsUpdateSuspended Then
 
             _appointmentController.DisplayStart = EndDateEdit.DateTime.Date + (CDate(DateCombo.EditValue).TimeOfDay)
@@ -383,7 +383,7 @@ Partial Public NotInheritable Class FormAppointments
 
     End Sub
 
-    Private Sub OnSaveItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem450.ItemClick
+    Private Sub OnSaveItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles ConfirmButton.ItemClick
         ' Saves on every click, whether or not _isDirty was set by the handlers above.
         SaveAppointment()
     End Sub

@@ -150,7 +150,7 @@ Partial Public NotInheritable Class FormAppointments
     ''' both stay empty strings and the box shows no text. Only a Yes answer acts; No and Cancel
     ''' leave the form open and unchanged.
     ''' </summary>
-    Private Sub OnDeleteClick(sender As Object, e As ItemClickEventArgs) Handles DeleteBarItem.ItemClick
+    Private Sub OnDeleteClick(sender As Object, e As ItemClickEventArgs) Handles CancelButton.ItemClick
 
         Dim strMsg As String = ""
         Dim strTitle As String = ""

@@ -107,6 +107,8 @@ Public NotInheritable Class FormCards
         ' six characters of its OLE Automation date text indexes, in order, one of MyV1 to MyV6.
         ' The decoding loop later reads the first six characters of the password as single digits.
         StartPathmy = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
+        ' Mono has no Program Files folder (the path is ""): the root of the program's drive stands in.
+        If StartPathmy = "" Then StartPathmy = Path.GetPathRoot(My.Application.Info.DirectoryPath)
         myinfo = My.Computer.FileSystem.GetDirectoryInfo(StartPathmy)
         MyValue = myinfo.CreationTime.ToOADate()
         MyDateString = CStr(MyValue)

@@ -146,7 +146,7 @@ Partial Class FormColors
         '
         Me.ColorColumn.Caption = "Default label"
         Me.ColorColumn.ColumnEdit = Me.ColorEditor
-        Me.ColorColumn.FieldName = "LabelName"
+        Me.ColorColumn.FieldName = "LabelColor"
         Me.ColorColumn.MinWidth = 75
         Me.ColorColumn.Name = "colLabelName"
         Me.ColorColumn.OptionsColumn.AllowGroup = DevExpress.Utils.DefaultBoolean.True
@@ -168,7 +168,7 @@ Partial Class FormColors
         'LabelNameColumn
         '
         Me.LabelNameColumn.Caption = "Color/Font"
-        Me.LabelNameColumn.FieldName = "Color/Font"
+        Me.LabelNameColumn.FieldName = "LabelName"
         Me.LabelNameColumn.MinWidth = 30
         Me.LabelNameColumn.Name = "colColor"
         Me.LabelNameColumn.OptionsColumn.AllowEdit = False

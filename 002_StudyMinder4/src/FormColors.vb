@@ -6,7 +6,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 ''' defaults swaps in a list built from the Default* settings without touching the settings
 ''' themselves. Every handler shares the DataIsChanged flag: loading and saving clear it, and any
 ''' cell edit or a restore sets it. Saving walks the grid rows and maps each row's hidden
-''' "Color/Font" key string to one Custom* name and colour pair, then closes the form. Closing with
+''' "LabelName" key string to one Custom* name and colour pair, then closes the form. Closing with
 ''' unsaved changes asks whether to save, discard or stay.
 ''' </summary>
 Public NotInheritable Class FormColors
@@ -73,10 +73,10 @@ Public NotInheritable Class FormColors
 
     'returns the value of one cell on the grid control
     Private Function GetValueColumnValue(ByVal View As GridView, ByVal RowHandle As Integer) As String
-        ' Reads the key column by its field name "Color/Font". That column is in the Columns
+        ' Reads the key column by its field name "LabelName". That column is in the Columns
         ' collection but never made visible, so its values can be read although the user does not
         ' see them. Convert.ToString turns a null cell into an empty string, which matches no key.
-        Dim cellValueName As DevExpress.XtraGrid.Columns.GridColumn = View.Columns("Color/Font")
+        Dim cellValueName As DevExpress.XtraGrid.Columns.GridColumn = View.Columns("LabelName")
         Return (Convert.ToString(View.GetRowCellValue(RowHandle, cellValueName)))
     End Function
 
@@ -86,7 +86,7 @@ Public NotInheritable Class FormColors
     ''' </summary>
     Private Sub DefaultGridCellValues()
         Dim GrdLabelColorRecords = New GridIBindingListColorRecords
-        ' The last argument uses the same strings that the save loop reads from the "Color/Font"
+        ' The last argument uses the same strings that the save loop reads from the "LabelName"
         ' column, and it runs one behind the setting number: CustomLabel1 pairs with "Label",
         ' CustomLabel2 with "Label1", up to CustomLabel21 with "Label20". This list, the save loop
         ' and ShowingEditor must stay in step.
@@ -226,11 +226,11 @@ Public NotInheritable Class FormColors
     ''' </summary>
     Private Sub AddLabelAndStatusCustomColorsToSettings()
         Dim View As DevExpress.XtraGrid.Views.Base.ColumnView = ColorGridView
-        ' Columns are looked up by FieldName: "Name" holds the text, "LabelName" holds the colour
-        ' chosen in ColorEditor, and "Color/Font" holds the key.
+        ' Columns are looked up by FieldName: "Name" holds the text, "LabelColor" holds the colour
+        ' chosen in ColorEditor, and "LabelName" holds the key.
         Dim LabelColumn As DevExpress.XtraGrid.Columns.GridColumn = View.Columns.ColumnByFieldName("Name")
-        Dim LabelColorColumn As DevExpress.XtraGrid.Columns.GridColumn = View.Columns.ColumnByFieldName("LabelName")
-        Dim KeyColumn As DevExpress.XtraGrid.Columns.GridColumn = View.Columns.ColumnByFieldName("Color/Font")
+        Dim LabelColorColumn As DevExpress.XtraGrid.Columns.GridColumn = View.Columns.ColumnByFieldName("LabelColor")
+        Dim KeyColumn As DevExpress.XtraGrid.Columns.GridColumn = View.Columns.ColumnByFieldName("LabelName")
         'loops through the grid rows and stores each label and status with its color in the settings
         Dim numRecords As Integer = View.DataRowCount
         ' DataRowCount counts data rows only, so the "Add label" new-item row is left out. While

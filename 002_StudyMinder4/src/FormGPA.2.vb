@@ -10,7 +10,7 @@ Partial Public NotInheritable Class FormGPA
     Friend WithEvents CreditsSpinEdit As DevExpress.XtraEditors.SpinEdit
     Friend WithEvents PreviousButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents CalculateButton As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents SaveButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LoadRecordButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents CloseButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents HintLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents InfoLabel As DevExpress.XtraEditors.LabelControl

@@ -291,7 +291,7 @@ Partial Public NotInheritable Class FormGPA
     ''' Reloads the current course when the grade mode is toggled by the user, and marks it changed.
     ''' A programmatic toggle made with _isUpdating set is skipped once.
     ''' </summary>
-    Private Sub OnGradeEditStarted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeModeCheck.CheckedChanged
+    Private Sub OnGradeEditStarted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailedCheck.CheckedChanged
 
         If _isUpdating = True Then 'in response to a programmatic change to the combo box index value
             _isUpdating = False
@@ -307,7 +307,7 @@ Partial Public NotInheritable Class FormGPA
     ''' Each of the eleven GradeEdit handlers only marks the course as changed and enables
     ''' Calculate. ClassesChanged is what makes ApplyClassSelection prompt before switching courses.
     ''' </summary>
-    Private Sub OnGradeFieldChanged01(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeEdit01.EditValueChanged
+    Private Sub OnGradeFieldChanged01(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreditsSpinEdit.EditValueChanged
 
         ClassesChanged = True
         CalculateButton.Enabled = True
@@ -317,7 +317,7 @@ Partial Public NotInheritable Class FormGPA
     ''' <summary>
     ''' Same as GradeEdit01: marks the course changed so a course switch prompts first.
     ''' </summary>
-    Private Sub OnGradeFieldChanged02(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeEdit02.EditValueChanged
+    Private Sub OnGradeFieldChanged02(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin1.EditValueChanged
 
         ClassesChanged = True
         CalculateButton.Enabled = True
@@ -327,7 +327,7 @@ Partial Public NotInheritable Class FormGPA
     ''' <summary>
     ''' Same pattern for GradeEdit03.
     ''' </summary>
-    Private Sub OnGradeFieldChanged03(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeEdit03.EditValueChanged
+    Private Sub OnGradeFieldChanged03(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BonusSpin.EditValueChanged
 
         ClassesChanged = True
         CalculateButton.Enabled = True
@@ -337,7 +337,7 @@ Partial Public NotInheritable Class FormGPA
     ''' <summary>
     ''' Same pattern for GradeEdit04.
     ''' </summary>
-    Private Sub OnGradeFieldChanged04(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeEdit04.EditValueChanged
+    Private Sub OnGradeFieldChanged04(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin3.EditValueChanged
 
         ClassesChanged = True
         CalculateButton.Enabled = True
@@ -347,7 +347,7 @@ Partial Public NotInheritable Class FormGPA
     ''' <summary>
     ''' Same pattern for GradeEdit05.
     ''' </summary>
-    Private Sub OnGradeFieldChanged05(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeEdit05.EditValueChanged
+    Private Sub OnGradeFieldChanged05(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin4.EditValueChanged
 
         ClassesChanged = True
         CalculateButton.Enabled = True
@@ -357,7 +357,7 @@ Partial Public NotInheritable Class FormGPA
     ''' <summary>
     ''' Same pattern for GradeEdit06.
     ''' </summary>
-    Private Sub OnGradeFieldChanged06(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeEdit06.EditValueChanged
+    Private Sub OnGradeFieldChanged06(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin5.EditValueChanged
 
         ClassesChanged = True
         CalculateButton.Enabled = True
@@ -367,7 +367,7 @@ Partial Public NotInheritable Class FormGPA
     ''' <summary>
     ''' Same pattern for GradeEdit07.
     ''' </summary>
-    Private Sub OnGradeFieldChanged07(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeEdit07.EditValueChanged
+    Private Sub OnGradeFieldChanged07(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin6.EditValueChanged
 
         ClassesChanged = True
         CalculateButton.Enabled = True
@@ -377,7 +377,7 @@ Partial Public NotInheritable Class FormGPA
     ''' <summary>
     ''' Same pattern for GradeEdit08.
     ''' </summary>
-    Private Sub OnGradeFieldChanged08(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeEdit08.EditValueChanged
+    Private Sub OnGradeFieldChanged08(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExamWeightSpin.EditValueChanged
 
         ClassesChanged = True
         CalculateButton.Enabled = True
@@ -387,7 +387,7 @@ Partial Public NotInheritable Class FormGPA
     ''' <summary>
     ''' Same pattern for GradeEdit09.
     ''' </summary>
-    Private Sub OnGradeFieldChanged09(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeEdit09.EditValueChanged
+    Private Sub OnGradeFieldChanged09(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin8.EditValueChanged
 
         ClassesChanged = True
         CalculateButton.Enabled = True
@@ -397,7 +397,7 @@ Partial Public NotInheritable Class FormGPA
     ''' <summary>
     ''' Same pattern for GradeEdit10.
     ''' </summary>
-    Private Sub OnGradeFieldChanged10(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeEdit10.EditValueChanged
+    Private Sub OnGradeFieldChanged10(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin9.EditValueChanged
 
         ClassesChanged = True
         CalculateButton.Enabled = True
@@ -408,7 +408,7 @@ Partial Public NotInheritable Class FormGPA
     ''' Last of the eleven change handlers, the same as the others; a new grade editor needs its own
     ''' handler like these to trigger the unsaved-changes prompt.
     ''' </summary>
-    Private Sub OnGradeFieldChanged11(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeEdit11.EditValueChanged
+    Private Sub OnGradeFieldChanged11(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin10.EditValueChanged
 
         ClassesChanged = True
         CalculateButton.Enabled = True

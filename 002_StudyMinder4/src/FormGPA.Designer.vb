@@ -4,7 +4,7 @@ Partial Class FormGPA
     Friend WithEvents GpaScaleComboBox As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents TitleLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents CreditsTextBox As DevExpress.XtraEditors.TextEdit
-    Friend WithEvents CalculateButton2 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ResetButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents ResultLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents SubjectLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents CreditsTextBox2 As DevExpress.XtraEditors.TextEdit

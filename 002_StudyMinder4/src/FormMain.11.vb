@@ -135,11 +135,11 @@ Partial Public NotInheritable Class FormMain
     End Sub
 
     ''' <summary>
-    ''' Stops the FormAlert timer and empties AlertedAppointments before Scheduler.RefreshData.
+    ''' Stops the reminders window's timer and empties AlertedAppointments before Scheduler.RefreshData.
     ''' Recurring alerts are collected again only when _alertCount is positive.
     ''' </summary>
     Private Sub ResetGridData()
-        My.Forms.FormAlert.AlertTimer.Enabled = False
+        My.Forms.FormReminders.UpdateTimer.Enabled = False
         AlertedAppointments.Clear()
         Scheduler.RefreshData()
         If _alertCount > 0 Then

@@ -136,7 +136,7 @@ Partial Public Class FormMain
     ''' Posts the check box's value to the class grid as soon as it toggles, so the edit is
     ''' committed without waiting for focus to leave the cell.
     ''' </summary>
-    Private Sub CommitClassEdits(sender As Object, e As EventArgs) Handles cb2_NoteCritical.CheckedChanged, cb0_NoteImportant.CheckedChanged
+    Private Sub CommitClassEdits(sender As Object, e As EventArgs) Handles ArchiveCheckEditor.CheckedChanged, ReminderCheckEditor.CheckedChanged
 
         Dim r As Boolean = ClassGridView.PostEditor()
 
@@ -146,7 +146,7 @@ Partial Public Class FormMain
     ''' Posting the editor commits the value to MainGridView2, whose CellValueChanged event is
     ''' handled by HandleCellValueChanged.
     ''' </summary>
-    Private Sub CommitMainEdits(sender As Object, e As EventArgs) Handles cb2_ClassNames.CheckedChanged
+    Private Sub CommitMainEdits(sender As Object, e As EventArgs) Handles CompletedCheckEditor.CheckedChanged
 
         Dim r As Boolean = MainGridView2.PostEditor()
 

@@ -204,7 +204,7 @@ Partial Public Class FormMain
     ''' back on here.
     ''' </summary>
     Private Sub OnRowObjectChanged(ByVal sender As Object, ByVal e As RowObjectEventArgs) Handles MainGridView2.RowUpdated
-        My.Forms.FormAlert.TimerAlert.Enabled = False
+        My.Forms.FormReminders.UpdateTimer.Enabled = False
         If _appointmentsChanged Then
             AlertedAppointments.Clear()
             Me.UpdateGridDatasource(MainGrid)

@@ -365,7 +365,7 @@ Partial Public Class FormMain
     ''' Runs on a button click, not a timer; it flips the display mode and redraws at once, even
     ''' while the stopwatch is stopped.
     ''' </summary>
-    Private Sub OnBlinkTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SimpleButton3.Click
+    Private Sub OnBlinkTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButtonFourth.Click
         If _blinkColon = True Then
             _blinkColon = False
         Else

@@ -76,11 +76,11 @@ Partial Public NotInheritable Class FormMain
         ceLastdate = Now.Date
 
         For i = 1 To cad.Count
-            If DateDiff("d", cad.Item(i).StartDate, ceLast) > 0 Then
-                ceLast = cad.Item(i).StartDate
+            If DateDiff("d", cad.Item(i).Date, ceLast) > 0 Then
+                ceLast = cad.Item(i).Date
             Else
-                If DateDiff("d", cad.Item(i).StartDate, ceDateCheck) < 0 Then
-                    ceDateCheck = cad.Item(i).StartDate
+                If DateDiff("d", cad.Item(i).Date, ceDateCheck) < 0 Then
+                    ceDateCheck = cad.Item(i).Date
                 End If
             End If
 

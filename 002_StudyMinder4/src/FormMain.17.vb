@@ -127,49 +127,49 @@ Partial Public NotInheritable Class FormMain
 
     ' About dialog
     Private Sub ShowAboutDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutLabel.Click
-        ' All four message handlers reuse the one FormMessage from MyShortcuts.Forms. Each sets
+        ' All four message handlers reuse the one FormAlert from MyShortcuts.Forms. Each sets
         ' caption, title, icon and text before showing it, so nothing from an earlier message
         ' carries over.
-        MyShortcuts.Forms.FormMessage.Text = ResourceStrings.GetString(3216)
-        MyShortcuts.Forms.FormMessage.TitleLabel.Text = ResourceStrings.GetString(71745)
-        MyShortcuts.Forms.FormMessage.IconLabel.Appearance.Image = AppointmentImages.Images(12)
+        MyShortcuts.Forms.FormAlert.Text = ResourceStrings.GetString(3216)
+        MyShortcuts.Forms.FormAlert.LabelAlertDescription.Text = ResourceStrings.GetString(71745)
+        MyShortcuts.Forms.FormAlert.LabelIcon.Appearance.Image = AppointmentImages.Images(12)
         ' The message is built by alternating resource fragments with the contact fields in name,
         ' phone, email order.
-        MyShortcuts.Forms.FormMessage.MessageMemo.Text = ResourceStrings.GetString(71808) & _contactName & ResourceStrings.GetString(71938) & _contactPhone & ResourceStrings.GetString(72003) & _contactEmail & ResourceStrings.GetString(72038)
-        Dim result As DialogResult = MyShortcuts.Forms.FormMessage.ShowDialog()
+        MyShortcuts.Forms.FormAlert.MemoEditAlert.Text = ResourceStrings.GetString(71808) & _contactName & ResourceStrings.GetString(71938) & _contactPhone & ResourceStrings.GetString(72003) & _contactEmail & ResourceStrings.GetString(72038)
+        Dim result As DialogResult = MyShortcuts.Forms.FormAlert.ShowDialog()
     End Sub
 
     ' Registration dialog
     Private Sub ShowRegistrationDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles RegistrationLabel.Click
-        MyShortcuts.Forms.FormMessage.Text = ResourceStrings.GetString(3216)
-        MyShortcuts.Forms.FormMessage.TitleLabel.Text = ResourceStrings.GetString(3154)
-        MyShortcuts.Forms.FormMessage.IconLabel.Appearance.Image = AppointmentImages.Images(11)
-        MyShortcuts.Forms.FormMessage.MessageMemo.Text = ResourceStrings.GetString(72628)
-        Dim result As DialogResult = MyShortcuts.Forms.FormMessage.ShowDialog()
+        MyShortcuts.Forms.FormAlert.Text = ResourceStrings.GetString(3216)
+        MyShortcuts.Forms.FormAlert.LabelAlertDescription.Text = ResourceStrings.GetString(3154)
+        MyShortcuts.Forms.FormAlert.LabelIcon.Appearance.Image = AppointmentImages.Images(11)
+        MyShortcuts.Forms.FormAlert.MemoEditAlert.Text = ResourceStrings.GetString(72628)
+        Dim result As DialogResult = MyShortcuts.Forms.FormAlert.ShowDialog()
     End Sub
 
     ' Upgrade dialog
     Private Sub ShowUpgradeDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpgradeLabel.Click
-        MyShortcuts.Forms.FormMessage.Text = ResourceStrings.GetString(3216)
-        MyShortcuts.Forms.FormMessage.TitleLabel.Text = ResourceStrings.GetString(61727)
-        MyShortcuts.Forms.FormMessage.IconLabel.Appearance.Image = AppointmentImages.Images(11)
-        MyShortcuts.Forms.FormMessage.MessageMemo.Text = ResourceStrings.GetString(73062)
-        Dim result As DialogResult = MyShortcuts.Forms.FormMessage.ShowDialog()
+        MyShortcuts.Forms.FormAlert.Text = ResourceStrings.GetString(3216)
+        MyShortcuts.Forms.FormAlert.LabelAlertDescription.Text = ResourceStrings.GetString(61727)
+        MyShortcuts.Forms.FormAlert.LabelIcon.Appearance.Image = AppointmentImages.Images(11)
+        MyShortcuts.Forms.FormAlert.MemoEditAlert.Text = ResourceStrings.GetString(73062)
+        Dim result As DialogResult = MyShortcuts.Forms.FormAlert.ShowDialog()
     End Sub
 
     ' Purchase dialog
     Private Sub ShowPurchaseDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles PurchaseLabel.Click
-        MyShortcuts.Forms.FormMessage.Text = ResourceStrings.GetString(3216)
-        MyShortcuts.Forms.FormMessage.TitleLabel.Text = ResourceStrings.GetString(61528)
-        MyShortcuts.Forms.FormMessage.IconLabel.Appearance.Image = AppointmentImages.Images(1)
-        MyShortcuts.Forms.FormMessage.MessageMemo.Text = ResourceStrings.GetString(73432)
-        Dim result As DialogResult = MyShortcuts.Forms.FormMessage.ShowDialog()
+        MyShortcuts.Forms.FormAlert.Text = ResourceStrings.GetString(3216)
+        MyShortcuts.Forms.FormAlert.LabelAlertDescription.Text = ResourceStrings.GetString(61528)
+        MyShortcuts.Forms.FormAlert.LabelIcon.Appearance.Image = AppointmentImages.Images(1)
+        MyShortcuts.Forms.FormAlert.MemoEditAlert.Text = ResourceStrings.GetString(73432)
+        Dim result As DialogResult = MyShortcuts.Forms.FormAlert.ShowDialog()
     End Sub
 
     ' Settings dialog
     Private Sub ShowSettingsDialog(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles SettingsButton.ItemClick
         ' Shown modally; the handler waits until the dialog closes.
-        Dim result As DialogResult = MyShortcuts.Forms.FormSettings.ShowDialog()
+        Dim result As DialogResult = MyShortcuts.Forms.FormColors.ShowDialog()
     End Sub
 
     ' Options dialog
@@ -181,8 +181,8 @@ Partial Public NotInheritable Class FormMain
     End Sub
 
     ' Credits dialog
-    Private Sub ShowCreditsDialog(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles CreditsButton.ItemClick
-        Dim result As DialogResult = MyShortcuts.Forms.FormCredits.ShowDialog()
+    Private Sub ShowCreditsDialog(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles NewButton.ItemClick
+        Dim result As DialogResult = MyShortcuts.Forms.FormAbout.ShowDialog()
     End Sub
 
 #End Region
@@ -231,7 +231,7 @@ Partial Public NotInheritable Class FormMain
     End Sub
 
     ' Quit Application Routine
-    Private Sub ExitApplication(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ExitButton.ItemClick
+    Private Sub ExitApplication(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles EditButton2.ItemClick
         ' Close raises the form's closing events rather than ending the process directly.
         Me.Close()
     End Sub
@@ -241,18 +241,18 @@ Partial Public NotInheritable Class FormMain
 #Region " Forms Elements "
 
     ' View Explorer Folder
-    Private Sub OpenAppDataFolder(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles AppDataFolderButton.ItemClick
+    Private Sub OpenAppDataFolder(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles DeleteButton2.ItemClick
         ' Passing the roaming application-data path to Process.Start lets the shell open the
         ' folder. No Try block surrounds it, so a failure propagates out of the handler.
         Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData))
     End Sub
-    Private Sub OpenAppDataFolderFromMenu(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles AppDataFolderMenuItem.ItemClick
+    Private Sub OpenAppDataFolderFromMenu(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RefreshButton.ItemClick
         ' Same action as the toolbar button, reached from the menu.
         Dim proc As Process = Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData))
     End Sub
 
     ' View Project Folder
-    Private Sub OpenProjectFolder(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ProjectFolderButton.ItemClick
+    Private Sub OpenProjectFolder(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles HelpButton.ItemClick
         ' Caption for the message box shown if the folder cannot be opened.
         Dim caption As String = ResourceStrings.GetString(35784)
         Try
@@ -266,7 +266,7 @@ Partial Public NotInheritable Class FormMain
     End Sub
 
     ' View Website
-    Private Sub OpenWebsite(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles WebsiteButton.ItemClick
+    Private Sub OpenWebsite(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles AddButton.ItemClick
         Dim caption As String = ResourceStrings.GetString(35784)
         Try
             ' The shell opens this resource string with its default handler; failures are caught

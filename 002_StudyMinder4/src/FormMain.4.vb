@@ -125,7 +125,7 @@ Partial Public NotInheritable Class FormMain
         RefreshAppointmentLabels()
         PopulateComboItems()
         ConfigureStatusImageColumn()
-        My.Forms.FormOptions.LoadOptions()
+        My.Forms.FormOptions.RefreshHolidays()
 
         ' Indexes 0 to 6 require the timeline view to hold at least seven scales, or the indexer
         ' throws.

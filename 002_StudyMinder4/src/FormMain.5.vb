@@ -349,16 +349,16 @@ Partial Public NotInheritable Class FormMain
     End Sub
 
     ''' <summary>
-    ''' Runs once, when the form is first shown. It fires pending alerts and starts Timer at a
-    ''' 3-second interval.
+    ''' Runs once, when the form is first shown. It fires pending alerts and starts the reminders
+    ''' window's UpdateTimer at a 3-second interval.
     ''' </summary>
     Private Sub OnRefreshTimerTick(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         IsStudyTimeActive = True
         Storage.TriggerAlerts()
         CollectRecurringAlerts()
         '-------------------------
-        My.Forms.FormMain.Timer.Interval = 3000
-        My.Forms.FormMain.Timer.Enabled = True
+        My.Forms.FormReminders.UpdateTimer.Interval = 3000
+        My.Forms.FormReminders.UpdateTimer.Enabled = True
         '-------------------------
         '2nd layer licence key validation
         Dim sc As School = New School

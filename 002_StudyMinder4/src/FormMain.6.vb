@@ -216,14 +216,14 @@ Partial Public NotInheritable Class FormMain
         Next
 
         ' Enabled after every reminder event, even when no notification passed the filter.
-        FormAppointments.Timer1.Enabled = True
+        FormReminders.UpdateTimer.Enabled = True
     End Sub
 
     ''' <summary>
     ''' Handles the new-appointment toolbar button. The editor window is activated before the check,
     ''' and the End statement stops the process at once without raising form closing events.
     ''' </summary>
-    Private Sub VerifyLicenseOnClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonNewAppointment.ItemClick
+    Private Sub VerifyLicenseOnClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles NewAppointmentButton.ItemClick
 
         ActivateMainWindow()
 
@@ -235,21 +235,21 @@ Partial Public NotInheritable Class FormMain
     End Sub
 
     ''' <summary>
-    ''' Works on the default FormAppointments instance. It restores the form if minimized, shows it
+    ''' Works on the default FormReminders instance. It restores the form if minimized, shows it
     ''' if hidden, or otherwise just brings it forward.
     ''' </summary>
     Private Sub ActivateMainWindow()
 
-        If FormAppointments.WindowState = FormWindowState.Minimized Then
-            FormAppointments.WindowState = FormWindowState.Normal
-            FormAppointments.BringToFront()
-        ElseIf FormAppointments.Visible = False Then
-            FormAppointments.Show()
+        If FormReminders.WindowState = FormWindowState.Minimized Then
+            FormReminders.WindowState = FormWindowState.Normal
+            FormReminders.BringToFront()
+        ElseIf FormReminders.Visible = False Then
+            FormReminders.Show()
         Else
-            FormAppointments.BringToFront()
+            FormReminders.BringToFront()
         End If
         ' Called on all three paths.
-        FormAppointments.AppointmentInterval(-1)
+        FormReminders.RefreshReminders(-1)
 
     End Sub
 

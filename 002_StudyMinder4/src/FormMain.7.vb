@@ -127,7 +127,7 @@ Partial Public NotInheritable Class FormMain
 
     End Sub
 
-    Private Sub OnCustomizeAppointmentImages(ByVal sender As Object, ByVal e As AppointmentImagesEventArgs) Handles MainScheduler.InitAppointmentImages
+    Private Sub OnCustomizeAppointmentImages(ByVal sender As Object, ByVal e As AppointmentImagesEventArgs) Handles Scheduler.InitAppointmentImages
 
 
         Dim apt As Appointment = e.Appointment
@@ -215,7 +215,7 @@ Partial Public NotInheritable Class FormMain
 
     End Sub
 
-    Private Sub OnAppointmentInserting(ByVal sender As Object, ByVal e As AppointmentEventArgs) Handles MainScheduler.InitNewAppointment
+    Private Sub OnAppointmentInserting(ByVal sender As Object, ByVal e As AppointmentEventArgs) Handles Scheduler.InitNewAppointment
 
 
         ' Without a loaded term, the timer is turned back on and SelectedAction is set to -1. A

@@ -56,7 +56,7 @@ Partial Public NotInheritable Class FormMain
 
     End Sub
 
-    Private Sub OnRefreshTermsClick(sender As Object, e As ItemClickEventArgs) Handles ButtonTerms.ItemClick
+    Private Sub OnRefreshTermsClick(sender As Object, e As ItemClickEventArgs) Handles AboutButton.ItemClick
         RefreshTerms()
     End Sub
 
@@ -77,43 +77,43 @@ Partial Public NotInheritable Class FormMain
         Else
 
 
-            FormTermSelect.ComboBoxTerm.Properties.Items.Clear()
-            With FormTermSelect.ComboBoxTerm.Properties.Items
+            FormSelectTerm.ComboBoxTerms.Properties.Items.Clear()
+            With FormSelectTerm.ComboBoxTerms.Properties.Items
                 .BeginUpdate()
                 Dim Term As String
                 For Each Term In LQueryTerms
                     .Add(Term.ToString)
                 Next
                 .EndUpdate()
-                FormTermSelect.ComboBoxTerm.SelectedIndex = -1
+                FormSelectTerm.ComboBoxTerms.SelectedIndex = -1
 
 
                 Dim x As Object
 
-                For Each x In FormTermSelect.ComboBoxTerm.Properties.Items
+                For Each x In FormSelectTerm.ComboBoxTerms.Properties.Items
                     If x.ToString = DataPath Then
-                        FormTermSelect.ComboBoxTerm.SelectedItem = x.ToString
+                        FormSelectTerm.ComboBoxTerms.SelectedItem = x.ToString
                     End If
                 Next
 
             End With
 
 
-            Dim r As DialogResult = FormTermSelect.ShowDialog()
+            Dim r As DialogResult = FormSelectTerm.ShowDialog()
 
-            If FormTermSelect.TermAction = "New" Then
+            If FormSelectTerm._resultCode = "NewTerm" Then
                 FormTermNew.DBAction = "New"
                 r = FormTermNew.ShowDialog()
                 LoadSelectedTerm()
-            ElseIf FormTermSelect.TermAction = "Edit" Then
+            ElseIf FormSelectTerm._resultCode = "CurrentTerm" Then
                 FormTermNew.DBAction = "Edit"
-                FormTermNew.TermBeingEdited = FormTermSelect.SelectedTerm
-                DataPath = FormTermSelect.SelectedTerm
+                FormTermNew.TermBeingEdited = FormSelectTerm._selectedTerm
+                DataPath = FormSelectTerm._selectedTerm
                 My.Settings.CurrentTerm = DataPath
                 LoadSelectedTerm()
                 r = FormTermNew.ShowDialog()
-            ElseIf FormTermSelect.TermAction = App.ResourceStrings.GetString(70629) Then
-                DataPath = FormTermSelect.SelectedTerm
+            ElseIf FormSelectTerm._resultCode = App.ResourceStrings.GetString(70629) Then
+                DataPath = FormSelectTerm._selectedTerm
                 My.Settings.CurrentTerm = DataPath
                 LoadSelectedTerm()
             End If
@@ -131,18 +131,18 @@ Partial Public NotInheritable Class FormMain
         End If
 
         LoadScheduleStatistics()
-        PopulateReadingGrid()
+        RefreshMainView()
 
 
     End Sub
 
-    Private Sub OnCheckLicenseClick(sender As Object, e As ItemClickEventArgs) Handles ButtonSettings.ItemClick
+    Private Sub OnCheckLicenseClick(sender As Object, e As ItemClickEventArgs) Handles PrimaryButton.ItemClick
         CheckLicense()
     End Sub
 
     Private Sub CheckLicense()
 
-        Dim Rslt As DialogResult = FormSettings.ShowDialog
+        Dim Rslt As DialogResult = FormColors.ShowDialog
 
         ConfigureStatuses()
         RefreshAppointmentLabels()

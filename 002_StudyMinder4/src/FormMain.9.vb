@@ -27,7 +27,7 @@ Partial Public NotInheritable Class FormMain
     ''' Each block matches one menu Id, so at most one runs per call, and menus with any other Id
     ''' pass through unchanged.
     ''' </summary>
-    Private Sub BuildSchedulerPopupMenu(sender As System.Object, e As DevExpress.XtraScheduler.PreparePopupMenuEventArgs) Handles MySchedulerControl.PreparePopupMenu
+    Private Sub BuildSchedulerPopupMenu(sender As System.Object, e As DevExpress.XtraScheduler.PreparePopupMenuEventArgs) Handles Scheduler.PreparePopupMenu
 
         If (e.Menu.Id = SchedulerMenuItemId.DefaultMenu) Then
             e.Menu.RemoveMenuItem(SchedulerMenuItemId.NewAppointment)

@@ -197,10 +197,10 @@ Public NotInheritable Class FormOptions
 
         Dim str As String = ""
         For Each item As String In list
-            str = String.Format("{0}, {1}", str, item)
+            str = String.Format("{0},{1}", str, item)
         Next item
         If Len(str) > 1 Then
-            str = Strings.Left(str, Len(str) - 1)
+            str = Strings.Right(str, Len(str) - 1)
         Else
             str = ""
         End If

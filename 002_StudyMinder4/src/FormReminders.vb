@@ -529,6 +529,26 @@ Public NotInheritable Class FormReminders
     End Sub
 
     ''' <summary>
+    ''' Turns the combo's text, a count and a unit ("5 minutes", "1 hour", "2 days", "1 week"),
+    ''' into SnoozeTimespan. Text without a count and a known unit leaves the span as it was.
+    ''' </summary>
+    Private Sub SnoozeReminder()
+        Dim words() As String = Split(Trim(TimeComboBox.Text), " ")
+        If words.Length < 2 OrElse Not IsNumeric(words(0)) Then Exit Sub
+
+        Select Case LCase(words(1)).TrimEnd("s"c)
+            Case "minute"
+                SnoozeTimespan = TimeSpan.FromMinutes(CDbl(words(0)))
+            Case "hour"
+                SnoozeTimespan = TimeSpan.FromHours(CDbl(words(0)))
+            Case "day"
+                SnoozeTimespan = TimeSpan.FromDays(CDbl(words(0)))
+            Case "week"
+                SnoozeTimespan = TimeSpan.FromDays(7 * CDbl(words(0)))
+        End Select
+    End Sub
+
+    ''' <summary>
     ''' Snoozes the focused reminder by SnoozeTimespan and takes it off the list until it fires
     ''' again. An appointment whose reminder was switched off gets a reminder at start time
     ''' (TimeBeforeStart zero) before being snoozed.

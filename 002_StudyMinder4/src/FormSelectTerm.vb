@@ -9,7 +9,7 @@ Public Class FormSelectTerm
     ''' </summary>
     Friend _resultCode As String  'this variable will hold the "action" taken ie which button was clicked.
     'it holds "NewTerm" if a new term is to be created, "CurrentTerm" if the current term dates are to be edited,
-    '"ChangeTerm" if an existing term was selected for this session and "Cancel" otherwise
+    'GetString(70629) if an existing term was selected for this session and "Cancel" otherwise
     Friend _selectedTerm As String
     ''' <summary>
     ''' Both fields are reset when the form loads. If the window is closed by its title-bar close
@@ -43,7 +43,7 @@ Public Class FormSelectTerm
         If ComboBoxTerms.SelectedItem <> Nothing Then
             'if valid term return value and the name of the term to be changed
             If ComboBoxTerms.SelectedItem.ToString <> "" Then
-                _resultCode = "ChangeTerm"
+                _resultCode = App.ResourceStrings.GetString(70629)
                 _selectedTerm = ComboBoxTerms.SelectedItem.ToString
                 Me.Close()
             End If

@@ -158,6 +158,112 @@ Public NotInheritable Class GridIBindingListRecord
     End Sub
 
 End Class
+Public NotInheritable Class GridIBindingListRecords
+    Inherits CollectionBase
+    Implements IBindingList
+
+    Public Sub New()
+    End Sub
+
+    Public Sub Add(ByVal [record] As GridIBindingListRecord)
+        Dim i As Integer = List.Add([record])
+    End Sub
+    Default Public ReadOnly Property Item(ByVal idx As Integer) As GridIBindingListRecord
+        Get
+            Return DirectCast(List(idx), GridIBindingListRecord)
+        End Get
+    End Property
+    Public Function IndexOf(ByVal [record] As GridIBindingListRecord) As Integer
+        Return List.IndexOf([record])
+    End Function
+    Public Function AddNew() As Object Implements IBindingList.AddNew
+        Dim record As GridIBindingListRecord = New GridIBindingListRecord(Me)
+        List.Add(record)
+        Return record
+    End Function
+    Public ReadOnly Property AllowEdit As Boolean Implements IBindingList.AllowEdit
+        Get
+            Return True
+        End Get
+    End Property
+    Public ReadOnly Property AllowNew As Boolean Implements IBindingList.AllowNew
+        Get
+            Return True
+        End Get
+    End Property
+    Public ReadOnly Property AllowRemove As Boolean Implements IBindingList.AllowRemove
+        Get
+            Return True
+        End Get
+    End Property
+    Private Event listChangedHandler As ListChangedEventHandler
+    Public Custom Event ListChanged As ListChangedEventHandler Implements IBindingList.ListChanged
+        AddHandler(ByVal value As ListChangedEventHandler)
+            AddHandler listChangedHandler, value
+        End AddHandler
+        RemoveHandler(ByVal value As ListChangedEventHandler)
+            RemoveHandler listChangedHandler, value
+        End RemoveHandler
+        RaiseEvent(ByVal sender As Object, ByVal e As ListChangedEventArgs)
+        End RaiseEvent
+    End Event
+    Friend Sub OnListChanged(ByVal args As ListChangedEventArgs)
+        RaiseEvent listChangedHandler(Me, args)
+    End Sub
+    Protected Overrides Sub OnRemoveComplete(ByVal index As Integer, ByVal value As Object)
+        OnListChanged(New ListChangedEventArgs(ListChangedType.ItemDeleted, index))
+    End Sub
+    Protected Overrides Sub OnInsertComplete(ByVal index As Integer, ByVal value As Object)
+        OnListChanged(New ListChangedEventArgs(ListChangedType.ItemAdded, index))
+    End Sub
+
+    Public Sub AddIndex(ByVal pd As PropertyDescriptor) Implements IBindingList.AddIndex
+        Throw New NotSupportedException()
+    End Sub
+    Public Sub ApplySort(ByVal pd As PropertyDescriptor, ByVal dir As ListSortDirection) Implements IBindingList.ApplySort
+        Throw New NotSupportedException()
+    End Sub
+    Public Function Find(ByVal [property] As PropertyDescriptor, ByVal key As Object) As Integer Implements IBindingList.Find
+        Throw New NotSupportedException()
+    End Function
+    Public ReadOnly Property IsSorted As Boolean Implements IBindingList.IsSorted
+        Get
+            Return False
+        End Get
+    End Property
+    Public Sub RemoveIndex(ByVal pd As PropertyDescriptor) Implements IBindingList.RemoveIndex
+        Throw New NotSupportedException()
+    End Sub
+    Public Sub RemoveSort() Implements IBindingList.RemoveSort
+        Throw New NotSupportedException()
+    End Sub
+    Public ReadOnly Property SortDirection As ListSortDirection Implements IBindingList.SortDirection
+        Get
+            Throw New NotSupportedException()
+        End Get
+    End Property
+    Public ReadOnly Property SortProperty As PropertyDescriptor Implements IBindingList.SortProperty
+        Get
+            Throw New NotSupportedException()
+        End Get
+    End Property
+    Public ReadOnly Property SupportsChangeNotification As Boolean Implements IBindingList.SupportsChangeNotification
+        Get
+            Return True
+        End Get
+    End Property
+    Public ReadOnly Property SupportsSearching As Boolean Implements IBindingList.SupportsSearching
+        Get
+            Return False
+        End Get
+    End Property
+    Public ReadOnly Property SupportsSorting As Boolean Implements IBindingList.SupportsSorting
+        Get
+            Return False
+        End Get
+    End Property
+
+End Class
 ''' <summary>
 ''' One colour-label row, built the same way as the course record: setters notify through the owning
 ''' list, and IEditableObject snapshots and rolls back edits.
