@@ -118,15 +118,15 @@ Partial Public NotInheritable Class FormGPA
                 End If
 
                 'split low boundaries
-                Dim subcourse1 As String() = Split(thisgrade, "&&")
-                ' A scale string is made of lower bounds joined by "&", then "&&", then grade
-                ' points joined by "&". For example, "90&80&70&60&&4&3&2&1&0" gives bounds 90, 80,
+                Dim subcourse1 As String() = Split(thisgrade, "|")
+                ' A scale string is made of lower bounds joined by ",", then "|", then grade
+                ' points joined by ",". For example, "90,80,70,60,0|4,3,2,1,0" gives bounds 90, 80,
                 ' 70, 60 and points 4, 3, 2, 1, 0.
-                Dim subcourse As String() = Split(subcourse1(0), "&")
+                Dim subcourse As String() = Split(subcourse1(0), ",")
 
-                Dim subgpa As String() = Split(thisgrade, "&&")
-                ' Taking index 1 requires the scale to contain "&&".
-                Dim subparts As String() = Split(subgpa(1), "&")
+                Dim subgpa As String() = Split(thisgrade, "|")
+                ' Taking index 1 requires the scale to contain "|".
+                Dim subparts As String() = Split(subgpa(1), ",")
 
                 ' A scale with more than six bounds uses the thirteen long letters, where bounds 0
                 ' to 11 are tested from the top and anything below gets letter 12. A shorter scale

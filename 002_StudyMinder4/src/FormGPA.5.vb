@@ -175,28 +175,28 @@ Partial Public NotInheritable Class FormGPA
         achievestring = ""
         filename = ""
         ' Falls back to AppOptions.DefaultGradeText when the course has no stored text. Either way
-        ' the text must contain "||", because element 1 after the split is taken as the file name.
+        ' the text must contain "|", because element 1 after the split is taken as the file name.
         If AppOptions.HasValue(GradeTexts(_classCount)) Then strY = GradeTexts(_classCount) Else strY = AppOptions.DefaultGradeText
-        subelements = Split(strY, "||")
+        subelements = Split(strY, "|")
         filename = subelements(1)
         'Now save the achievements
-        achievestring = achievestring & MaximumSpinEdit.Value & "##" 'will contain each of the chievements for this one
-        achievestring = achievestring & MinimumSpinEdit.Value & "##"
-        achievestring = achievestring & ExtraSpinEdit.Value & "##"
-        achievestring = achievestring & BonusSpinEdit.Value & "##"
-        achievestring = achievestring & TotalSpinEdit.Value & "##"
+        achievestring = achievestring & MaximumSpinEdit.Value & "," 'will contain each of the chievements for this one
+        achievestring = achievestring & MinimumSpinEdit.Value & ","
+        achievestring = achievestring & ExtraSpinEdit.Value & ","
+        achievestring = achievestring & BonusSpinEdit.Value & ","
+        achievestring = achievestring & TotalSpinEdit.Value & ","
         If IncludeWeightedCheck.Checked = True Then 'using theoretical marks
-            achievestring = achievestring & AverageSpinEdit.Value & "##"
-            achievestring = achievestring & TargetSpinEdit.Value & "##"
-            achievestring = achievestring & ScoreSpinEdit.Value & "##"
-            achievestring = achievestring & GradeTotalSpinEdit.Value & "##"
-            achievestring = achievestring & WeightSpinEdit.Value & "##"
-            achievestring = achievestring & PointsSpinEdit.Value & "##"
-            achievestring = achievestring & HoursSpinEdit.Value & "##"
-            achievestring = achievestring & CourseCountSpinEdit.Value & "##"
+            achievestring = achievestring & AverageSpinEdit.Value & ","
+            achievestring = achievestring & TargetSpinEdit.Value & ","
+            achievestring = achievestring & ScoreSpinEdit.Value & ","
+            achievestring = achievestring & GradeTotalSpinEdit.Value & ","
+            achievestring = achievestring & WeightSpinEdit.Value & ","
+            achievestring = achievestring & PointsSpinEdit.Value & ","
+            achievestring = achievestring & HoursSpinEdit.Value & ","
+            achievestring = achievestring & CourseCountSpinEdit.Value & ","
         End If
         achievestring = Microsoft.VisualBasic.Left(achievestring, Len(achievestring) - 1) 'removes the last character
-        achievestring = achievestring & "||" & filename
+        achievestring = achievestring & "|" & filename
         'and save the collection of achievements first
         GradeTexts.Add(achievestring, , , _classCount) 'and replaces the updated achievement collection into the correct spot in the collection
         GradeTexts.Remove(_classCount) 'removes the un-updated item

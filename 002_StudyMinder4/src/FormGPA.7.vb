@@ -82,8 +82,8 @@ Partial Public NotInheritable Class FormGPA
         'Code isloates existing header in the Notes field
         'Then processes it and appends values as they are being formatted 
         'Until all the values for all levels are processed
-        tmp_array = Split(NotesSTR, ";")
-        ' Everything before the first ";" is kept unchanged as the header, so comments in the
+        tmp_array = Split(NotesSTR, "|")
+        ' Everything before the first "|" is kept unchanged as the header, so comments in the
         ' notes survive the rewrite.
         HeaderSTR = tmp_array(0)
 
@@ -106,8 +106,8 @@ Partial Public NotInheritable Class FormGPA
             Notes = Notes & CreditHoursSpin.Value & ","
         End If
         ' Drops the trailing comma left by the last value appended.
-        Notes = Left(Notes, Len(Notes) - 1)
-        Notes = HeaderSTR & ";" & Notes
+        Notes = Strings.Left(Notes, Len(Notes) - 1)
+        Notes = HeaderSTR & "|" & Notes
 
         'Replace the Class notes field with the new GPA settings
         GradeTexts.Add(Notes, After:=_selectedIndex2)
@@ -156,8 +156,8 @@ Partial Public NotInheritable Class FormGPA
                         ' Format with "##0" rounds the percentage to a whole number; for example,
                         ' Score 45 and MaxScore 50 give 90.
                         z = Format((CDbl(matches(x).CustomFields("Score")) / CDbl(matches(x).CustomFields("MaxScore"))) * 100, "##0")
-                        temp_array = Split(GradeTexts(y), ";")
-                        ' The segment before the first ";" is split on commas, and the comparisons
+                        temp_array = Split(GradeTexts(y), "|")
+                        ' The segment before the first "|" is split on commas, and the comparisons
                         ' below convert each text cutoff to a number.
                         temp_array1 = Split(temp_array(0), ",")
 

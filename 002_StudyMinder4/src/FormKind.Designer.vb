@@ -25,6 +25,7 @@ Partial Class FormKind
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormKind))
         Me.MenuGroup = New DevExpress.XtraEditors.GroupControl()
         Me.EventButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.TaskButton = New DevExpress.XtraEditors.SimpleButton()
         Me.ClassButton = New DevExpress.XtraEditors.SimpleButton()
         Me.StudyTimeButton = New DevExpress.XtraEditors.SimpleButton()
         Me.AssignmentButton = New DevExpress.XtraEditors.SimpleButton()
@@ -34,15 +35,24 @@ Partial Class FormKind
         '
         'GroupControl1
         '
+        Me.MenuGroup.Controls.Add(Me.TaskButton)
         Me.MenuGroup.Controls.Add(Me.EventButton)
         Me.MenuGroup.Controls.Add(Me.ClassButton)
         Me.MenuGroup.Controls.Add(Me.StudyTimeButton)
         Me.MenuGroup.Controls.Add(Me.AssignmentButton)
         Me.MenuGroup.Location = New System.Drawing.Point(12, 12)
         Me.MenuGroup.Name = "GroupControl1"
-        Me.MenuGroup.Size = New System.Drawing.Size(141, 160)
+        Me.MenuGroup.Size = New System.Drawing.Size(141, 189)
         Me.MenuGroup.TabIndex = 0
         Me.MenuGroup.Text = "Type of Event"
+        '
+        'btnTask
+        '
+        Me.TaskButton.Location = New System.Drawing.Point(22, 151)
+        Me.TaskButton.Name = "btnTask"
+        Me.TaskButton.Size = New System.Drawing.Size(101, 23)
+        Me.TaskButton.TabIndex = 4
+        Me.TaskButton.Text = "Task"
         '
         'btnEvent
         '
@@ -80,7 +90,7 @@ Partial Class FormKind
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(163, 182)
+        Me.ClientSize = New System.Drawing.Size(163, 211)
         Me.Controls.Add(Me.MenuGroup)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -97,6 +107,7 @@ Partial Class FormKind
     End Sub
     Friend WithEvents MenuGroup As DevExpress.XtraEditors.GroupControl
     Friend WithEvents EventButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents TaskButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents ClassButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents StudyTimeButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents AssignmentButton As DevExpress.XtraEditors.SimpleButton

@@ -1,12 +1,16 @@
 ''' <summary>
-''' Records which of four entry kinds the user picks in _selectedIndex: 0 for assignment, 1 for
-''' study time, 2 for class work, 3 for other, or -1 when the user closes the window. It hides
+''' Records which of five entry kinds the user picks in _selectedIndex: 0 for assignment, 1 for
+''' study time, 2 for class work, 3 for other, 4 for task, or -1 when the user closes the window. It hides
 ''' instead of closing, so the same instance and its choice survive. It is centred on the first load
 ''' and, each time it is shown, placed at the pointer and kept inside the screen's working area.
 ''' </summary>
 Public NotInheritable Class FormKind
 
     Friend _selectedIndex As Integer
+    ''' <summary>
+    ''' Read by FormMain's ShowAppointmentForm: -1 there skips one editor request.
+    ''' </summary>
+    Friend _pendingAction As Integer
     Private _First As Boolean = True
 
     Private Sub FormShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -56,7 +60,7 @@ Public NotInheritable Class FormKind
     End Sub
 
     Private Sub btnAssignment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AssignmentButton.Click
-        ' Indexes 0–3 follow the buttons' top-to-bottom order.
+        ' Indexes 0–4 follow the buttons' top-to-bottom order.
         _selectedIndex = 0
         Me.Hide()
     End Sub
@@ -73,6 +77,11 @@ Public NotInheritable Class FormKind
 
     Private Sub btnOther_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EventButton.Click
         _selectedIndex = 3
+        Me.Hide()
+    End Sub
+
+    Private Sub btnTask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TaskButton.Click
+        _selectedIndex = 4
         Me.Hide()
     End Sub
 End Class

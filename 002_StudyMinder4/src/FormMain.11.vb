@@ -309,9 +309,9 @@ Partial Public NotInheritable Class FormMain
     ''' AppointmentImages entries 2, 5, 4, 6 and 10, so a row of type 3 shows image 6.
     ''' </summary>
     Private Sub ConfigureStatusImageColumn()
-        ' TryCast only yields a usable item if the repository creates an image combo box for this
-        ' name; the assignments below need it.
-        Dim rep As RepositoryItemImageComboBox = TryCast(MainGridControl.RepositoryItems.Add(ResourceStrings.GetString(71142)), RepositoryItemImageComboBox)
+        ' The assignments below need an image combo box item in the list's repository.
+        Dim rep As New RepositoryItemImageComboBox
+        MainGridControl.RepositoryItems.Add(rep)
         ' Assign a collection of images to repository item.
         Dim statusImages As New ImageCollection With {.ImageSize = New System.Drawing.Size(16, 16)}
         With statusImages

@@ -35,7 +35,7 @@ Partial Public Class FormMain
 
         If dr2 IsNot Nothing Then
 
-            Dim thisGrid As New ClassSelection
+            Dim thisGrid As New FormAppointments.ClassSelection
 
             ' Null is tested first, so the numeric comparisons in the following branches only see
             ' real values.
@@ -59,20 +59,20 @@ Partial Public Class FormMain
 
             End If
 
-            ' Version takes the row's GetString(1779) value, and zero or a negative value hides
+            ' Counter takes the row's GetString(1779) value, and zero or a negative value hides
             ' the row through the Else branch below.
             With thisGrid
-                .Version = dr2(ResourceStrings.GetString(1779))
+                .Counter = dr2(ResourceStrings.GetString(1779))
             End With
 
-            If thisGrid.Version > 0 Then
+            If thisGrid.Counter > 0 Then
 
                 ' A new data context is created for each row the filter visits, so every candidate
                 ' row costs one query against Classes.
                 Dim databasepath As String = AppConfig.Settings.studyminder_dataConnectionString
                 Dim db As New DataClassStudyMinderDataContext(databasepath)
                 Dim cRow = From c In db.Classes
-                    Where c.ID = thisGrid.Version
+                    Where c.ID = thisGrid.Counter
                     Select c
 
                 ' If no class has that ID, e.Handled stays False and the grid's default filtering

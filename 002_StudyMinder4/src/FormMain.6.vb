@@ -220,10 +220,10 @@ Partial Public NotInheritable Class FormMain
     End Sub
 
     ''' <summary>
-    ''' Handles the new-appointment toolbar button. The editor window is activated before the check,
+    ''' Handles the ribbon's reminders button. The reminders window is activated before the check,
     ''' and the End statement stops the process at once without raising form closing events.
     ''' </summary>
-    Private Sub VerifyLicenseOnClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles NewAppointmentButton.ItemClick
+    Private Sub VerifyLicenseOnClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonReminders.ItemClick
 
         ActivateMainWindow()
 
@@ -306,9 +306,9 @@ Partial Public NotInheritable Class FormMain
 
         ' A value of -1 suppresses exactly one editor request. It resets the value to 0 and marks
         ' the event handled, so no form opens.
-        If ActionState.PendingAction = -1 Then
+        If FormKind._pendingAction = -1 Then
 
-            ActionState.PendingAction = 0
+            FormKind._pendingAction = 0
             e.Handled = True
             Cursor = Cursors.Default
             Exit Sub

@@ -218,17 +218,17 @@ Partial Public NotInheritable Class FormMain
     Private Sub OnAppointmentInserting(ByVal sender As Object, ByVal e As AppointmentEventArgs) Handles Scheduler.InitNewAppointment
 
 
-        ' Without a loaded term, the timer is turned back on and SelectedAction is set to -1. A
+        ' Without a loaded term, the timer is turned back on and the FormKind choice is set to -1. A
         ' later call made while _isBusy is True then cannot reuse a stale choice.
         If DataPath = "" Or CurrentUserId = 0 Then
             AutoSaveTimer.Enabled = True
-            My.Forms.ActionState.SelectedAction = -1
+            My.Forms.FormKind._selectedIndex = -1
             Return
         End If
 
 
         If Not _isBusy Then
-            My.Forms.ActionState.ShowDialog()
+            My.Forms.FormKind.ShowDialog()
             ' The wait cursor is set after the dialog closes and is not reset in this method.
             Me.Cursor = Cursors.WaitCursor
         End If
@@ -236,12 +236,12 @@ Partial Public NotInheritable Class FormMain
 
         ' A value of -1 means no choice was made, and the appointment keeps the scheduler
         ' defaults.
-        If My.Forms.ActionState.SelectedAction <> -1 Then
+        If My.Forms.FormKind._selectedIndex <> -1 Then
 
             ' Each branch writes its kind (0 to 4) into the field read by InitAppointmentImages,
             ' so the icon follows the dialog choice. Every branch also sets the same two fields to
             ' -1 and 0 and sets StatusId to 0.
-            If My.Forms.ActionState.SelectedAction = 0 Then
+            If My.Forms.FormKind._selectedIndex = 0 Then
 
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1502)) = 0
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1675)) = -1
@@ -262,28 +262,28 @@ Partial Public NotInheritable Class FormMain
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1918)) = ""
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1975)) = ""
 
-            ElseIf My.Forms.ActionState.SelectedAction = 1 Then
+            ElseIf My.Forms.FormKind._selectedIndex = 1 Then
 
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1502)) = 1
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1675)) = -1
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1756)) = 0
                 e.Appointment.StatusId = 0
 
-            ElseIf My.Forms.ActionState.SelectedAction = 2 Then
+            ElseIf My.Forms.FormKind._selectedIndex = 2 Then
 
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1502)) = 2
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1675)) = -1
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1756)) = 0
                 e.Appointment.StatusId = 0
 
-            ElseIf My.Forms.ActionState.SelectedAction = 3 Then
+            ElseIf My.Forms.FormKind._selectedIndex = 3 Then
 
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1502)) = 3
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1675)) = -1
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1756)) = 0
                 e.Appointment.StatusId = 0
 
-            ElseIf My.Forms.ActionState.SelectedAction = 4 Then
+            ElseIf My.Forms.FormKind._selectedIndex = 4 Then
 
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1502)) = 4
                 Dim tsDuration As New TimeSpan(0, 0, 10, 0, 0)

@@ -110,6 +110,16 @@ Namespace DevExpress.XtraEditors
 
         Public Shadows ReadOnly Property Items As CheckedListBoxItemCollection
 
+        ' An index past the last item selects nothing instead of throwing (an empty list takes index 0).
+        Public Shadows Property SelectedIndex As Integer
+            Get
+                Return MyBase.SelectedIndex
+            End Get
+            Set(value As Integer)
+                MyBase.SelectedIndex = If(value < MyBase.Items.Count, value, -1)
+            End Set
+        End Property
+
         Friend ReadOnly Property BaseItems As ObjectCollection
             Get
                 Return MyBase.Items

@@ -306,7 +306,8 @@ Namespace DevExpress.XtraScheduler
     End Class
 
     ' Custom fields by name: a mapped field that holds no value reads DBNull, an unknown name reads Nothing.
-    ' Only mapped fields are written to the row. An occurrence reads its pattern's fields unless set on itself.
+    ' Only mapped fields are written to the row, and names mapped to one column share its value. An occurrence
+    ' reads its pattern's fields unless set on itself.
     Public Class CustomFieldCollection
         Private ReadOnly _owner As Appointment
         Private ReadOnly _values As New Dictionary(Of String, Object)
@@ -326,7 +327,12 @@ Namespace DevExpress.XtraScheduler
             End Get
             Set(value As Object)
                 _values(If(name, "")) = value
-                If IsMapped(name) Then _owner.Changed(False)
+                If Not IsMapped(name) Then Return
+                Dim member = _owner.Storage.CustomFieldMappings.Find(name).Member
+                For Each mapping In _owner.Storage.CustomFieldMappings.Where(Function(m) m.Member = member)
+                    _values(mapping.Name) = value
+                Next
+                _owner.Changed(False)
             End Set
         End Property
 

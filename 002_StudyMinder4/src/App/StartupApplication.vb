@@ -249,9 +249,10 @@ Partial Friend Class StartupApplication
             ' passed through, not the frames of this handler.
             Dim exceptionTrace As New System.Diagnostics.StackTrace(ex)
             ' Only the method name is compared, so a Close method on any type matches; for
-            ' example, a frame for Form.Close makes the result True.
+            ' example, a frame for Form.Close makes the result True. Under Mono some frames
+            ' have no method; they do not match.
             Return exceptionTrace.GetFrames().Count(
-                Function(frame) frame.GetMethod().Name = "Close") > 0
+                Function(frame) frame.GetMethod()?.Name = "Close") > 0
         End If
         ' Any other type returns False, so its exception always reaches the error dialog. A
         ' subclass such as ObjectDisposedException also lands here, because the test above

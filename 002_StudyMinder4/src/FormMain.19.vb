@@ -1,0 +1,522 @@
+Imports App
+
+Partial Public NotInheritable Class FormMain
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    ''' <summary>
+    ''' The designer part in its plainest working form: the controls the code uses. The storage maps
+    ''' the Schedule table of Database as the import program maps it, each custom field under the name
+    ''' the code reads it by. Ribbon: the Home page, and the calendar page in MainCategory. Left: the
+    ''' navigation bar (calendar, study time, alerts, stopwatch, quote). Right: ContentPanel with the
+    ''' scheduler, MainGrid (assignments in MainGridView2, tasks in ClassGridView) and the list
+    ''' (MainGridControl) with its labels and period box. Images are blank placeholders.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me._components = New System.ComponentModel.Container()
+        Me.Database = New StudyMinder4.studyminderdataDataSet()
+        Me.MainBindingSource = New System.Windows.Forms.BindingSource(Me._components)
+        Me.AppointmentsBindingSource = New System.Windows.Forms.BindingSource(Me._components)
+        Me.SubjectsBindingSource = New System.Windows.Forms.BindingSource(Me._components)
+        Me.ScheduleAdapter = New StudyMinder4.studyminderdataDataSetTableAdapters.ScheduleTableAdapter()
+        Me.ResourcesAdapter = New StudyMinder4.studyminderdataDataSetTableAdapters.ResourcesTableAdapter()
+        Me.Storage = New DevExpress.XtraScheduler.SchedulerStorage(Me._components)
+        Me.Scheduler = New DevExpress.XtraScheduler.SchedulerControl()
+        Me.Navigator = New DevExpress.XtraScheduler.DateNavigator()
+        Me.AppointmentImages = New DevExpress.Utils.ImageCollection()
+        Me.ImageCollection01 = New DevExpress.Utils.ImageCollection()
+        Me.ImageCollection02 = New DevExpress.Utils.ImageCollection()
+        Me.ImageCollection03 = New DevExpress.Utils.ImageCollection()
+        Me.ImageCollection04 = New DevExpress.Utils.ImageCollection()
+        Me.IconCollection = New DevExpress.Utils.ImageCollection()
+        Me.MainRibbon = New DevExpress.XtraBars.Ribbon.RibbonControl()
+        Me.HomePage = New DevExpress.XtraBars.Ribbon.RibbonPage()
+        Me.ViewGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.AppointmentGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.ToolsGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.PrintGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.MainCategory = New DevExpress.XtraBars.Ribbon.RibbonPageCategory()
+        Me.HomePage2 = New DevExpress.XtraBars.Ribbon.RibbonPage()
+        Me.NavigateGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.ViewsGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.RibbonCheckFirst = New DevExpress.XtraBars.BarCheckItem()
+        Me.RibbonCheckSecond = New DevExpress.XtraBars.BarCheckItem()
+        Me.RibbonCheckThird = New DevExpress.XtraBars.BarCheckItem()
+        Me.ToggleCheckItem = New DevExpress.XtraBars.BarCheckItem()
+        Me.NewAppointmentButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.SecondaryButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.TertiaryButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.EditButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.DeleteButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.AboutButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.PrimaryButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.OptionsButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.DeleteButton2 = New DevExpress.XtraBars.BarButtonItem()
+        Me.SkinGalleryItem = New DevExpress.XtraBars.RibbonGalleryBarItem()
+        Me.PrintButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.NavigationButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.FileMenuItem = New DevExpress.XtraBars.BarSubItem()
+        Me.RefreshButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.SettingsButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.NewButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.EditButton2 = New DevExpress.XtraBars.BarButtonItem()
+        Me.HelpMenuItem = New DevExpress.XtraBars.BarSubItem()
+        Me.HelpButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.AddButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.BackwardNavItem = New DevExpress.XtraScheduler.UI.ViewNavigatorBackwardItem()
+        Me.TodayNavItem = New DevExpress.XtraScheduler.UI.ViewNavigatorTodayItem()
+        Me.ForwardNavItem = New DevExpress.XtraScheduler.UI.ViewNavigatorForwardItem()
+        Me.ZoomInNavItem = New DevExpress.XtraScheduler.UI.ViewNavigatorZoomInItem()
+        Me.ZoomOutNavItem = New DevExpress.XtraScheduler.UI.ViewNavigatorZoomOutItem()
+        Me.DayViewItem = New DevExpress.XtraScheduler.UI.ViewSelectorItem()
+        Me.WorkWeekViewItem = New DevExpress.XtraScheduler.UI.ViewSelectorItem()
+        Me.WeekViewItem = New DevExpress.XtraScheduler.UI.ViewSelectorItem()
+        Me.MonthViewItem = New DevExpress.XtraScheduler.UI.ViewSelectorItem()
+        Me.TimelineViewItem = New DevExpress.XtraScheduler.UI.ViewSelectorItem()
+        Me.StatusStrip = New DevExpress.XtraBars.Ribbon.RibbonStatusBar()
+        Me.StatusItem = New DevExpress.XtraBars.BarStaticItem()
+        Me.ClockItem = New DevExpress.XtraBars.BarStaticItem()
+        Me.UserItem = New DevExpress.XtraBars.BarStaticItem()
+        Me.ContextMenu = New DevExpress.XtraBars.PopupMenu()
+        Me.MainNavBar = New DevExpress.XtraNavBar.NavBarControl()
+        Me.NavGroupFirst = New DevExpress.XtraNavBar.NavBarGroup()
+        Me.NavGroupSecond = New DevExpress.XtraNavBar.NavBarGroup()
+        Me.NavGroupThird = New DevExpress.XtraNavBar.NavBarGroup()
+        Me.NavGroupFourth = New DevExpress.XtraNavBar.NavBarGroup()
+        Me.HelpGroup = New DevExpress.XtraNavBar.NavBarGroup()
+        Me.NavGroupFirstContainer = New DevExpress.XtraNavBar.NavBarGroupControlContainer()
+        Me.NavGroupSecondContainer = New DevExpress.XtraNavBar.NavBarGroupControlContainer()
+        Me.NavGroupFourthContainer = New DevExpress.XtraNavBar.NavBarGroupControlContainer()
+        Me.NavigationGroupContainer = New DevExpress.XtraNavBar.NavBarGroupControlContainer()
+        Me.HoverLabelFirst = New DevExpress.XtraEditors.LabelControl()
+        Me.HoverLabelSecond = New DevExpress.XtraEditors.LabelControl()
+        Me.NameEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.DescriptionEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.TitleEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.NotesEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.InfoLabelFourth = New System.Windows.Forms.Label()
+        Me.ActionButtonFourth = New DevExpress.XtraEditors.SimpleButton()
+        Me.ActionButtonFifth = New DevExpress.XtraEditors.SimpleButton()
+        Me.ActionButtonSixth = New DevExpress.XtraEditors.SimpleButton()
+        Me.NotesMemo = New DevExpress.XtraEditors.MemoEdit()
+        Me.StatusLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.HoverLabelThird = New DevExpress.XtraEditors.LabelControl()
+        Me.AboutLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.RegistrationLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.UpgradeLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.PurchaseLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.ContentPanel = New DevExpress.XtraEditors.PanelControl()
+        Me.MainGrid = New DevExpress.XtraGrid.GridControl()
+        Me.MainGridView2 = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.ClassGridView = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.MainGridControl = New DevExpress.XtraGrid.GridControl()
+        Me.CustomDataGridView = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.DataColumn07 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn13 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn04 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn31 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn17 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn18 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn19 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn26 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn20 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn21 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn27 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn22 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn09 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn30 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SubjectColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.PriorityColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.ReminderColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DeadlineColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.StartTimeColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.ProgressColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.StatusColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.NotesColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SourceColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.UrlColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.ExamTypeColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.WeightColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.ResultColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.KeyColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.ColorColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SortOrderColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.ImageComboRepository01 = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
+        Me.ImageComboRepository02 = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
+        Me.ImageComboRepository03 = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
+        Me.ImageComboRepository04 = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
+        Me.StatusImageComboBox = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
+        Me.DateRepository = New DevExpress.XtraEditors.Repository.RepositoryItemDateEdit()
+        Me.TimeRepository = New DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit()
+        Me.CompletedCheckEditor = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
+        Me.ReminderCheckEditor = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
+        Me.ArchiveCheckEditor = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
+        Me.DetailLabelSecond = New DevExpress.XtraEditors.LabelControl()
+        Me.DetailLabelThird = New DevExpress.XtraEditors.LabelControl()
+        Me.DetailLabelFourth = New DevExpress.XtraEditors.LabelControl()
+        Me.DetailLabelFifth = New DevExpress.XtraEditors.LabelControl()
+        Me.DetailLabelSixth = New DevExpress.XtraEditors.LabelControl()
+        Me.DetailLabelSeventh = New DevExpress.XtraEditors.LabelControl()
+        Me.SelectionComboBox = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.RefreshTimer = New System.Windows.Forms.Timer(Me._components)
+        Me.RefreshTimer2 = New System.Windows.Forms.Timer(Me._components)
+        Me.AutoSaveTimer = New System.Windows.Forms.Timer(Me._components)
+        Me.SuspendLayout()
+        '
+        'Database, its binding sources and adapters
+        '
+        Me.Database.DataSetName = "studyminderdataDataSet"
+        Me.MainBindingSource.DataSource = Me.Database
+        Me.AppointmentsBindingSource.DataMember = "Schedule"
+        Me.AppointmentsBindingSource.DataSource = Me.MainBindingSource
+        Me.SubjectsBindingSource.DataMember = "Resources"
+        Me.SubjectsBindingSource.DataSource = Me.Database
+        Me.ScheduleAdapter.ClearBeforeFill = True
+        Me.ResourcesAdapter.ClearBeforeFill = True
+        '
+        'Storage: the Schedule columns; each custom field under the name the code reads it by
+        '
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1502), "Kind"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1779), "ClassID"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1277), "TermID"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1794), "DueDate"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1675), "OccurrenceCount"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1756), "ReminderSet"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1881), "DateSet"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1809), "Priority"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1826), "EstTime"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1841), "PercentComplete"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1872), "Done"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1896), "Score"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1907), "Total"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1918), "Grade"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(2000), "RTFDescription"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1731), "ReminderTime"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1929), "AssignmentType"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1958), "TimeLeft"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1975), "GradePercent"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentType", "Kind"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("ClassNumber", "TermID"))
+        Me.Storage.Appointments.DataSource = Me.AppointmentsBindingSource
+        Me.Storage.Appointments.Mappings.AllDay = "AllDay"
+        Me.Storage.Appointments.Mappings.Description = "Description"
+        Me.Storage.Appointments.Mappings.End = "EndDate"
+        Me.Storage.Appointments.Mappings.Label = "Label"
+        Me.Storage.Appointments.Mappings.Location = "Location"
+        Me.Storage.Appointments.Mappings.RecurrenceInfo = "RecurrenceInfo"
+        Me.Storage.Appointments.Mappings.ReminderInfo = "ReminderInfo"
+        Me.Storage.Appointments.Mappings.ResourceId = "ResourceID"
+        Me.Storage.Appointments.Mappings.Start = "StartDate"
+        Me.Storage.Appointments.Mappings.Status = "Status"
+        Me.Storage.Appointments.Mappings.Subject = "Subject"
+        Me.Storage.Appointments.Mappings.Type = "Type"
+        Me.Storage.Resources.DataSource = Me.SubjectsBindingSource
+        Me.Scheduler.Name = "Scheduler"
+        Me.Scheduler.Storage = Me.Storage
+        Me.Navigator.Name = "Navigator"
+        Me.Navigator.SchedulerControl = Me.Scheduler
+        Me.Navigator.SetBounds(0, 0, 220, 176)
+        '
+        'Ribbon: Home page, and the calendar page that MainCategory shows with the scheduler
+        '
+        Me.RibbonCheckFirst.Caption = "Assignments"
+        Me.RibbonCheckSecond.Caption = "Calendar"
+        Me.RibbonCheckThird.Caption = "Tasks"
+        Me.ToggleCheckItem.Caption = "List"
+        Me.NewAppointmentButton.Caption = "New Assignment"
+        Me.SecondaryButton.Caption = "New Study Time"
+        Me.TertiaryButton.Caption = "New Class"
+        Me.EditButton.Caption = "New Event"
+        Me.DeleteButton.Caption = "New Task"
+        Me.AboutButton.Caption = "Terms"
+        Me.PrimaryButton.Caption = "Labels"
+        Me.OptionsButton.Caption = "Options"
+        Me.DeleteButton2.Caption = "Data Folder"
+        Me.SkinGalleryItem.Caption = "Skins"
+        Me.PrintButton.Caption = "Print"
+        Me.NavigationButton.Caption = "Alerts"
+        Me.FileMenuItem.Caption = "File"
+        Me.RefreshButton.Caption = "Open Data Folder"
+        Me.SettingsButton.Caption = "Labels and Statuses"
+        Me.NewButton.Caption = "About"
+        Me.EditButton2.Caption = "Exit"
+        Me.FileMenuItem.ItemLinks.Add(Me.RefreshButton)
+        Me.FileMenuItem.ItemLinks.Add(Me.SettingsButton)
+        Me.FileMenuItem.ItemLinks.Add(Me.NewButton)
+        Me.FileMenuItem.ItemLinks.Add(Me.EditButton2)
+        Me.HelpMenuItem.Caption = "Help"
+        Me.HelpButton.Caption = "Help"
+        Me.AddButton.Caption = "Video Help"
+        Me.HelpMenuItem.ItemLinks.Add(Me.HelpButton)
+        Me.HelpMenuItem.ItemLinks.Add(Me.AddButton)
+        Me.ViewGroup.ItemLinks.Add(Me.FileMenuItem)
+        Me.ViewGroup.ItemLinks.Add(Me.RibbonCheckFirst)
+        Me.ViewGroup.ItemLinks.Add(Me.RibbonCheckSecond)
+        Me.ViewGroup.ItemLinks.Add(Me.RibbonCheckThird)
+        Me.ViewGroup.ItemLinks.Add(Me.ToggleCheckItem)
+        Me.AppointmentGroup.ItemLinks.Add(Me.NewAppointmentButton)
+        Me.AppointmentGroup.ItemLinks.Add(Me.SecondaryButton)
+        Me.AppointmentGroup.ItemLinks.Add(Me.TertiaryButton)
+        Me.AppointmentGroup.ItemLinks.Add(Me.EditButton)
+        Me.AppointmentGroup.ItemLinks.Add(Me.DeleteButton)
+        Me.ToolsGroup.ItemLinks.Add(Me.AboutButton)
+        Me.ToolsGroup.ItemLinks.Add(Me.PrimaryButton)
+        Me.ToolsGroup.ItemLinks.Add(Me.OptionsButton)
+        Me.ToolsGroup.ItemLinks.Add(Me.DeleteButton2)
+        Me.ToolsGroup.ItemLinks.Add(Me.SkinGalleryItem)
+        Me.PrintGroup.ItemLinks.Add(Me.PrintButton)
+        Me.PrintGroup.ItemLinks.Add(Me.NavigationButton)
+        Me.PrintGroup.ItemLinks.Add(Me.HelpMenuItem)
+        Me.HomePage.Text = "Home"
+        Me.HomePage.Groups.Add(Me.ViewGroup)
+        Me.HomePage.Groups.Add(Me.AppointmentGroup)
+        Me.HomePage.Groups.Add(Me.ToolsGroup)
+        Me.HomePage.Groups.Add(Me.PrintGroup)
+        Me.BackwardNavItem.Caption = "Back"
+        Me.TodayNavItem.Caption = "Today"
+        Me.ForwardNavItem.Caption = "Forward"
+        Me.ZoomInNavItem.Caption = "Zoom In"
+        Me.ZoomOutNavItem.Caption = "Zoom Out"
+        Me.BackwardNavItem.SchedulerControl = Me.Scheduler
+        Me.TodayNavItem.SchedulerControl = Me.Scheduler
+        Me.ForwardNavItem.SchedulerControl = Me.Scheduler
+        Me.ZoomInNavItem.SchedulerControl = Me.Scheduler
+        Me.ZoomOutNavItem.SchedulerControl = Me.Scheduler
+        Me.NavigateGroup.ItemLinks.Add(Me.BackwardNavItem)
+        Me.NavigateGroup.ItemLinks.Add(Me.TodayNavItem)
+        Me.NavigateGroup.ItemLinks.Add(Me.ForwardNavItem)
+        Me.NavigateGroup.ItemLinks.Add(Me.ZoomInNavItem)
+        Me.NavigateGroup.ItemLinks.Add(Me.ZoomOutNavItem)
+        Me.DayViewItem.Caption = "Day"
+        Me.DayViewItem.View = DevExpress.XtraScheduler.SchedulerViewType.Day
+        Me.WorkWeekViewItem.Caption = "Work Week"
+        Me.WorkWeekViewItem.View = DevExpress.XtraScheduler.SchedulerViewType.WorkWeek
+        Me.WeekViewItem.Caption = "Week"
+        Me.WeekViewItem.View = DevExpress.XtraScheduler.SchedulerViewType.Week
+        Me.MonthViewItem.Caption = "Month"
+        Me.MonthViewItem.View = DevExpress.XtraScheduler.SchedulerViewType.Month
+        Me.TimelineViewItem.Caption = "Timeline"
+        Me.TimelineViewItem.View = DevExpress.XtraScheduler.SchedulerViewType.Timeline
+        Me.DayViewItem.SchedulerControl = Me.Scheduler
+        Me.WorkWeekViewItem.SchedulerControl = Me.Scheduler
+        Me.WeekViewItem.SchedulerControl = Me.Scheduler
+        Me.MonthViewItem.SchedulerControl = Me.Scheduler
+        Me.TimelineViewItem.SchedulerControl = Me.Scheduler
+        Me.ViewsGroup.ItemLinks.Add(Me.DayViewItem)
+        Me.ViewsGroup.ItemLinks.Add(Me.WorkWeekViewItem)
+        Me.ViewsGroup.ItemLinks.Add(Me.WeekViewItem)
+        Me.ViewsGroup.ItemLinks.Add(Me.MonthViewItem)
+        Me.ViewsGroup.ItemLinks.Add(Me.TimelineViewItem)
+        Me.HomePage2.Text = "Calendar"
+        Me.HomePage2.Groups.Add(Me.NavigateGroup)
+        Me.HomePage2.Groups.Add(Me.ViewsGroup)
+        Me.MainCategory.Pages.Add(Me.HomePage2)
+        Me.MainRibbon.Name = "MainRibbon"
+        Me.MainRibbon.Pages.Add(Me.HomePage)
+        Me.MainRibbon.PageCategories.Add(Me.MainCategory)
+        Me.StatusStrip.ItemLinks.Add(Me.StatusItem)
+        Me.StatusStrip.ItemLinks.Add(Me.ClockItem)
+        Me.StatusStrip.ItemLinks.Add(Me.UserItem)
+        '
+        'Navigation bar: calendar, study time, alerts, stopwatch and quote groups
+        '
+        Me.HoverLabelFirst.Text = "More months"
+        Me.HoverLabelFirst.SetBounds(8, 179, 90, 16)
+        Me.HoverLabelSecond.Text = "Fewer months"
+        Me.HoverLabelSecond.SetBounds(110, 179, 90, 16)
+        Me.HoverLabelSecond.Visible = False
+        Me.NavGroupFirstContainer.Height = 200
+        Me.NavGroupFirstContainer.Controls.Add(Me.Navigator)
+        Me.NavGroupFirstContainer.Controls.Add(Me.HoverLabelFirst)
+        Me.NavGroupFirstContainer.Controls.Add(Me.HoverLabelSecond)
+        Me.NameEdit.SetBounds(8, 4, 100, 20)
+        Me.DescriptionEdit.SetBounds(8, 28, 100, 20)
+        Me.TitleEdit.SetBounds(8, 52, 100, 20)
+        Me.NotesEdit.SetBounds(8, 76, 100, 20)
+        Me.NavGroupSecondContainer.Height = 100
+        Me.NavGroupSecondContainer.Controls.Add(Me.NameEdit)
+        Me.NavGroupSecondContainer.Controls.Add(Me.DescriptionEdit)
+        Me.NavGroupSecondContainer.Controls.Add(Me.TitleEdit)
+        Me.NavGroupSecondContainer.Controls.Add(Me.NotesEdit)
+        Me.InfoLabelFourth.SetBounds(8, 4, 200, 24)
+        Me.ActionButtonSixth.Text = ResourceStrings.GetString(67773)
+        Me.ActionButtonSixth.SetBounds(8, 32, 64, 23)
+        Me.ActionButtonFifth.Text = "Reset"
+        Me.ActionButtonFifth.SetBounds(76, 32, 64, 23)
+        Me.ActionButtonFourth.Text = "Seconds"
+        Me.ActionButtonFourth.SetBounds(144, 32, 64, 23)
+        Me.NavGroupFourthContainer.Height = 60
+        Me.NavGroupFourthContainer.Controls.Add(Me.InfoLabelFourth)
+        Me.NavGroupFourthContainer.Controls.Add(Me.ActionButtonSixth)
+        Me.NavGroupFourthContainer.Controls.Add(Me.ActionButtonFifth)
+        Me.NavGroupFourthContainer.Controls.Add(Me.ActionButtonFourth)
+        Me.NotesMemo.SetBounds(8, 4, 200, 80)
+        Me.StatusLabel.Text = "<"
+        Me.StatusLabel.SetBounds(8, 88, 16, 16)
+        Me.HoverLabelThird.Text = ">"
+        Me.HoverLabelThird.SetBounds(192, 88, 16, 16)
+        Me.AboutLabel.Text = "About"
+        Me.AboutLabel.SetBounds(8, 110, 90, 16)
+        Me.RegistrationLabel.Text = "Registration"
+        Me.RegistrationLabel.SetBounds(110, 110, 90, 16)
+        Me.UpgradeLabel.Text = "Upgrade"
+        Me.UpgradeLabel.SetBounds(8, 130, 90, 16)
+        Me.PurchaseLabel.Text = "Purchase"
+        Me.PurchaseLabel.SetBounds(110, 130, 90, 16)
+        Me.NavigationGroupContainer.Height = 150
+        Me.NavigationGroupContainer.Controls.Add(Me.NotesMemo)
+        Me.NavigationGroupContainer.Controls.Add(Me.StatusLabel)
+        Me.NavigationGroupContainer.Controls.Add(Me.HoverLabelThird)
+        Me.NavigationGroupContainer.Controls.Add(Me.AboutLabel)
+        Me.NavigationGroupContainer.Controls.Add(Me.RegistrationLabel)
+        Me.NavigationGroupContainer.Controls.Add(Me.UpgradeLabel)
+        Me.NavigationGroupContainer.Controls.Add(Me.PurchaseLabel)
+        Me.NavGroupFirst.Caption = "Calendar"
+        Me.NavGroupFirst.ControlContainer = Me.NavGroupFirstContainer
+        Me.NavGroupSecond.Caption = "Study Time"
+        Me.NavGroupSecond.ControlContainer = Me.NavGroupSecondContainer
+        Me.NavGroupThird.Caption = "Alerts"
+        Me.NavGroupFourth.Caption = "Stopwatch"
+        Me.NavGroupFourth.ControlContainer = Me.NavGroupFourthContainer
+        Me.HelpGroup.Caption = "Quote"
+        Me.HelpGroup.ControlContainer = Me.NavigationGroupContainer
+        Me.MainNavBar.Name = "MainNavBar"
+        Me.MainNavBar.Dock = System.Windows.Forms.DockStyle.Left
+        Me.MainNavBar.Width = 230
+        Me.MainNavBar.Groups.Add(Me.NavGroupFirst)
+        Me.MainNavBar.Groups.Add(Me.NavGroupSecond)
+        Me.MainNavBar.Groups.Add(Me.NavGroupThird)
+        Me.MainNavBar.Groups.Add(Me.NavGroupFourth)
+        Me.MainNavBar.Groups.Add(Me.HelpGroup)
+        '
+        'MainGrid: assignments (MainGridView2) and tasks (ClassGridView) of the Schedule table
+        '
+        Me.DataColumn07.Caption = "Subject"
+        Me.DataColumn07.FieldName = "Subject"
+        Me.DataColumn13.Caption = ResourceStrings.GetString(51509)
+        Me.DataColumn13.FieldName = "ClassID"
+        Me.DataColumn13.ColumnEdit = Me.ImageComboRepository01
+        Me.DataColumn04.Caption = ResourceStrings.GetString(26572)
+        Me.DataColumn04.FieldName = "StartDate"
+        Me.DataColumn04.ColumnEdit = Me.DateRepository
+        Me.DataColumn31.Caption = ResourceStrings.GetString(35194)
+        Me.DataColumn31.FieldName = "StartDate"
+        Me.DataColumn31.ColumnEdit = Me.TimeRepository
+        Me.DataColumn17.Caption = ResourceStrings.GetString(63141)
+        Me.DataColumn17.FieldName = "EstTime"
+        Me.DataColumn18.Caption = ResourceStrings.GetString(25508)
+        Me.DataColumn18.FieldName = "PercentComplete"
+        Me.DataColumn19.Caption = ResourceStrings.GetString(1872)
+        Me.DataColumn19.FieldName = "Done"
+        Me.DataColumn19.ColumnEdit = Me.CompletedCheckEditor
+        Me.DataColumn26.Caption = "Time Left"
+        Me.DataColumn26.FieldName = "TimeLeft"
+        Me.DataColumn20.Caption = ResourceStrings.GetString(1896)
+        Me.DataColumn20.FieldName = "Score"
+        Me.DataColumn21.Caption = ResourceStrings.GetString(1907)
+        Me.DataColumn21.FieldName = "Total"
+        Me.DataColumn27.Caption = "Percent"
+        Me.DataColumn27.FieldName = "GradePercent"
+        Me.DataColumn22.Caption = "Grade"
+        Me.DataColumn22.FieldName = "Grade"
+        Me.DataColumn09.FieldName = ResourceStrings.GetString(1635)
+        Me.DataColumn09.Visible = False
+        Me.DataColumn30.Caption = ResourceStrings.GetString(24242)
+        Me.DataColumn30.FieldName = "Edit"
+        Me.DataColumn30.UnboundType = DevExpress.Data.UnboundColumnType.Integer
+        Me.DataColumn30.ColumnEdit = Me.ImageComboRepository04
+        Me.MainGridView2.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.DataColumn07, Me.DataColumn13, Me.DataColumn04, Me.DataColumn31, Me.DataColumn17, Me.DataColumn18, Me.DataColumn19, Me.DataColumn26, Me.DataColumn20, Me.DataColumn21, Me.DataColumn27, Me.DataColumn22, Me.DataColumn09, Me.DataColumn30})
+        Me.MainGridView2.Name = "MainGridView2"
+        Me.SubjectColumn.Caption = "Subject"
+        Me.SubjectColumn.FieldName = "Subject"
+        Me.PriorityColumn.Caption = "Priority"
+        Me.PriorityColumn.FieldName = "Priority"
+        Me.ReminderColumn.Caption = ResourceStrings.GetString(65154)
+        Me.ReminderColumn.FieldName = ResourceStrings.GetString(1881)
+        Me.ReminderColumn.ColumnEdit = Me.ReminderCheckEditor
+        Me.DeadlineColumn.Caption = ResourceStrings.GetString(26572)
+        Me.DeadlineColumn.FieldName = ResourceStrings.GetString(1520)
+        Me.DeadlineColumn.ColumnEdit = Me.DateRepository
+        Me.StartTimeColumn.Caption = ResourceStrings.GetString(35194)
+        Me.StartTimeColumn.FieldName = ResourceStrings.GetString(1520)
+        Me.StartTimeColumn.ColumnEdit = Me.TimeRepository
+        Me.ProgressColumn.Caption = ResourceStrings.GetString(25508)
+        Me.ProgressColumn.FieldName = "PercentComplete"
+        Me.StatusColumn.Caption = ResourceStrings.GetString(1872)
+        Me.StatusColumn.FieldName = "Done"
+        Me.StatusColumn.ColumnEdit = Me.ArchiveCheckEditor
+        Me.NotesColumn.Caption = ResourceStrings.GetString(24242)
+        Me.NotesColumn.FieldName = "Edit"
+        Me.NotesColumn.UnboundType = DevExpress.Data.UnboundColumnType.Integer
+        Me.NotesColumn.ColumnEdit = Me.ImageComboRepository04
+        Me.ClassGridView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.SubjectColumn, Me.PriorityColumn, Me.ReminderColumn, Me.DeadlineColumn, Me.StartTimeColumn, Me.ProgressColumn, Me.StatusColumn, Me.NotesColumn})
+        Me.ClassGridView.Name = "ClassGridView"
+        Me.MainGrid.Name = "MainGrid"
+        Me.MainGrid.DataSource = Me.AppointmentsBindingSource
+        Me.MainGrid.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.ImageComboRepository01, Me.ImageComboRepository02, Me.ImageComboRepository03, Me.ImageComboRepository04, Me.StatusImageComboBox, Me.DateRepository, Me.TimeRepository, Me.CompletedCheckEditor, Me.ReminderCheckEditor, Me.ArchiveCheckEditor})
+        Me.MainGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.MainGridView2, Me.ClassGridView})
+        Me.MainGrid.MainView = Me.MainGridView2
+        '
+        'MainGridControl: the list of the chosen period (GridIBindingListTodayRecord rows)
+        '
+        Me.SourceColumn.FieldName = ResourceStrings.GetString(61923)
+        Me.UrlColumn.Caption = "Label"
+        Me.UrlColumn.FieldName = "Label"
+        Me.ExamTypeColumn.Caption = "Description"
+        Me.ExamTypeColumn.FieldName = "Description"
+        Me.WeightColumn.Caption = "Date"
+        Me.WeightColumn.FieldName = "StartDate"
+        Me.WeightColumn.ColumnEdit = Me.DateRepository
+        Me.ResultColumn.Caption = "Time"
+        Me.ResultColumn.FieldName = "StartTime"
+        Me.ResultColumn.ColumnEdit = Me.TimeRepository
+        Me.KeyColumn.FieldName = ResourceStrings.GetString(1872)
+        Me.KeyColumn.UnboundType = DevExpress.Data.UnboundColumnType.Integer
+        Me.KeyColumn.ColumnEdit = Me.ImageComboRepository03
+        Me.ColorColumn.FieldName = ResourceStrings.GetString(62146)
+        Me.ColorColumn.Visible = False
+        Me.SortOrderColumn.FieldName = ResourceStrings.GetString(1272)
+        Me.SortOrderColumn.Visible = False
+        Me.CustomDataGridView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.SourceColumn, Me.UrlColumn, Me.ExamTypeColumn, Me.WeightColumn, Me.ResultColumn, Me.KeyColumn, Me.ColorColumn, Me.SortOrderColumn})
+        Me.CustomDataGridView.Name = "CustomDataGridView"
+        Me.MainGridControl.Name = "MainGridControl"
+        Me.MainGridControl.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.CustomDataGridView})
+        Me.MainGridControl.MainView = Me.CustomDataGridView
+        Me.SelectionComboBox.Properties.Items.AddRange(New Object() {"Today and tomorrow", "This week", "Next week", "This month", "Next month"})
+        Me.SelectionComboBox.Width = 150
+        Me.DetailLabelFifth.Text = "Show:"
+        Me.DetailLabelSixth.Text = "Days left:"
+        Me.DetailLabelSeventh.Text = "Term:"
+        Me.ContentPanel.Name = "ContentPanel"
+        Me.ContentPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ContentPanel.Controls.Add(Me.Scheduler)
+        Me.ContentPanel.Controls.Add(Me.MainGrid)
+        Me.ContentPanel.Controls.Add(Me.MainGridControl)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelSecond)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelThird)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelFourth)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelFifth)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelSixth)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelSeventh)
+        Me.ContentPanel.Controls.Add(Me.SelectionComboBox)
+        '
+        'Timers: clock, stopwatch and term prompt
+        '
+        Me.RefreshTimer2.Interval = 1000
+        Me.AutoSaveTimer.Interval = 1000
+        '
+        'FormMain
+        '
+        Me.ClientSize = New System.Drawing.Size(1000, 700)
+        Me.Controls.Add(Me.ContentPanel)
+        Me.Controls.Add(Me.MainNavBar)
+        Me.Controls.Add(Me.MainRibbon)
+        Me.Controls.Add(Me.StatusStrip)
+        Me.Name = "FormMain"
+        Me.SelectionComboBox.SelectedIndex = 0
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+End Class
