@@ -121,6 +121,7 @@ Partial Public NotInheritable Class FormAppointments
         Me.SubjectEdit.Location = New System.Drawing.Point(12, 92)
         Me.SubjectEdit.Name = "SubjectEdit"
         Me.SubjectEdit.Size = New System.Drawing.Size(482, 20)
+        Me.SubjectEdit.TabIndex = 0
         Me.DetailLabelOne.Location = New System.Drawing.Point(12, 117)
         Me.ClassComboBox.Location = New System.Drawing.Point(12, 131)
         Me.ClassComboBox.Name = "ClassComboBox"
@@ -153,6 +154,7 @@ Partial Public NotInheritable Class FormAppointments
         Me.HasDueDateCheck.Location = New System.Drawing.Point(326, 171)
         Me.HasDueDateCheck.Properties.Caption = "Due date"
         Me.HasDueDateCheck.Size = New System.Drawing.Size(90, 19)
+        Me.HasDueDateCheck.Visible = False
         Me.DetailLabelEighteen.Location = New System.Drawing.Point(12, 195)
         Me.DetailLabelEighteen.Text = "End date"
         Me.StartDateEdit.Location = New System.Drawing.Point(12, 209)
@@ -162,8 +164,14 @@ Partial Public NotInheritable Class FormAppointments
         Me.EndTimeCombo.Location = New System.Drawing.Point(231, 209)
         Me.EndTimeCombo.Size = New System.Drawing.Size(150, 20)
         '
-        'Task: priority, percent done, done
+        'Task: priority, percent done, done (UpdateLayout shows them for tasks)
         '
+        Me.FooterLabel.Visible = False
+        Me.PriorityCombo.Visible = False
+        Me.IntervalLabel.Visible = False
+        Me.IntervalCombo.Visible = False
+        Me.EndLabel.Visible = False
+        Me.CheckEditTaskDone.Visible = False
         Me.FooterLabel.Location = New System.Drawing.Point(12, 195)
         Me.FooterLabel.Text = "Priority"
         Me.PriorityCombo.Location = New System.Drawing.Point(12, 209)

@@ -28,6 +28,14 @@ Partial Public NotInheritable Class FormAppointments
     ''' </summary>
     Private Const ScheduleFmtNo As String = "0.00"
 
+    ''' <summary>
+    ''' On closing, Mono validates every editor of the form, where the .NET Framework validates only the
+    ''' active one: the form keeps the latter, so closing runs only the active editor's Validating.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate()
+    End Function
+
     Partial Public NotInheritable Class MyAppointmentFormController
         Inherits DevExpress.XtraScheduler.UI.AppointmentFormController
 

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Records which of five entry kinds the user picks in _selectedIndex: 0 for assignment, 1 for
-''' study time, 2 for class work, 3 for other, 4 for task, or -1 when the user closes the window. It hides
-''' instead of closing, so the same instance and its choice survive. It is centred on the first load
+''' study time, 2 for class work, 3 for other, 4 for task, or -1 when the user closes the window. Shown as
+''' a dialog, it is hidden rather than disposed when it closes, so the same instance and its choice
+''' survive. It is centred on the first load
 ''' and, each time it is shown, placed at the pointer and kept inside the screen's working area.
 ''' </summary>
 Public NotInheritable Class FormKind
@@ -14,6 +15,8 @@ Public NotInheritable Class FormKind
     Private _First As Boolean = True
 
     Private Sub FormShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        ' Mono keeps the last showing's result; a close without a button must not find it.
+        Me.DialogResult = DialogResult.None
         ' Centres the form horizontally on the pointer, then clamps it; for example, pointer X 10
         ' with width 170 gives Left -75, which is reset to 0.
         Me.Left = Control.MousePosition.X - (Me.Width \ 2)
@@ -41,12 +44,10 @@ Public NotInheritable Class FormKind
     End Sub
 
     Private Sub FormKind_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only user closes become a hide with -1; cancelling keeps the instance, and other close
-        ' reasons proceed normally.
-        If e.CloseReason = CloseReason.UserClosing Then
+        ' Only a user close that no button made gives -1; other close reasons proceed normally.
+        ' (Under Mono a dialog that hides itself leaves its owner disabled, so it is closed.)
+        If e.CloseReason = CloseReason.UserClosing AndAlso Me.DialogResult <> DialogResult.OK Then
             _selectedIndex = -1
-            e.Cancel = True
-            Me.Hide()
         End If
     End Sub
 
@@ -62,26 +63,26 @@ Public NotInheritable Class FormKind
     Private Sub btnAssignment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AssignmentButton.Click
         ' Indexes 0–4 follow the buttons' top-to-bottom order.
         _selectedIndex = 0
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub btnStudyTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StudyTimeButton.Click
         _selectedIndex = 1
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub btnLecture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClassButton.Click
         _selectedIndex = 2
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub btnOther_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EventButton.Click
         _selectedIndex = 3
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub btnTask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TaskButton.Click
         _selectedIndex = 4
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 End Class

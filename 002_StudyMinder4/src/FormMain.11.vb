@@ -245,10 +245,11 @@ Partial Public NotInheritable Class FormMain
 
             Dim myapp As Appointment = _taskCache(i)
             ' Each record takes the type from custom field 1502 as an Int32, the label text, the
-            ' subject, the start time twice and the 1872 flag. The last argument is i, the
+            ' subject, the start time twice and the 1872 flag (False when unset, as the editor
+            ' leaves it on appointments, classes and goals). The last argument is i, the
             ' appointment's position in _taskCache. EditFocusedAppointment later converts a cell
             ' back to an index into _taskCache, so that cell must keep this position.
-            myIBindingListTodayRecords.Add(New GridIBindingListTodayRecord(myIBindingListTodayRecords, CType(myapp.CustomFields(ResourceStrings.GetString(1502)), Int32), Storage.Appointments.Labels.Item(myapp.LabelId).ToString, myapp.Subject, myapp.Start, myapp.Start, CType(myapp.CustomFields(ResourceStrings.GetString(1872)), Boolean), i.ToString))
+            myIBindingListTodayRecords.Add(New GridIBindingListTodayRecord(myIBindingListTodayRecords, CType(myapp.CustomFields(ResourceStrings.GetString(1502)), Int32), Storage.Appointments.Labels.Item(myapp.LabelId).ToString, myapp.Subject, myapp.Start, myapp.Start, Equals(myapp.CustomFields(ResourceStrings.GetString(1872)), True), i.ToString))
         Next
 
 

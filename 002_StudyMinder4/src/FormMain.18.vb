@@ -16,7 +16,9 @@ Partial Public NotInheritable Class FormMain
     ''' Fills the tables that ValidateLicense (and FormCards, through the AppOptions names) decode a
     ''' licence with: ClassNames holds the 36 symbols a licence is written in, and each of the six
     ''' shift tables turns one digit of the Program Files folder date into the shift of one position
-    ''' of every six-character group. CodeSegments holds the ten groups of the expected code.
+    ''' of every six-character group. CodeSegments, the ten groups of the expected code, get no value
+    ''' here (the program keeps no key): no licence decodes to the code they make, so every licence is
+    ''' refused and the program runs as a trial.
     ''' </summary>
     Private Sub InitializeTexts()
         Const symbols As String = "0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZ"
@@ -28,14 +30,11 @@ Partial Public NotInheritable Class FormMain
                 table(d) = CStr(d)
             Next
         Next
-        For g As Integer = 0 To 9
-            CodeSegments(g) = StrDup(6, Mid(symbols, g + 1, 1))
-        Next
     End Sub
 
     ''' <summary>
-    ''' Joins the ten groups of CodeSegments with dashes into CompositeCode, the 69-character code
-    ''' that a licence must decode to.
+    ''' Joins the ten groups of CodeSegments with dashes into CompositeCode, the code that a licence
+    ''' must decode to.
     ''' </summary>
     Private Sub BuildCompositeCode()
         CompositeCode = Join(CodeSegments.Take(10).ToArray(), "-")

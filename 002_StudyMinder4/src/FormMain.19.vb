@@ -4,9 +4,8 @@ Partial Public NotInheritable Class FormMain
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' The designer part in its plainest working form: the controls the code uses. The storage maps
-    ''' the Schedule table of Database as the import program maps it, each custom field under the name
-    ''' the code reads it by. Ribbon: the Home page, and the calendar page in MainCategory. Left: the
+    ''' The designer part in its plainest working form: the controls the code uses. The storage and
+    ''' the grids are bound to the Schedule table of Database under the names the code reads. Ribbon: the Home page, and the calendar page in MainCategory. Left: the
     ''' navigation bar (calendar, study time, alerts, stopwatch, quote). Right: ContentPanel with the
     ''' scheduler, MainGrid (assignments in MainGridView2, tasks in ClassGridView) and the list
     ''' (MainGridControl) with its labels and period box. Images are blank placeholders.
@@ -51,6 +50,7 @@ Partial Public NotInheritable Class FormMain
         Me.AboutButton = New DevExpress.XtraBars.BarButtonItem()
         Me.PrimaryButton = New DevExpress.XtraBars.BarButtonItem()
         Me.OptionsButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.RibbonButtonSixth = New DevExpress.XtraBars.BarButtonItem()
         Me.DeleteButton2 = New DevExpress.XtraBars.BarButtonItem()
         Me.SkinGalleryItem = New DevExpress.XtraBars.RibbonGalleryBarItem()
         Me.PrintButton = New DevExpress.XtraBars.BarButtonItem()
@@ -167,46 +167,50 @@ Partial Public NotInheritable Class FormMain
         '
         Me.Database.DataSetName = "studyminderdataDataSet"
         Me.MainBindingSource.DataSource = Me.Database
-        Me.AppointmentsBindingSource.DataMember = "Schedule"
+        Me.AppointmentsBindingSource.DataMember = ResourceStrings.GetString(23961)
         Me.AppointmentsBindingSource.DataSource = Me.MainBindingSource
         Me.SubjectsBindingSource.DataMember = "Resources"
         Me.SubjectsBindingSource.DataSource = Me.Database
         Me.ScheduleAdapter.ClearBeforeFill = True
         Me.ResourcesAdapter.ClearBeforeFill = True
         '
-        'Storage: the Schedule columns; each custom field under the name the code reads it by
+        'Storage: the Schedule columns as the import program maps them, under the names the code reads
+        'them by (the typed dataset's). The filter reads Kind and TermID also as AppointmentType and
+        'ClassNumber, the reminders the last alerted occurrence as iAlertOccurrenceIndex (mapped first,
+        'so that a value set under the names below is the one written).
         '
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1502), "Kind"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1779), "ClassID"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1277), "TermID"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1794), "DueDate"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1675), "OccurrenceCount"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1756), "ReminderSet"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1881), "DateSet"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1809), "Priority"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1826), "EstTime"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1841), "PercentComplete"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1872), "Done"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1896), "Score"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1907), "Total"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1918), "Grade"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(2000), "RTFDescription"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1731), "ReminderTime"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1929), "AssignmentType"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1958), "TimeLeft"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1975), "GradePercent"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentType", "Kind"))
-        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("ClassNumber", "TermID"))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentType", ResourceStrings.GetString(1502)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("ClassNumber", ResourceStrings.GetString(1277)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("iAlertOccurrenceIndex", ResourceStrings.GetString(1675)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1502), ResourceStrings.GetString(1502)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1779), ResourceStrings.GetString(1779)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1277), ResourceStrings.GetString(1277)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1794), ResourceStrings.GetString(1794)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1675), ResourceStrings.GetString(1675)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1756), ResourceStrings.GetString(1756)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1881), ResourceStrings.GetString(1881)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1809), ResourceStrings.GetString(1809)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1826), ResourceStrings.GetString(1826)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1841), ResourceStrings.GetString(1841)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1872), ResourceStrings.GetString(1872)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1896), ResourceStrings.GetString(1896)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1907), ResourceStrings.GetString(1907)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1918), ResourceStrings.GetString(1918)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(2000), ResourceStrings.GetString(2000)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1731), ResourceStrings.GetString(1731)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1929), ResourceStrings.GetString(1929)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1958), ResourceStrings.GetString(1958)))
+        Me.Storage.Appointments.CustomFieldMappings.Add(New DevExpress.XtraScheduler.AppointmentCustomFieldMapping(ResourceStrings.GetString(1975), ResourceStrings.GetString(1975)))
         Me.Storage.Appointments.DataSource = Me.AppointmentsBindingSource
         Me.Storage.Appointments.Mappings.AllDay = "AllDay"
         Me.Storage.Appointments.Mappings.Description = "Description"
-        Me.Storage.Appointments.Mappings.End = "EndDate"
-        Me.Storage.Appointments.Mappings.Label = "Label"
+        Me.Storage.Appointments.Mappings.End = ResourceStrings.GetString(1539)
+        Me.Storage.Appointments.Mappings.Label = ResourceStrings.GetString(1635)
         Me.Storage.Appointments.Mappings.Location = "Location"
         Me.Storage.Appointments.Mappings.RecurrenceInfo = "RecurrenceInfo"
-        Me.Storage.Appointments.Mappings.ReminderInfo = "ReminderInfo"
+        Me.Storage.Appointments.Mappings.ReminderInfo = ResourceStrings.GetString(1706)
         Me.Storage.Appointments.Mappings.ResourceId = "ResourceID"
-        Me.Storage.Appointments.Mappings.Start = "StartDate"
+        Me.Storage.Appointments.Mappings.Start = ResourceStrings.GetString(1520)
         Me.Storage.Appointments.Mappings.Status = "Status"
         Me.Storage.Appointments.Mappings.Subject = "Subject"
         Me.Storage.Appointments.Mappings.Type = "Type"
@@ -231,6 +235,7 @@ Partial Public NotInheritable Class FormMain
         Me.AboutButton.Caption = "Terms"
         Me.PrimaryButton.Caption = "Labels"
         Me.OptionsButton.Caption = "Options"
+        Me.RibbonButtonSixth.Caption = "GPA"
         Me.DeleteButton2.Caption = "Data Folder"
         Me.SkinGalleryItem.Caption = "Skins"
         Me.PrintButton.Caption = "Print"
@@ -262,6 +267,7 @@ Partial Public NotInheritable Class FormMain
         Me.ToolsGroup.ItemLinks.Add(Me.AboutButton)
         Me.ToolsGroup.ItemLinks.Add(Me.PrimaryButton)
         Me.ToolsGroup.ItemLinks.Add(Me.OptionsButton)
+        Me.ToolsGroup.ItemLinks.Add(Me.RibbonButtonSixth)
         Me.ToolsGroup.ItemLinks.Add(Me.DeleteButton2)
         Me.ToolsGroup.ItemLinks.Add(Me.SkinGalleryItem)
         Me.PrintGroup.ItemLinks.Add(Me.PrintButton)
@@ -391,60 +397,102 @@ Partial Public NotInheritable Class FormMain
         '
         'MainGrid: assignments (MainGridView2) and tasks (ClassGridView) of the Schedule table
         '
+        Me.DataColumn07.Name = "DataColumn07"
+        Me.DataColumn07.Visible = True
         Me.DataColumn07.Caption = "Subject"
         Me.DataColumn07.FieldName = "Subject"
+        Me.DataColumn13.Name = "DataColumn13"
+        Me.DataColumn13.Visible = True
         Me.DataColumn13.Caption = ResourceStrings.GetString(51509)
-        Me.DataColumn13.FieldName = "ClassID"
+        Me.DataColumn13.FieldName = ResourceStrings.GetString(1779)
         Me.DataColumn13.ColumnEdit = Me.ImageComboRepository01
+        Me.DataColumn04.Name = "DataColumn04"
+        Me.DataColumn04.Visible = True
         Me.DataColumn04.Caption = ResourceStrings.GetString(26572)
-        Me.DataColumn04.FieldName = "StartDate"
+        Me.DataColumn04.FieldName = ResourceStrings.GetString(1520)
         Me.DataColumn04.ColumnEdit = Me.DateRepository
+        Me.DataColumn31.Name = "DataColumn31"
+        Me.DataColumn31.Visible = True
         Me.DataColumn31.Caption = ResourceStrings.GetString(35194)
-        Me.DataColumn31.FieldName = "StartDate"
+        Me.DataColumn31.FieldName = ResourceStrings.GetString(1520)
         Me.DataColumn31.ColumnEdit = Me.TimeRepository
+        Me.DataColumn17.Name = "DataColumn17"
+        Me.DataColumn17.Visible = True
         Me.DataColumn17.Caption = ResourceStrings.GetString(63141)
-        Me.DataColumn17.FieldName = "EstTime"
+        Me.DataColumn17.FieldName = ResourceStrings.GetString(1826)
+        Me.DataColumn18.Name = "DataColumn18"
+        Me.DataColumn18.Visible = True
         Me.DataColumn18.Caption = ResourceStrings.GetString(25508)
-        Me.DataColumn18.FieldName = "PercentComplete"
+        Me.DataColumn18.FieldName = ResourceStrings.GetString(1841)
+        Me.DataColumn19.Name = "DataColumn19"
+        Me.DataColumn19.Visible = True
         Me.DataColumn19.Caption = ResourceStrings.GetString(1872)
-        Me.DataColumn19.FieldName = "Done"
+        Me.DataColumn19.FieldName = ResourceStrings.GetString(1872)
         Me.DataColumn19.ColumnEdit = Me.CompletedCheckEditor
+        Me.DataColumn26.Name = "DataColumn26"
+        Me.DataColumn26.Visible = True
         Me.DataColumn26.Caption = "Time Left"
-        Me.DataColumn26.FieldName = "TimeLeft"
+        Me.DataColumn26.FieldName = ResourceStrings.GetString(1958)
+        Me.DataColumn20.Name = "DataColumn20"
+        Me.DataColumn20.Visible = True
         Me.DataColumn20.Caption = ResourceStrings.GetString(1896)
-        Me.DataColumn20.FieldName = "Score"
+        Me.DataColumn20.FieldName = ResourceStrings.GetString(1896)
+        Me.DataColumn21.Name = "DataColumn21"
+        Me.DataColumn21.Visible = True
         Me.DataColumn21.Caption = ResourceStrings.GetString(1907)
-        Me.DataColumn21.FieldName = "Total"
+        Me.DataColumn21.FieldName = ResourceStrings.GetString(1907)
+        Me.DataColumn27.Name = "DataColumn27"
+        Me.DataColumn27.Visible = True
         Me.DataColumn27.Caption = "Percent"
-        Me.DataColumn27.FieldName = "GradePercent"
+        Me.DataColumn27.FieldName = ResourceStrings.GetString(1975)
+        Me.DataColumn22.Name = "DataColumn22"
+        Me.DataColumn22.Visible = True
         Me.DataColumn22.Caption = "Grade"
-        Me.DataColumn22.FieldName = "Grade"
+        Me.DataColumn22.FieldName = ResourceStrings.GetString(1918)
+        Me.DataColumn09.Name = "DataColumn09"
         Me.DataColumn09.FieldName = ResourceStrings.GetString(1635)
-        Me.DataColumn09.Visible = False
+        Me.DataColumn30.Name = "DataColumn30"
+        Me.DataColumn30.Visible = True
         Me.DataColumn30.Caption = ResourceStrings.GetString(24242)
         Me.DataColumn30.FieldName = "Edit"
         Me.DataColumn30.UnboundType = DevExpress.Data.UnboundColumnType.Integer
         Me.DataColumn30.ColumnEdit = Me.ImageComboRepository04
         Me.MainGridView2.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.DataColumn07, Me.DataColumn13, Me.DataColumn04, Me.DataColumn31, Me.DataColumn17, Me.DataColumn18, Me.DataColumn19, Me.DataColumn26, Me.DataColumn20, Me.DataColumn21, Me.DataColumn27, Me.DataColumn22, Me.DataColumn09, Me.DataColumn30})
         Me.MainGridView2.Name = "MainGridView2"
+        Me.SubjectColumn.Name = "SubjectColumn"
+        Me.SubjectColumn.Visible = True
         Me.SubjectColumn.Caption = "Subject"
         Me.SubjectColumn.FieldName = "Subject"
+        Me.PriorityColumn.Name = "PriorityColumn"
+        Me.PriorityColumn.Visible = True
         Me.PriorityColumn.Caption = "Priority"
-        Me.PriorityColumn.FieldName = "Priority"
+        Me.PriorityColumn.FieldName = ResourceStrings.GetString(1809)
+        Me.ReminderColumn.Name = "ReminderColumn"
+        Me.ReminderColumn.Visible = True
         Me.ReminderColumn.Caption = ResourceStrings.GetString(65154)
         Me.ReminderColumn.FieldName = ResourceStrings.GetString(1881)
         Me.ReminderColumn.ColumnEdit = Me.ReminderCheckEditor
+        Me.DeadlineColumn.Name = "DeadlineColumn"
+        Me.DeadlineColumn.Visible = True
         Me.DeadlineColumn.Caption = ResourceStrings.GetString(26572)
         Me.DeadlineColumn.FieldName = ResourceStrings.GetString(1520)
         Me.DeadlineColumn.ColumnEdit = Me.DateRepository
+        Me.StartTimeColumn.Name = "StartTimeColumn"
+        Me.StartTimeColumn.Visible = True
         Me.StartTimeColumn.Caption = ResourceStrings.GetString(35194)
         Me.StartTimeColumn.FieldName = ResourceStrings.GetString(1520)
         Me.StartTimeColumn.ColumnEdit = Me.TimeRepository
+        Me.ProgressColumn.Name = "ProgressColumn"
+        Me.ProgressColumn.Visible = True
         Me.ProgressColumn.Caption = ResourceStrings.GetString(25508)
-        Me.ProgressColumn.FieldName = "PercentComplete"
+        Me.ProgressColumn.FieldName = ResourceStrings.GetString(1841)
+        Me.StatusColumn.Name = "StatusColumn"
+        Me.StatusColumn.Visible = True
         Me.StatusColumn.Caption = ResourceStrings.GetString(1872)
-        Me.StatusColumn.FieldName = "Done"
+        Me.StatusColumn.FieldName = ResourceStrings.GetString(1872)
         Me.StatusColumn.ColumnEdit = Me.ArchiveCheckEditor
+        Me.NotesColumn.Name = "NotesColumn"
+        Me.NotesColumn.Visible = True
         Me.NotesColumn.Caption = ResourceStrings.GetString(24242)
         Me.NotesColumn.FieldName = "Edit"
         Me.NotesColumn.UnboundType = DevExpress.Data.UnboundColumnType.Integer
@@ -459,24 +507,36 @@ Partial Public NotInheritable Class FormMain
         '
         'MainGridControl: the list of the chosen period (GridIBindingListTodayRecord rows)
         '
+        Me.SourceColumn.Name = "SourceColumn"
+        Me.SourceColumn.Visible = True
         Me.SourceColumn.FieldName = ResourceStrings.GetString(61923)
+        Me.UrlColumn.Name = "UrlColumn"
+        Me.UrlColumn.Visible = True
         Me.UrlColumn.Caption = "Label"
         Me.UrlColumn.FieldName = "Label"
+        Me.ExamTypeColumn.Name = "ExamTypeColumn"
+        Me.ExamTypeColumn.Visible = True
         Me.ExamTypeColumn.Caption = "Description"
         Me.ExamTypeColumn.FieldName = "Description"
+        Me.WeightColumn.Name = "WeightColumn"
+        Me.WeightColumn.Visible = True
         Me.WeightColumn.Caption = "Date"
         Me.WeightColumn.FieldName = "StartDate"
         Me.WeightColumn.ColumnEdit = Me.DateRepository
+        Me.ResultColumn.Name = "ResultColumn"
+        Me.ResultColumn.Visible = True
         Me.ResultColumn.Caption = "Time"
         Me.ResultColumn.FieldName = "StartTime"
         Me.ResultColumn.ColumnEdit = Me.TimeRepository
+        Me.KeyColumn.Name = "KeyColumn"
+        Me.KeyColumn.Visible = True
         Me.KeyColumn.FieldName = ResourceStrings.GetString(1872)
         Me.KeyColumn.UnboundType = DevExpress.Data.UnboundColumnType.Integer
         Me.KeyColumn.ColumnEdit = Me.ImageComboRepository03
+        Me.ColorColumn.Name = "ColorColumn"
         Me.ColorColumn.FieldName = ResourceStrings.GetString(62146)
-        Me.ColorColumn.Visible = False
+        Me.SortOrderColumn.Name = "SortOrderColumn"
         Me.SortOrderColumn.FieldName = ResourceStrings.GetString(1272)
-        Me.SortOrderColumn.Visible = False
         Me.CustomDataGridView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.SourceColumn, Me.UrlColumn, Me.ExamTypeColumn, Me.WeightColumn, Me.ResultColumn, Me.KeyColumn, Me.ColorColumn, Me.SortOrderColumn})
         Me.CustomDataGridView.Name = "CustomDataGridView"
         Me.MainGridControl.Name = "MainGridControl"

@@ -3,22 +3,27 @@ Imports DevExpress.XtraScheduler
 Partial Public NotInheritable Class FormMain
     Inherits DevExpress.XtraEditors.XtraForm
 
-    ' The calendar menu's new-item commands (BuildSchedulerPopupMenu): each sets the kind the chooser
-    ' would give, so InitNewAppointment skips the chooser while _isBusy is set, then opens the editor.
+    ' The new-item commands of the calendar menu (BuildSchedulerPopupMenu) and of the ribbon: each sets
+    ' the kind the chooser would give, so InitNewAppointment skips the chooser while _isBusy is set, then
+    ' opens the editor.
     Private Sub MyNewAssignment(ByVal sender As Object, ByVal e As EventArgs)
         NewAppointmentOfKind(0)
     End Sub
 
-    Private Sub MyNewStudyTime(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub MyNewStudyTime(ByVal sender As Object, ByVal e As EventArgs) Handles SecondaryButton.ItemClick
         NewAppointmentOfKind(1)
     End Sub
 
-    Private Sub MyNewClass(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub MyNewClass(ByVal sender As Object, ByVal e As EventArgs) Handles TertiaryButton.ItemClick
         NewAppointmentOfKind(2)
     End Sub
 
-    Private Sub MyNewEvent(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub MyNewEvent(ByVal sender As Object, ByVal e As EventArgs) Handles EditButton.ItemClick
         NewAppointmentOfKind(3)
+    End Sub
+
+    Private Sub MyNewTask(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteButton.ItemClick
+        NewAppointmentOfKind(4)
     End Sub
 
     Private Sub NewAppointmentOfKind(ByVal kind As Integer)

@@ -66,7 +66,7 @@ Partial Public NotInheritable Class FormMain
         strFolderDateCreation = Replace(strFolderDateCreation, ".", "")
 
         'we only want the last six digits
-        strFolderDateCreation = Strings.Right(stPF, 6)
+        strFolderDateCreation = Strings.Right(strFolderDateCreation, 6)
 
         'each digit indicates where to get the Alpha digit from
         strAlpha1 = ""

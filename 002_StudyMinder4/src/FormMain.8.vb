@@ -50,8 +50,8 @@ Partial Public NotInheritable Class FormMain
         End If
 
 
-        e.Cancel = CType(e.Object, Appointment).CustomFields.Item("AppointmentType") = 0 And CType(e.Object, Appointment).CustomFields.Item("ClassNumber") <> Me.CurrentUserId _
-            Or (CType(e.Object, Appointment).CustomFields.Item("AppointmentType") = 2 And CType(e.Object, Appointment).CustomFields.Item("ClassNumber") <> Me.CurrentUserId) _
+        e.Cancel = CType(e.Object, Appointment).CustomFields.Item("AppointmentType") = 0 AndAlso CType(e.Object, Appointment).CustomFields.Item("ClassNumber") <> Me.CurrentUserId _
+            Or (CType(e.Object, Appointment).CustomFields.Item("AppointmentType") = 2 AndAlso CType(e.Object, Appointment).CustomFields.Item("ClassNumber") <> Me.CurrentUserId) _
             Or HasNoClassTagForCheckin
 
     End Sub

@@ -419,6 +419,13 @@ Partial Public NotInheritable Class FormMain
     ''' </summary>
     Private _currentIndex As Integer
     Private _lastRefresh As Date
+    ''' <summary>
+    ''' This field shadows the form's WindowState property. Inside FormMain, or through a reference
+    ''' typed as FormMain, WindowState means this field, so assigning it does not minimize, maximize
+    ''' or restore the window. The real state is reached through MyBase.WindowState or a reference
+    ''' typed as Form.
+    ''' </summary>
+    Friend Shadows WindowState As FormWindowState
     Private _pendingCommand As String
     ''' <summary>
     ''' Double fields keep fractions: 90 / 60 gives 1.5, because the / operator returns Double even

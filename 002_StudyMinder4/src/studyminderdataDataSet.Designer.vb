@@ -16,7 +16,7 @@ Partial Public Class studyminderdataDataSet
     
     Public ReadOnly Property Schedule() As ScheduleDataTable
         Get
-            Return CType(MyBase.Tables("Schedule"),ScheduleDataTable)
+            Return CType(MyBase.Tables(App.ResourceStrings.GetString(23961)),ScheduleDataTable)
         End Get
     End Property
     
@@ -27,46 +27,48 @@ Partial Public Class studyminderdataDataSet
     End Property
     
     '''<summary>
-    '''Represents the strongly named DataTable class.
+    '''Represents the strongly named DataTable class. The table and the columns the program reads by
+    '''name carry the names its code gives them (App.ResourceStrings); ScheduleTableAdapter maps them
+    '''to the database's.
     '''</summary>
     Public Class ScheduleDataTable
         Inherits Global.System.Data.TypedTableBase(Of ScheduleRow)
         
         Public Sub New()
             MyBase.New
-            Me.TableName = "Schedule"
-            Dim columnID As Global.System.Data.DataColumn = MyBase.Columns.Add("ID", GetType(Integer))
-            MyBase.Columns.Add("Kind", GetType(Integer))
+            Me.TableName = App.ResourceStrings.GetString(23961)
+            Dim columnID As Global.System.Data.DataColumn = MyBase.Columns.Add(App.ResourceStrings.GetString(1272), GetType(Integer))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1502), GetType(Integer))
             MyBase.Columns.Add("Type", GetType(Integer))
-            MyBase.Columns.Add("StartDate", GetType(Date))
-            MyBase.Columns.Add("EndDate", GetType(Date))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1520), GetType(Date))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1539), GetType(Date))
             MyBase.Columns.Add("AllDay", GetType(Boolean))
             MyBase.Columns.Add("Subject", GetType(String))
             MyBase.Columns.Add("Location", GetType(String))
             MyBase.Columns.Add("Description", GetType(String))
             MyBase.Columns.Add("Status", GetType(Integer))
-            MyBase.Columns.Add("Label", GetType(Integer))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1635), GetType(Integer))
             MyBase.Columns.Add("ResourceID", GetType(Integer))
             MyBase.Columns.Add("RecurrenceInfo", GetType(String))
-            MyBase.Columns.Add("OccurrenceCount", GetType(Integer))
-            MyBase.Columns.Add("ReminderInfo", GetType(String))
-            MyBase.Columns.Add("ReminderTime", GetType(String))
-            MyBase.Columns.Add("ReminderSet", GetType(Integer))
-            MyBase.Columns.Add("ClassID", GetType(Integer))
-            MyBase.Columns.Add("TermID", GetType(Integer))
-            MyBase.Columns.Add("DueDate", GetType(Date))
-            MyBase.Columns.Add("Priority", GetType(String))
-            MyBase.Columns.Add("EstTime", GetType(String))
-            MyBase.Columns.Add("PercentComplete", GetType(String))
-            MyBase.Columns.Add("Done", GetType(Boolean))
-            MyBase.Columns.Add("DateSet", GetType(Boolean))
-            MyBase.Columns.Add("Score", GetType(String))
-            MyBase.Columns.Add("Total", GetType(String))
-            MyBase.Columns.Add("Grade", GetType(String))
-            MyBase.Columns.Add("AssignmentType", GetType(String))
-            MyBase.Columns.Add("TimeLeft", GetType(String))
-            MyBase.Columns.Add("GradePercent", GetType(String))
-            MyBase.Columns.Add("RTFDescription", GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1675), GetType(Integer))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1706), GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1731), GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1756), GetType(Integer))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1779), GetType(Integer))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1277), GetType(Integer))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1794), GetType(Date))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1809), GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1826), GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1841), GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1872), GetType(Boolean))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1881), GetType(Boolean))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1896), GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1907), GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1918), GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1929), GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1958), GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(1975), GetType(String))
+            MyBase.Columns.Add(App.ResourceStrings.GetString(2000), GetType(String))
             MyBase.Columns.Add("ScheduleTBD1", GetType(String))
             MyBase.Columns.Add("ScheduleTBD2", GetType(String))
             MyBase.Columns.Add("ScheduleTBD3", GetType(String))
@@ -80,7 +82,7 @@ Partial Public Class studyminderdataDataSet
         
         Public ReadOnly Property IDColumn() As Global.System.Data.DataColumn
             Get
-                Return MyBase.Columns("ID")
+                Return MyBase.Columns(App.ResourceStrings.GetString(1272))
             End Get
         End Property
         

@@ -20,6 +20,21 @@ Namespace DevExpress.XtraEditors
     Public Class XtraForm
         Inherits Form
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel
+
+        ' A dialog that ends by hiding (as these forms' OK buttons do) leaves Mono's other forms disabled:
+        ' Mono enables them again only when the dialog closes, so they are enabled here as on Windows.
+        Public Shadows Function ShowDialog() As DialogResult
+            Return ShowDialog(Nothing)
+        End Function
+
+        Public Shadows Function ShowDialog(owner As IWin32Window) As DialogResult
+            Dim enabledForms = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Enabled).ToList()
+            Dim result = MyBase.ShowDialog(owner)
+            For Each f In enabledForms
+                f.Enabled = True
+            Next
+            Return result
+        End Function
     End Class
 
     Public Class LabelControl
