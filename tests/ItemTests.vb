@@ -1,7 +1,6 @@
-' Items (assignments, tasks, ...) added, edited and deleted through the main form's calendar and the item editor
+' Items (assignments, tasks, events) added, edited and deleted through the main form's calendar and the item editor
 ' (FormAppointments), and the editor's rules.
 Imports System.Data.SqlServerCe
-Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports StudyMinder4
@@ -9,43 +8,44 @@ Imports Xunit
 
 Public Class ItemTests
 
-    Private Shared Sub Execute(database As String, sql As String, ParamArray values() As Object)
-        Using connection As New SqlCeConnection("Data Source=" & database), command As New SqlCeCommand(sql, connection)
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.Add(New SqlCeParameter() With {.ParameterName = "@p" & i, .Value = values(i)})
-            Next
+    ' The main program started twice on a fresh HOME: between the starts the term Fall (ID 2, ID 1 is the trial's
+    ' marker) with its class Math (ID 1), the assignment "Essay" and the task "Laundry" are put in the database.
+    Private Shared Function OpenMain(start As MainStart) As FormMain
+        start.Start()
+        start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
+        Using connection As New SqlCeConnection("Data Source=" & MainStart.Database)
             connection.Open()
-            command.ExecuteNonQuery()
+            For Each sql As String In {"INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p1, 0)",
+                                       "INSERT INTO Classes (TermID, ClassName, BackColor, Deleted) VALUES (2, 'Math', '#FF0000', 0)",
+                                       "INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet, DueDate) VALUES (0, 0, 'Essay', @p2, @p2, 0, 0, 22, 1, 2, 0, 1, @p2)",
+                                       "INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, Done, DateSet, DueDate) VALUES (4, 0, 'Laundry', @p2, @p2, 0, 0, 0, 0, 1, @p2)"}
+                Using command As New SqlCeCommand(sql, connection)
+                    command.Parameters.Add(New SqlCeParameter() With {.ParameterName = "@p0", .Value = Today.AddDays(-30)})
+                    command.Parameters.Add(New SqlCeParameter() With {.ParameterName = "@p1", .Value = Today.AddDays(60)})
+                    command.Parameters.Add(New SqlCeParameter() With {.ParameterName = "@p2", .Value = Today.AddHours(20)})
+                    command.ExecuteNonQuery()
+                End Using
+            Next
         End Using
-    End Sub
+        start.Close()
+        start.Start()
+        start.Show()
+        Return start.Main
+    End Function
 
     ' The Schedule rows as "Kind|Subject|ClassID|TermID|Label", by ID.
-    Private Shared Function Rows(database As String) As String()
+    Private Shared Function Rows() As String()
         Dim table As New DataTable
-        Using connection As New SqlCeConnection("Data Source=" & database), command As New SqlCeCommand("SELECT Kind, Subject, ClassID, TermID, Label FROM Schedule ORDER BY ID", connection)
+        Using connection As New SqlCeConnection("Data Source=" & MainStart.Database), command As New SqlCeCommand("SELECT Kind, Subject, ClassID, TermID, Label FROM Schedule ORDER BY ID", connection)
             connection.Open()
             table.Load(command.ExecuteReader())
         End Using
         Return table.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) Convert.ToString(v)))).ToArray()
     End Function
 
-    ' The seed database with the term Fall (ID 1), its class Math (ID 1), an assignment "Essay" (ID 1) and a task
-    ' "Laundry" (ID 2); then the main form shown over it, its trial dialog continued and its messages answered.
-    Private Shared Function OpenMain(home As TempHome, ByRef database As String) As FormMain
-        database = home.CopySeed("QuadeVik/StudyMinder4")
-        AppDomain.CurrentDomain.SetData("DataDirectory", Path.GetDirectoryName(database))
-        Execute(database, "INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p1, 0)", Today.AddDays(-30), Today.AddDays(60))
-        Execute(database, "INSERT INTO Classes (TermID, ClassName, BackColor, Deleted) VALUES (1, 'Math', '#FF0000', 0)")
-        Execute(database, "INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet) VALUES (0, 0, 'Essay', @p0, @p1, 0, 0, 22, 1, 1, 0, 1)", Today.AddHours(9), Today.AddHours(10))
-        Execute(database, "INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, Done, DateSet) VALUES (4, 0, 'Laundry', @p0, @p1, 0, 0, 0, 0, 1)", Today.AddHours(11), Today.AddHours(12))
-        Dim main As FormMain = Global.StudyMinder4.My.MyProject.Forms.FormMain
-        Drive(Sub() main.Show(), Nothing)
-        Return main
-    End Function
-
-    ' Runs action while a timer works the windows it opens: FormKind gets kind pressed, the item editor gets edit
-    ' (run after the tick, so its own message boxes are worked too), and message boxes take answers in turn
-    ' (OK past the end). Returns the message boxes' texts.
+    ' Runs action while a timer works the windows it opens: FormKind gets its Task button, the item editor gets edit
+    ' (run after the tick, so that the message boxes the editor opens are worked too), and message boxes take
+    ' answers in turn (OK past the end). Returns the message boxes' texts.
     Private Shared Function Drive(action As Action, edit As Action(Of FormAppointments), ParamArray answers() As DialogResult) As List(Of String)
         Dim texts As New List(Of String)
         Dim seen As New HashSet(Of Form)
@@ -71,54 +71,125 @@ Public Class ItemTests
         Return texts
     End Function
 
-    Private Shared Function Invoke(target As Object, name As String, ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, args)
+    Private Shared Function Invoke(target As Object, type As Type, name As String, ParamArray args() As Object) As Object
+        Return type.GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, args)
     End Function
 
-    Private Shared Function Field(Of T)(target As Object, name As String) As T
-        Return CType(target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target), T)
+    Private Shared Function Editor(Of T)(form As FormAppointments, name As String) As T
+        Return CType(GetType(FormAppointments).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), T)
     End Function
 
-    Private Shared Function Item(main As FormMain, subject As String) As DevExpress.XtraScheduler.Appointment
+    Private Shared Sub Open(main As FormMain, subject As String)
         For i As Integer = 0 To main.Storage.Appointments.Count - 1
-            If main.Storage.Appointments(i).Subject = subject Then Return main.Storage.Appointments(i)
+            If main.Storage.Appointments(i).Subject = subject Then
+                main.Scheduler.ShowEditAppointmentForm(main.Storage.Appointments(i))
+                Return
+            End If
         Next
-        Return Nothing
-    End Function
+    End Sub
 
-    ' A task added from the calendar (the kind chooser, then the editor), an assignment from the calendar menu, the
-    ' stored assignment edited and the stored task deleted in the editor: each lands in Schedule at once.
+    ' A task added in the calendar (its kind chosen in FormKind), an assignment from the calendar menu, the stored
+    ' assignment edited and the stored task deleted in the editor: each is in Schedule at once. A new row's ID is
+    ' fetched with the program's own query, a hidden string: that fails with a message, and the row keeps its
+    ' temporary ID; so the item that the first start's closing adds and removes again stays (row 3).
     <Fact>
     Public Sub AddEditAndDeleteItems()
-        Using home As New TempHome()
-            Dim database As String = Nothing
-            Dim main As FormMain = OpenMain(home, database)
-            Try
-                ' The new row's ID is fetched with the program's own (hidden) query, which fails: one message each.
-                Dim texts = Drive(Sub() Invoke(main.Scheduler, "CreateAppointment", False),
-                                  Sub(editor)
-                                      editor.SubjectEdit.Text = "Call home"
-                                      editor.ConfirmButton.PerformClick()
-                                  End Sub)
-                Assert.Equal(1, texts.Count)
-                Drive(Sub() Invoke(main, "MyNewAssignment", main, EventArgs.Empty),
-                      Sub(editor)
-                          editor.SubjectEdit.Text = "Quiz"
-                          editor.ClassComboBox.SelectedIndex = 0
-                          editor.ConfirmButton.PerformClick()
-                      End Sub)
-                Drive(Sub() main.Scheduler.ShowEditAppointmentForm(Item(main, "Essay")),
-                      Sub(editor)
-                          editor.SubjectEdit.Text = "Long essay"
-                          editor.ConfirmButton.PerformClick()
-                      End Sub)
-                Drive(Sub() main.Scheduler.ShowEditAppointmentForm(Item(main, "Laundry")),
-                      Sub(editor) editor.CancelButton.PerformClick(), DialogResult.Yes)
+        Using home As New TempHome(), start As New MainStart()
+            Dim main As FormMain = OpenMain(start)
 
-                Assert.Equal({"0|Long essay|1|1|22", "4|Call home|||0", "0|Quiz|1|1|22"}, Rows(database))
-            Finally
-                main.Close()
-            End Try
+            Dim texts = Drive(Sub() Invoke(main.Scheduler, GetType(DevExpress.XtraScheduler.SchedulerControl), "CreateAppointment", False),
+                              Sub(form)
+                                  form.SubjectEdit.Text = "Call home"
+                                  form.ConfirmButton.PerformClick()
+                              End Sub)
+            Assert.Equal(1, texts.Count)
+            Assert.Contains(App.ResourceStrings.GetString(70296), texts(0))
+            Drive(Sub() Invoke(main, GetType(FormMain), "MyNewAssignment", main, EventArgs.Empty),
+                  Sub(form)
+                      form.SubjectEdit.Text = "Quiz"
+                      form.ClassComboBox.SelectedIndex = 0
+                      form.ConfirmButton.PerformClick()
+                  End Sub)
+            Drive(Sub() Open(main, "Essay"),
+                  Sub(form)
+                      form.SubjectEdit.Text = "Long essay"
+                      form.ConfirmButton.PerformClick()
+                  End Sub)
+            Drive(Sub() Open(main, "Laundry"), Sub(form) form.CancelButton.PerformClick(), DialogResult.Yes)
+
+            Assert.Equal({"0|Long essay|1|2|22", "3||||0", "4|Call home|-1|-1|0", "0|Quiz|1|2|22"}, Rows())
+            Assert.Equal(2, main.Database.Tables(App.ResourceStrings.GetString(23961)).Select("[" & App.ResourceStrings.GetString(1272) & "] < 0").Length)
+        End Using
+    End Sub
+
+    ' Closing the editor with unsaved changes asks first: Yes saves and closes, No closes without saving, Cancel
+    ' keeps it open; Yes on an assignment without a class says so and keeps it open.
+    <Theory>
+    <InlineData(DialogResult.Yes, False, "Changed", False)>
+    <InlineData(DialogResult.No, False, "Essay", False)>
+    <InlineData(DialogResult.Cancel, False, "Essay", True)>
+    <InlineData(DialogResult.Yes, True, "Essay", True)>
+    Public Sub ClosingAsksToSaveChanges(answer As DialogResult, withoutClass As Boolean, subject As String, staysOpen As Boolean)
+        Using home As New TempHome(), start As New MainStart()
+            Dim main As FormMain = OpenMain(start)
+            Dim stayed As Boolean
+            Dim texts = Drive(Sub() Open(main, "Essay"),
+                              Sub(form)
+                                  form.SubjectEdit.Text = "Changed"
+                                  If withoutClass Then form.ClassComboBox.SelectedIndex = -1
+                                  form.Close()
+                                  stayed = form.Visible
+                                  If stayed Then form.Close()
+                              End Sub, answer, If(withoutClass, DialogResult.OK, DialogResult.No), DialogResult.No)
+
+            Assert.Equal(staysOpen, stayed)
+            Assert.Equal(App.ResourceStrings.GetString(36722), texts(0))
+            Assert.Equal(subject, Rows()(0).Split("|"c)(1))
+        End Using
+    End Sub
+
+    ' A task's percent done is kept to a whole 0 to 100 (anything else is 0%), and exactly 0% ticks Done.
+    ' An assignment's estimated time is kept to hh:mm (99:59 at most) and its time left is that time less the
+    ' percent done, as hours and minutes. Total points that are not a number are refused; 0 gives no grade.
+    <Theory>
+    <InlineData("Laundry", "75", "75%|False")>
+    <InlineData("Laundry", "150", "0%|True")>
+    <InlineData("Laundry", "7a", "0%|True")>
+    <InlineData("Essay", "20:40|50", "20:40|10#35678" & "20")>
+    <InlineData("Essay", "130 : 75|0", "99:59|99#35678" & "59")>
+    <InlineData("Essay", "45|0", "0||")>
+    <InlineData("Essay", "45|abc", "||")>
+    Public Sub EditorRules(subject As String, input As String, expected As String)
+        Using home As New TempHome(), start As New MainStart()
+            Dim main As FormMain = OpenMain(start)
+            Dim refused As Boolean = input.EndsWith("abc")
+            Dim result As String = Nothing
+            Dim texts = Drive(Sub() Open(main, subject),
+                              Sub(form)
+                                  Dim values() As String = input.Split("|"c)
+                                  If subject = "Laundry" Then
+                                      form.IntervalCombo.EditValue = values(0)
+                                      Invoke(form, GetType(FormAppointments), "ApplyPercentComplete")
+                                      result = form.IntervalCombo.EditValue & "|" & form.CheckEditTaskDone.Checked
+                                  ElseIf values(0).Contains(":") Then
+                                      form.DurationComboBox.EditValue = values(0)
+                                      form.EndTimeEdit.EditValue = values(1)
+                                      Invoke(form, GetType(FormAppointments), "CommitDuration")
+                                      result = form.DurationComboBox.EditValue & "|" & form.DescriptionTextEdit.EditValue
+                                  Else
+                                      Editor(Of DevExpress.XtraEditors.TextEdit)(form, "PointsEarnedEdit").EditValue = values(0)
+                                      Editor(Of DevExpress.XtraEditors.TextEdit)(form, "DescriptionEdit2").EditValue = values(1)
+                                      Invoke(form, GetType(FormAppointments), "ValidatePointsPossible")
+                                      result = Editor(Of DevExpress.XtraEditors.TextEdit)(form, "DescriptionEdit2").EditValue & "|" &
+                                               Editor(Of DevExpress.XtraEditors.TextEdit)(form, "EntryTextEdit").EditValue & "|" &
+                                               Editor(Of DevExpress.XtraEditors.TextEdit)(form, "GradeEdit").EditValue
+                                  End If
+                                  form.Close()
+                              End Sub, If(refused, {DialogResult.OK, DialogResult.No}, {DialogResult.No}))
+
+            Assert.Equal(If(refused, {App.ResourceStrings.GetString(35807) & App.ResourceStrings.GetString(35549)}, {}).
+                         Concat({App.ResourceStrings.GetString(36722)}), texts)
+            Assert.Equal(expected.Replace("#35678", App.ResourceStrings.GetString(35678)), result)
         End Using
     End Sub
 

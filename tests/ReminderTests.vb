@@ -97,6 +97,9 @@ Public Class ReminderTests
             Assert.Equal(0, CInt(Scalar("SELECT ReminderSet FROM Schedule")))
             start.Main.Storage.TriggerAlerts()
             Assert.Equal(0, start.Main.ReminderRecords.Count)
+            ' Closing passes the licence check of the trial and only hides the window, to be raised again.
+            window.Close()
+            Assert.False(window.Visible Or window.IsDisposed)
         End Using
     End Sub
 
@@ -126,6 +129,7 @@ Public Class ReminderTests
         Using home As New TempHome(), start As New MainStart()
             Dim window As FormReminders = StartWithDueReminder(start, occurrences)
             Assert.Equal(1, CType(start.Main.ReminderRecords(1), Appointment).RecurrenceIndex)
+            Assert.Equal("before", CStr(Scalar("SELECT OccurrenceCount FROM Schedule")) & "|" & CStr(start.Main.Storage.Appointments(0).CustomFields(m.c.colParentMax)))
             window.DismissButton.PerformClick()
 
             Dim series As Appointment = start.Main.Storage.Appointments(0)

@@ -24,6 +24,7 @@ Partial Public NotInheritable Class FormAppointments
         Me.AppointmentStatusRepository2 = New DevExpress.XtraScheduler.UI.RepositoryItemAppointmentStatus
         Me.CheckedCommand = New DevExpress.XtraBars.BarCheckItem
         Me.ReminderTimeItem = New DevExpress.XtraBars.BarEditItem
+        Me.ComboBoxRepository = New DevExpress.XtraEditors.Repository.RepositoryItemComboBox
         Me.RecurrenceItem = New DevExpress.XtraBars.BarCheckItem
         Me.SpellCheckProvider = New DevExpress.XtraSpellChecker.SpellChecker
         Me.ToolTipController = New DevExpress.Utils.DefaultToolTipController
@@ -92,6 +93,8 @@ Partial Public NotInheritable Class FormAppointments
         Me.EditValueBarItem.Edit = Me.AppointmentStatusRepository2
         Me.CheckedCommand.Caption = "Reminder"
         Me.ReminderTimeItem.Caption = "Before start"
+        Me.ComboBoxRepository.Items.AddRange(New Object() {"5 minutes", "15 minutes", "30 minutes", "1 hour", "1 day", "1 week"})
+        Me.ReminderTimeItem.Edit = Me.ComboBoxRepository
         Me.RecurrenceItem.Caption = "Recurrence"
         Me.ActionsPageGroup.ItemLinks.Add(Me.ConfirmButton)
         Me.ActionsPageGroup.ItemLinks.Add(Me.CancelButton)

@@ -65,7 +65,7 @@ Partial Public NotInheritable Class FormMain
         End Get
     End Property
 
-    ''' <summary>The AppType of the appointments that FormGPA re-grades.</summary>
+    ''' <summary>The AppType of the appointments that FormGPA re-grades: assignments (Kind 0), the items it grades.</summary>
     Friend GradeApptTypeName As String = "0"
 #End Region
 

@@ -3,11 +3,11 @@ Partial Public NotInheritable Class FormMain
 
     ''' <summary>
     ''' Puts the ribbon's reminders item (BarButtonReminders, whose click VerifyLicenseOnClick
-    ''' handles) beside the print and alerts items.
+    ''' handles) after the view items.
     ''' </summary>
     Private Sub AddRemindersButton(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         BarButtonReminders = New DevExpress.XtraBars.BarButtonItem With {.Caption = "Reminders"}
-        PrintGroup.ItemLinks.Add(BarButtonReminders)
+        ViewGroup.ItemLinks.Add(BarButtonReminders)
     End Sub
 
 End Class

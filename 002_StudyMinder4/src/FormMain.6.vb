@@ -171,7 +171,7 @@ Partial Public NotInheritable Class FormMain
                 ' from adding this occurrence again.
                 If e.AlertNotifications.Item(i).ActualAppointment.IsRecurring Then 'recurring
                     'this line of code adds the current alert occurrence index to the recurring reminder variable
-                    e.AlertNotifications.Item(i).ActualAppointment.RecurrencePattern.CustomFields.Item(m.c.colParentMax) = e.AlertNotifications.Item(i).ActualAppointment.RecurrenceIndex
+                    e.AlertNotifications.Item(i).ActualAppointment.RecurrencePattern.CustomFields.Item("iAlertOccurrenceIndex") = e.AlertNotifications.Item(i).ActualAppointment.RecurrenceIndex
                     'Loops through list of alerts.  Removes multiple reminders for the same recurring task
                     'When looping through, it will always remove the last item so that the most recent alert is always present
                     If AlertedAppointments.Count > 0 Then

@@ -732,6 +732,7 @@ End Class
 Public NotInheritable Class GridIBindingListTodayRecords
     Inherits CollectionBase
     Implements IBindingList
+    Implements ITypedList
 
     Public Sub New()
 
@@ -904,5 +905,74 @@ Public NotInheritable Class GridIBindingListTodayRecords
         End Get
     End Property
 
+    ''' <summary>
+    ''' The columns a bound grid finds: the record's properties, with Icon, DoneData and ID also under
+    ''' the names the list view reads them by (FormMain.11: the type, the done flag and the position in
+    ''' its cache).
+    ''' </summary>
+    Public Function GetItemProperties(ByVal listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection Implements ITypedList.GetItemProperties
+        Dim fProperties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(GetType(GridIBindingListTodayRecord))
+        Dim fFields As New List(Of PropertyDescriptor)(fProperties.Cast(Of PropertyDescriptor)())
+        fFields.Add(New GridIBindingListTodayField(App.ResourceStrings.GetString(61923), fProperties("Icon")))
+        fFields.Add(New GridIBindingListTodayField(App.ResourceStrings.GetString(62146), fProperties("DoneData")))
+        fFields.Add(New GridIBindingListTodayField(App.ResourceStrings.GetString(1272), fProperties("ID")))
+        Return New PropertyDescriptorCollection(fFields.ToArray())
+    End Function
+
+    Public Function GetListName(ByVal listAccessors() As PropertyDescriptor) As String Implements ITypedList.GetListName
+        Return ""
+    End Function
+
+End Class
+
+''' <summary>
+''' A property of today's record under another name.
+''' </summary>
+Friend NotInheritable Class GridIBindingListTodayField
+    Inherits PropertyDescriptor
+
+    Private ReadOnly mfProperty As PropertyDescriptor
+
+    Public Sub New(ByVal fName As String, ByVal fProperty As PropertyDescriptor)
+        MyBase.New(fName, Nothing)
+        mfProperty = fProperty
+    End Sub
+
+    Public Overrides ReadOnly Property ComponentType() As Type
+        Get
+            Return mfProperty.ComponentType
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property IsReadOnly() As Boolean
+        Get
+            Return mfProperty.IsReadOnly
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property PropertyType() As Type
+        Get
+            Return mfProperty.PropertyType
+        End Get
+    End Property
+
+    Public Overrides Function GetValue(ByVal component As Object) As Object
+        Return mfProperty.GetValue(component)
+    End Function
+
+    Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
+        mfProperty.SetValue(component, value)
+    End Sub
+
+    Public Overrides Function CanResetValue(ByVal component As Object) As Boolean
+        Return False
+    End Function
+
+    Public Overrides Sub ResetValue(ByVal component As Object)
+    End Sub
+
+    Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
+        Return False
+    End Function
 
 End Class

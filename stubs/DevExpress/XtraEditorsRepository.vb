@@ -219,6 +219,10 @@ Namespace DevExpress.XtraEditors.Repository
         Friend Overrides Function CreateEditor() As BaseEdit
             Return New DateEdit(Me)
         End Function
+
+        Friend Overrides Function GetDisplayText(value As Object) As String
+            Return If(TypeOf value Is Date, CDate(value).ToShortDateString(), MyBase.GetDisplayText(value))
+        End Function
     End Class
 
     Public Class RepositoryItemTimeEdit
@@ -226,6 +230,10 @@ Namespace DevExpress.XtraEditors.Repository
 
         Friend Overrides Function CreateEditor() As BaseEdit
             Return New TimeEdit(Me)
+        End Function
+
+        Friend Overrides Function GetDisplayText(value As Object) As String
+            Return If(TypeOf value Is Date, CDate(value).ToShortTimeString(), MyBase.GetDisplayText(value))
         End Function
     End Class
 

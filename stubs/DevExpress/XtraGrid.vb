@@ -43,7 +43,7 @@ Namespace DevExpress.XtraGrid
         Private _init As Integer
         Private _syncing As Integer
         Private _inCellChange As Boolean
-        Private _clickedFocused As Boolean
+        Friend ClickedFocused As Boolean
         Private ReadOnly _defaultItems As New Dictionary(Of Type, RepositoryItem)
 
         Public Sub New()
@@ -54,7 +54,6 @@ Namespace DevExpress.XtraGrid
             AddHandler Display.CellValueNeeded, Sub(s, e) e.Value = View.GetDisplayText(e.RowIndex, ColumnAt(e.ColumnIndex))
             AddHandler Display.CellPainting, AddressOf PaintCell
             AddHandler Display.CurrentCellChanged, AddressOf CurrentCellChanged
-            AddHandler Display.CellMouseDown, Sub(s, e) _clickedFocused = e.RowIndex = Display.CurrentCellAddress.Y AndAlso e.ColumnIndex = Display.CurrentCellAddress.X
             AddHandler Display.CellMouseClick, AddressOf CellMouseClick
             AddHandler Display.ColumnHeaderMouseClick, AddressOf HeaderMouseClick
             AddHandler Display.ColumnWidthChanged, Sub(s, e) If _syncing = 0 Then ColumnAt(e.Column.Index).WidthValue = e.Column.Width
@@ -223,7 +222,7 @@ Namespace DevExpress.XtraGrid
             TryCast(View, GridView)?.RaiseRowClick(New RowClickEventArgs(args, e.RowIndex))
             If e.Button <> MouseButtons.Left OrElse e.Clicks <> 1 Then Return
             Dim isCheck = TypeOf EditItem(ColumnAt(e.ColumnIndex)) Is RepositoryItemCheckEdit
-            If Not (isCheck OrElse _clickedFocused) Then Return
+            If Not (isCheck OrElse ClickedFocused) Then Return
             View.ShowEditor()
             Dim check = TryCast(View.Editor, CheckEdit)
             If isCheck AndAlso check IsNot Nothing Then check.Checked = Not check.Checked
@@ -369,6 +368,14 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
             Return _owner.DialogKey(keyData) OrElse MyBase.ProcessDialogKey(keyData)
         End Function
+
+        ' Whether the press is on the cell that has the focus, taken before the press moves the focus there (Mono moves
+        ' it before CellMouseDown).
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            Dim hit = HitTest(e.X, e.Y)
+            _owner.ClickedFocused = hit.RowIndex = CurrentCellAddress.Y AndAlso hit.ColumnIndex = CurrentCellAddress.X
+            MyBase.OnMouseDown(e)
+        End Sub
     End Class
 
 End Namespace

@@ -1,0 +1,374 @@
+' Options, labels and statuses, messages, statistics, stopwatch, clock, quotes, side panel, folders, skin and exit:
+' the jobs of the main form's ribbon, navigation bar and status bar, through the controls the program wires them to;
+' and the rules they rest on (options kept for the next start, the statistics' sums, the daily quote's rotation).
+' The registration form, which no control of the program opens, is checked to refuse what is not a licence.
+Imports System.Data.SqlServerCe
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports StudyMinder4
+Imports Xunit
+
+Public Class OptionsTests
+
+    Private Shared ReadOnly Settings As Global.StudyMinder4.My.MySettings = Global.StudyMinder4.My.Settings
+
+    Private Shared Sub Execute(sql As String, ParamArray values() As Object)
+        Using connection As New SqlCeConnection("Data Source=" & MainStart.Database), command As New SqlCeCommand(sql, connection)
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.Add(New SqlCeParameter() With {.ParameterName = "@p" & i, .Value = values(i)})
+            Next
+            connection.Open()
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Runs action while a timer works the dialogs it opens, as the user does on the shown dialog: a dialog of type T
+    ''' gets onDialog, the others (message boxes) get answers in order (OK past the end). Returns the others' texts.
+    ''' </summary>
+    Private Shared Function Work(Of T As Form)(action As Action, onDialog As Action(Of T), ParamArray answers() As DialogResult) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim seen As New HashSet(Of Form)
+        Using timer As New Timer() With {.Interval = 50}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each shown As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.Modal).ToList()
+                        If Not seen.Add(shown) Then Continue For
+                        If TypeOf shown Is T Then
+                            shown.BeginInvoke(Sub() onDialog(DirectCast(shown, T)))
+                        Else
+                            Dim field As FieldInfo = shown.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                            texts.Add(If(field Is Nothing, shown.Text, CStr(field.GetValue(shown))))
+                            shown.DialogResult = If(texts.Count <= answers.Length, answers(texts.Count - 1), DialogResult.OK)
+                        End If
+                    Next
+                End Sub
+            timer.Start()
+            action()
+        End Using
+        Return texts
+    End Function
+
+    ''' <summary>A click on a label or other plain control, as the mouse gives it.</summary>
+    Private Shared Sub Click(control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>The program's first start with its term prompt cancelled.</summary>
+    Private Shared Sub StartProgram(start As MainStart)
+        start.Start()
+        start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
+    End Sub
+
+    ' The ribbon's Options: each choice is written to the settings as it is made, OK closes the dialog, and the next
+    ' start's dialog shows them again.
+    <Fact>
+    Public Sub OptionsAreKeptForTheNextStart()
+        Using home As New TempHome(), start As New MainStart()
+            StartProgram(start)
+            Work(Of FormOptions)(Sub() start.Main.OptionsButton.PerformClick(),
+                Sub(f)
+                    f.StartDayCombo.EditValue = "Monday"
+                    f.RemindersCheck.Checked = False
+                    f.SpellCheckCheck.Checked = True
+                    f.OkButton.PerformClick()
+                End Sub)
+
+            Assert.False(Global.StudyMinder4.My.MyProject.Forms.FormOptions.Visible)
+            Assert.Equal({"Monday", "False", "True"}, {Settings.StartDayOfWeek, CStr(Settings.ReminderSound), CStr(Settings.AutoSpellCheck)})
+
+            start.Close()
+            start.Start()
+            start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
+            Dim shown As String() = Nothing
+            Work(Of FormOptions)(Sub() start.Main.OptionsButton.PerformClick(),
+                Sub(f)
+                    shown = {CStr(f.StartDayCombo.EditValue), CStr(f.RemindersCheck.Checked), CStr(f.SpellCheckCheck.Checked), f.FontNameEdit.Text}
+                    f.OkButton.PerformClick()
+                End Sub)
+            Assert.Equal({"Monday", "False", "True", Settings.DefaultFont.Name}, shown)
+        End Using
+    End Sub
+
+    ' The holiday locations come from the holidays file; a ticked location is saved, puts its holidays among the
+    ' calendar's work days, where the day header shows them, and is ticked again at the next start.
+    <Fact>
+    Public Sub TickedHolidayLocationsShowInTheCalendarAndAreKept()
+        Using home As New TempHome(), start As New MainStart()
+            Dim file As String = Path.Combine(home.Folder, "holidays.hol")
+            IO.File.WriteAllLines(file, {"[Canada] 2", "Canada Day,2026/7/1", "Boxing Day,2026/12/26", "[New Zealand] 1", "Waitangi Day,2026/2/6"})
+            start.Start()
+            start.Main.filepathHolidays = file
+            start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
+
+            Dim items As String() = Nothing
+            Work(Of FormOptions)(Sub() start.Main.OptionsButton.PerformClick(),
+                Sub(f)
+                    items = f.HolidaysCheckedList.Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem)().Select(Function(i) i.Value & "|" & i.CheckState.ToString()).ToArray()
+                    f.HolidaysCheckedList.SetItemChecked(1, True)
+                    f.OkButton.PerformClick()
+                End Sub)
+
+            Assert.Equal({"Canada|Unchecked", "New Zealand|Unchecked"}, items)
+            Assert.Equal("New Zealand", Settings.HolidayLocations)
+            Dim scheduler = start.Main.Scheduler
+            Assert.Equal({"Waitangi Day"}, scheduler.WorkDays.OfType(Of DevExpress.Schedule.Holiday)().Select(Function(h) h.DisplayName))
+            start.Main.RibbonCheckSecond.PerformClick()
+            scheduler.Start = New Date(2026, 2, 6)
+            scheduler.RefreshData()
+            Dim header As ListViewItem = scheduler.Controls.OfType(Of ListView)().Single().Items.Cast(Of ListViewItem)().Single(Function(i) Equals(i.Tag, New Date(2026, 2, 6)))
+            Assert.Equal({App.ResourceStrings.GetString(70250), Color.DarkRed.ToArgb().ToString()}, {header.SubItems(1).Text, header.ForeColor.ToArgb().ToString()})
+
+            start.Close()
+            start.Start()
+            start.Main.filepathHolidays = file
+            start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
+            Assert.Equal({CheckState.Unchecked, CheckState.Checked}, Global.StudyMinder4.My.MyProject.Forms.FormOptions.HolidaysCheckedList.Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem)().Select(Function(i) i.CheckState))
+            Assert.Equal({"Waitangi Day"}, start.Main.Scheduler.WorkDays.OfType(Of DevExpress.Schedule.Holiday)().Select(Function(h) h.DisplayName))
+        End Using
+    End Sub
+
+    ' The ribbon's Labels: a name and a colour changed in the grid and saved with OK reach the settings, and the
+    ' calendar's labels and statuses are rebuilt from them as the dialog closes.
+    <Fact>
+    Public Sub LabelsAndStatusesAreSavedAndRebuilt()
+        Using home As New TempHome(), start As New MainStart()
+            StartProgram(start)
+            Work(Of FormColors)(Sub() start.Main.PrimaryButton.PerformClick(),
+                Sub(f)
+                    f.ColorGridView.SetRowCellValue(0, f.NameColumn, "Reading")
+                    f.ColorGridView.SetRowCellValue(1, f.ColorColumn, Color.Red)
+                    f.ColorGridView.SetRowCellValue(21, f.NameColumn, "Waiting")
+                    f.OkButton.PerformClick()
+                End Sub)
+
+            Assert.Equal({"Reading", "Red", "Waiting"}, {Settings.CustomLabel1, Settings.CustomLabelColor2.Name, Settings.CustomStatus1})
+            Dim appointments = start.Main.Storage.Appointments
+            Assert.Equal({"Reading", "Red", "Waiting"}, {appointments.Labels(1).DisplayName, appointments.Labels(2).Color.Name, appointments.Statuses(0).DisplayName})
+        End Using
+    End Sub
+
+    ' Closing the dialog with changes asks first: Yes saves them, No drops them, Cancel keeps the dialog open; restored
+    ' defaults count as changes.
+    <Theory>
+    <InlineData(DialogResult.Yes, "Label 1", True)>
+    <InlineData(DialogResult.No, "Mine", True)>
+    <InlineData(DialogResult.Cancel, "Mine", False)>
+    Public Sub ClosingWithChangesAsksFirst(answer As DialogResult, saved As String, closed As Boolean)
+        Using home As New TempHome(), start As New MainStart()
+            StartProgram(start)
+            Settings.CustomLabel1 = "Mine"
+            Dim stillOpen As Boolean
+            Dim texts As List(Of String) = Work(Of FormColors)(Sub() start.Main.SettingsButton.PerformClick(),
+                Sub(f)
+                    f.RestoreDefaultsButton.PerformClick()
+                    f.CancelButton.PerformClick()
+                    stillOpen = f.Visible
+                    If stillOpen Then f.OkButton.PerformClick()
+                End Sub, DialogResult.Yes, answer)
+
+            Assert.Equal(2, texts.Count)
+            Assert.Equal(Not closed, stillOpen)
+            If closed Then Assert.Equal(saved, Settings.CustomLabel1)
+        End Using
+    End Sub
+
+    ' The navigation bar's About, Registration, Upgrade and Purchase show their message in the message window
+    ' (FormAlert), each with its own title and text; the File menu's About shows the program's About window.
+    <Theory>
+    <InlineData("AboutLabel", 71745, "#71808#71938#72003#72038")>
+    <InlineData("RegistrationLabel", 3154, "#72628")>
+    <InlineData("UpgradeLabel", 61727, "#73062")>
+    <InlineData("PurchaseLabel", 61528, "#73432")>
+    Public Sub MessagesShowTheirText(label As String, title As Integer, text As String)
+        Using home As New TempHome(), start As New MainStart()
+            StartProgram(start)
+            Dim shown As String() = Nothing
+            Dim target As Control = CType(GetType(FormMain).GetProperty(label, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(start.Main), Control)
+            Work(Of FormAlert)(Sub() Click(target),
+                Sub(f)
+                    shown = {f.Text, f.LabelAlertDescription.Text, f.MemoEditAlert.Text}
+                    f.ButtonOK.PerformClick()
+                End Sub)
+
+            Assert.Equal({App.ResourceStrings.GetString(3216), App.ResourceStrings.GetString(title), text}, shown)
+            Assert.True(start.Main.Enabled)
+
+            Dim about As String() = Nothing
+            Work(Of FormAbout)(Sub() start.Main.NewButton.PerformClick(),
+                Sub(f)
+                    about = {f.Text, f.VersionLabel.Text}
+                    f.OkButton.PerformClick()
+                End Sub)
+            Assert.Equal({"About StudyMinder4", "Version 1.0.0.0"}, about)
+        End Using
+    End Sub
+
+    ' The study statistics of the current term count its open sessions (not done, of a live class) and sum their time
+    ' left: in all, up to tomorrow, and the highest average per day from today on (hours then minutes).
+    <Fact>
+    Public Sub StatisticsSumTheOpenSessions()
+        Using home As New TempHome(), start As New MainStart()
+            StartProgram(start)
+            Execute("INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p1, 0)", Today.AddDays(-30), Today.AddDays(60))
+            Execute("INSERT INTO Classes (TermID, ClassName, BackColor, Deleted) VALUES (2, 'Math', '#FF0000', 0)")
+            Execute("INSERT INTO Classes (TermID, ClassName, BackColor, Deleted) VALUES (2, 'Art', '#0000FF', 1)")
+            For Each row As Object() In {New Object() {0, 1, "0100", 0, 0}, New Object() {0, 1, "0400", 3, 0}, New Object() {0, 1, "0200", 0, 1},
+                                         New Object() {1, 1, "0200", 0, 0}, New Object() {0, 2, "0200", 0, 0}}
+                Execute("INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet, TimeLeft) " &
+                        "VALUES (@p0, 0, 'Study', @p1, @p1, 0, 0, 22, @p2, 2, @p3, 1, @p4)", row(0), Today.AddDays(CInt(row(3))).AddHours(9), row(1), row(4) = 1, row(2))
+            Next
+            start.Close()
+
+            start.Start()
+            start.Show()
+
+            Assert.Equal({"2", "500", "0100", "0140"}, {start.Main.NotesEdit.Text, start.Main.TitleEdit.Text, start.Main.DescriptionEdit.Text, start.Main.NameEdit.Text})
+        End Using
+    End Sub
+
+    ' The stopwatch: Start runs it (Reset is off while it runs), Seconds switches between hours:minutes:seconds and
+    ' hours:minutes, Reset shows zero again. (Its tick measures with DateDiff on a hidden interval string, so it is not
+    ' let run here.)
+    <Fact>
+    Public Sub StopwatchStartsSwitchesAndResets()
+        Using home As New TempHome(), start As New MainStart()
+            StartProgram(start)
+            Dim main As FormMain = start.Main
+            main.ActionButtonFourth.PerformClick()
+            Dim minutes As String = main.InfoLabelFourth.Text
+            main.ActionButtonFourth.PerformClick()
+            Dim seconds As String = main.InfoLabelFourth.Text
+            Assert.StartsWith(minutes & App.ResourceStrings.GetString(35660), seconds)
+
+            main.ActionButtonSixth.PerformClick()
+            Assert.Equal({True, False}, {main.RefreshTimer2.Enabled, main.ActionButtonFifth.Enabled})
+            Assert.Equal(App.ResourceStrings.GetString(71440), main.ActionButtonSixth.Text)
+            main.RefreshTimer2.Enabled = False
+
+            main.ActionButtonFifth.Enabled = True
+            main.ActionButtonFifth.PerformClick()
+            Assert.Equal(seconds, main.InfoLabelFourth.Text)
+        End Using
+    End Sub
+
+    ' The daily quote comes from the quotes file (entries closed by a marker line): the next one on a new day, the same
+    ' one on the same day, the first after the last or for an index out of range; < and > step through them with
+    ' wrap-around, and closing keeps the one shown and the day.
+    <Theory>
+    <InlineData(0, 2, 2)>
+    <InlineData(1, 2, 3)>
+    <InlineData(5, 3, 1)>
+    <InlineData(0, 0, 1)>
+    Public Sub DailyQuoteTurnsByDay(daysAgo As Integer, index As Integer, shown As Integer)
+        Using home As New TempHome(), start As New MainStart()
+            Dim marker As String = App.ResourceStrings.GetString(74314), separator As String = App.ResourceStrings.GetString(74317)
+            File.WriteAllLines(home.AppData & App.ResourceStrings.GetString(167), {"Know thyself.", marker, "Carpe diem.", "Seize it.", marker, "Festina lente.", marker})
+            Dim quotes As String() = {"Know thyself." & separator, "Carpe diem." & separator & "Seize it." & separator, "Festina lente." & separator}
+            start.Start()
+            Settings.QuoteDate = Today.AddDays(-daysAgo)
+            Settings.QuoteNumber = index
+            start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
+            Dim main As FormMain = start.Main
+            Assert.Equal(quotes(shown - 1), main.NotesMemo.Text)
+
+            Click(main.StatusLabel)
+            Assert.Equal(quotes((shown + 1) Mod 3), main.NotesMemo.Text)
+            Click(main.HoverLabelThird)
+            Click(main.HoverLabelThird)
+            Assert.Equal(quotes(shown Mod 3), main.NotesMemo.Text)
+
+            start.Close(DialogResult.OK)
+            Assert.Equal({(shown Mod 3) + 1, Today.Ticks}, {CLng(Settings.QuoteNumber), Settings.QuoteDate.Ticks})
+        End Using
+    End Sub
+
+    ' The side panel and status bar: the calendar grows and shrinks by rows of months between its four sizes, the
+    ' ribbon's Alerts opens the third navigation group alone, and the clock shows the time in the status bar.
+    <Fact>
+    Public Sub SidePanelAndClockAct()
+        Using home As New TempHome(), start As New MainStart()
+            StartProgram(start)
+            Dim main As FormMain = start.Main
+            Dim heights As New List(Of Integer)
+            For Each label As Control In {main.HoverLabelFirst, main.HoverLabelFirst, main.HoverLabelFirst, main.HoverLabelFirst, main.HoverLabelSecond}
+                Click(label)
+                heights.Add(main.Navigator.Height)
+            Next
+            Assert.Equal({314, 446, 578, 578, 446}, heights)
+            Assert.Equal(main.Navigator.Bottom + 3, main.HoverLabelFirst.Top)
+
+            main.NavigationButton.PerformClick()
+            Assert.Equal({False, False, True, False, False}, {main.NavGroupFirst.Expanded, main.NavGroupSecond.Expanded, main.NavGroupThird.Expanded, main.NavGroupFourth.Expanded, main.HelpGroup.Expanded})
+
+            Assert.Equal({True, 10000}, {main.RefreshTimer.Enabled, main.RefreshTimer.Interval})
+            Assert.Equal(Format(Now, App.ResourceStrings.GetString(25176)), main.UserItem.Caption)
+        End Using
+    End Sub
+
+    ' The Help menu's Help (the program folder's file) and Video Help (the website): where nothing can open them, the
+    ' message of each says so.
+    <Theory>
+    <InlineData("HelpButton", 74414)>
+    <InlineData("AddButton", 74624)>
+    Public Sub HelpLinksSayWhenNothingOpensThem(button As String, message As Integer)
+        Dim path As String = Environment.GetEnvironmentVariable("PATH")
+        Using home As New TempHome(), start As New MainStart()
+            StartProgram(start)
+            Dim item = CType(GetType(FormMain).GetProperty(button, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(start.Main), DevExpress.XtraBars.BarButtonItem)
+            Environment.SetEnvironmentVariable("PATH", home.Folder)
+            Try
+                Assert.Equal({App.ResourceStrings.GetString(message)}, Dialogs.Answer(Sub() item.PerformClick()))
+            Finally
+                Environment.SetEnvironmentVariable("PATH", path)
+            End Try
+        End Using
+    End Sub
+
+    ' The File menu's Exit closes the program saving the window's place, the grids' layouts and the skin; the next
+    ' start takes the skin again.
+    <Fact>
+    Public Sub ExitSavesLayoutAndSkin()
+        Using home As New TempHome(), start As New MainStart()
+            StartProgram(start)
+            Dim main As FormMain = start.Main
+            main.SetBounds(30, 20, 1000, 700)
+            DevExpress.LookAndFeel.UserLookAndFeel.Default.SkinName = "Blue"
+
+            Dialogs.Answer(Sub() main.EditButton2.PerformClick())
+
+            Assert.True(main.IsDisposed)
+            Assert.Equal({30, 20, 1000, 700}, {Settings.FormMainLeft, Settings.FormMainTop, Settings.FormMainWidth, Settings.FormMainHeight})
+            Assert.True(File.Exists(main.LabelText) AndAlso File.Exists(main.DateText))
+            Assert.Equal("Blue", Settings.DefaultSkin)
+
+            DevExpress.LookAndFeel.UserLookAndFeel.Default.SkinName = ""
+            start.Start()
+            start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
+            Assert.Equal("Blue", DevExpress.LookAndFeel.UserLookAndFeel.Default.SkinName)
+        End Using
+    End Sub
+
+    ' The registration form refuses a code that is not a licence: a wrong form shows the failure, and a well-formed
+    ' code that does not decode to the program's code registers nothing.
+    <Theory>
+    <InlineData("NOT-A-CODE", True)>
+    <InlineData("ABCDEF-ABCDEF-ABCDEF-ABCDEF-ABCDEF-ABCDEF-ABCDEF-ABCDEF-ABCDEF-ABCDEF", False)>
+    Public Sub RegistrationRefusesWhatIsNoLicence(code As String, failureShown As Boolean)
+        Using home As New TempHome(), start As New MainStart()
+            StartProgram(start)
+            Using cards As New FormCards()
+                cards.Show()
+                cards.TextBoxKey.Text = code
+                cards.ButtonRegister.PerformClick()
+
+                Assert.False(start.Main.runindayonly)
+                Assert.Equal(failureShown, cards.Label5.Text = cards.FailureMessage)
+                Assert.Equal(Not failureShown, cards.TextBoxKey.Enabled)
+                Assert.False(File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "/ustudy4.setz"))
+            End Using
+        End Using
+    End Sub
+
+End Class
