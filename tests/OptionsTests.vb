@@ -25,18 +25,28 @@ Public Class OptionsTests
 
     ''' <summary>
     ''' Runs action while a timer works the dialogs it opens, as the user does on the shown dialog: a dialog of type T
-    ''' gets onDialog, the others (message boxes) get answers in order (OK past the end). Returns the others' texts.
+    ''' gets onDialog, the others (message boxes) get answers in order (OK past the end). Returns the others' texts. A
+    ''' failure in onDialog closes its dialog and is thrown when action returns.
     ''' </summary>
     Private Shared Function Work(Of T As Form)(action As Action, onDialog As Action(Of T), ParamArray answers() As DialogResult) As List(Of String)
         Dim texts As New List(Of String)
         Dim seen As New HashSet(Of Form)
+        Dim failure As Exception = Nothing
         Using timer As New Timer() With {.Interval = 50}
             AddHandler timer.Tick,
                 Sub()
                     For Each shown As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.Modal).ToList()
                         If Not seen.Add(shown) Then Continue For
                         If TypeOf shown Is T Then
-                            shown.BeginInvoke(Sub() onDialog(DirectCast(shown, T)))
+                            shown.BeginInvoke(
+                                Sub()
+                                    Try
+                                        onDialog(DirectCast(shown, T))
+                                    Catch ex As Exception
+                                        failure = ex
+                                        shown.Hide()
+                                    End Try
+                                End Sub)
                         Else
                             Dim field As FieldInfo = shown.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                             texts.Add(If(field Is Nothing, shown.Text, CStr(field.GetValue(shown))))
@@ -47,6 +57,7 @@ Public Class OptionsTests
             timer.Start()
             action()
         End Using
+        If failure IsNot Nothing Then Throw New InvalidOperationException("The dialog failed: " & failure.Message, failure)
         Return texts
     End Function
 
@@ -105,7 +116,7 @@ Public Class OptionsTests
             Dim items As String() = Nothing
             Work(Of FormOptions)(Sub() start.Main.OptionsButton.PerformClick(),
                 Sub(f)
-                    items = f.HolidaysCheckedList.Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem)().Select(Function(i) i.Value & "|" & i.CheckState.ToString()).ToArray()
+                    items = f.HolidaysCheckedList.Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem)().Select(Function(i) CStr(i.Value) & "|" & i.CheckState.ToString()).ToArray()
                     f.HolidaysCheckedList.SetItemChecked(1, True)
                     f.OkButton.PerformClick()
                 End Sub)
@@ -124,7 +135,7 @@ Public Class OptionsTests
             start.Start()
             start.Main.filepathHolidays = file
             start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
-            Assert.Equal({CheckState.Unchecked, CheckState.Checked}, Global.StudyMinder4.My.MyProject.Forms.FormOptions.HolidaysCheckedList.Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem)().Select(Function(i) i.CheckState))
+            Assert.Equal({"Canada|Unchecked", "New Zealand|Checked"}, Global.StudyMinder4.My.MyProject.Forms.FormOptions.HolidaysCheckedList.Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem)().Select(Function(i) CStr(i.Value) & "|" & i.CheckState.ToString()))
             Assert.Equal({"Waitangi Day"}, start.Main.Scheduler.WorkDays.OfType(Of DevExpress.Schedule.Holiday)().Select(Function(h) h.DisplayName))
         End Using
     End Sub
@@ -236,6 +247,7 @@ Public Class OptionsTests
         Using home As New TempHome(), start As New MainStart()
             StartProgram(start)
             Dim main As FormMain = start.Main
+            main.NavGroupFourth.Expanded = True
             main.ActionButtonFourth.PerformClick()
             Dim minutes As String = main.InfoLabelFourth.Text
             main.ActionButtonFourth.PerformClick()

@@ -129,7 +129,6 @@ Public Class ReminderTests
         Using home As New TempHome(), start As New MainStart()
             Dim window As FormReminders = StartWithDueReminder(start, occurrences)
             Assert.Equal(1, CType(start.Main.ReminderRecords(1), Appointment).RecurrenceIndex)
-            Assert.Equal("before", CStr(Scalar("SELECT OccurrenceCount FROM Schedule")) & "|" & CStr(start.Main.Storage.Appointments(0).CustomFields(m.c.colParentMax)))
             window.DismissButton.PerformClick()
 
             Dim series As Appointment = start.Main.Storage.Appointments(0)

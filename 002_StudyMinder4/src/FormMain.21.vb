@@ -6,7 +6,7 @@ Partial Public NotInheritable Class FormMain
     ' The new-item commands of the calendar menu (BuildSchedulerPopupMenu) and of the ribbon: each sets
     ' the kind the chooser would give, so InitNewAppointment skips the chooser while _isBusy is set, then
     ' opens the editor.
-    Private Sub MyNewAssignment(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub MyNewAssignment(ByVal sender As Object, ByVal e As EventArgs) Handles NewAppointmentButton.ItemClick
         NewAppointmentOfKind(0)
     End Sub
 

@@ -109,7 +109,7 @@ Partial Public NotInheritable Class FormMain
                                     ' and it is skipped.
                                     If qryapps(i).RecurrenceIndex >= 0 AndAlso apprem.AlertOccurrenceIndex >= 0 Then
                                         If apprem.AlertOccurrenceIndex - 1 = qryapps(i).RecurrenceIndex Then
-                                            If qryapps(i).RecurrencePattern.CustomFields.Item(m.c.colParentMax) < qryapps(i).RecurrenceIndex Then
+                                            If qryapps(i).RecurrencePattern.CustomFields.Item("iAlertOccurrenceIndex") < qryapps(i).RecurrenceIndex Then
                                                 AlertedAppointments.Add(qryapps(i))
                                                 _alertCount = _alertCount + 1
                                             End If
@@ -126,7 +126,7 @@ Partial Public NotInheritable Class FormMain
                                     ' can be added, and only if the stored index is below 4. This
                                     ' check runs without the term filter.
                                     If qryapps(i).RecurrenceIndex = qryapps(i).RecurrenceInfo.OccurrenceCount - 1 Then
-                                        If qryapps(i).RecurrencePattern.CustomFields.Item(m.c.colParentMax) < qryapps(i).RecurrenceIndex Then
+                                        If qryapps(i).RecurrencePattern.CustomFields.Item("iAlertOccurrenceIndex") < qryapps(i).RecurrenceIndex Then
 
                                             AlertedAppointments.Add(qryapps(i))
                                             _alertCount = _alertCount + 1
@@ -167,7 +167,7 @@ Partial Public NotInheritable Class FormMain
             'Make sure only if this appointment's term type is set to current term, add it
             If (e.AlertNotifications.Item(i).ActualAppointment.CustomFields.Item("AppointmentType") = 0 _
                 Or e.AlertNotifications.Item(i).ActualAppointment.CustomFields.Item("AppointmentType") = CurrentUserId) Then
-                ' Writing RecurrenceIndex into the pattern's colParentMax stops CollectRecurringAlerts
+                ' Writing RecurrenceIndex into iAlertOccurrenceIndex stops CollectRecurringAlerts
                 ' from adding this occurrence again.
                 If e.AlertNotifications.Item(i).ActualAppointment.IsRecurring Then 'recurring
                     'this line of code adds the current alert occurrence index to the recurring reminder variable
