@@ -101,7 +101,8 @@ Public Class ListTests
         GetType(DevExpress.XtraGrid.Views.Base.ColumnView).GetMethod("ShowEditor", Hidden).Invoke(view, Nothing)
         Dim editor = CType(GetType(DevExpress.XtraGrid.Views.Base.ColumnView).GetField("Editor", Hidden).GetValue(view), DevExpress.XtraEditors.BaseEdit)
         If editor Is Nothing Then Return False
-        editor.EditValue = value
+        Dim picker As DateTimePicker = editor.Controls.OfType(Of DateTimePicker)().SingleOrDefault()
+        If picker Is Nothing Then editor.EditValue = value Else picker.Value = CDate(value)
         Return True
     End Function
 
@@ -177,7 +178,7 @@ Public Class ListTests
     End Sub
 
     ' Assignment grid: score and total give the percent and the grade (from the class's notes), ticking Done gives
-    ' 100% and no time left; leaving the row saves the row. The command column copies (stored at once; the new ID is
+    ' 100% and no time left; leaving the row saves the row; a new date keeps the time and moves the end along. The command column copies (stored at once; the new ID is
     ' fetched with a hidden query, which fails with a message) and deletes after Yes, in either grid.
     <Fact>
     Public Sub AssignmentEditsAndCommandsAreSaved()
@@ -194,6 +195,11 @@ Public Class ListTests
             Assert.Equal({percent, App.ResourceStrings.GetString(24167), App.ResourceStrings.GetString(25499)}, {Cell(view, 0, 1975), Cell(view, 0, 1918), Cell(view, 0, 1841)})
             Assert.Equal({"Essay|3|4|" & percent & "|" & App.ResourceStrings.GetString(24167) & "|True|" & App.ResourceStrings.GetString(25499) & "|" & CStr(Rule(main, "ComputeAdjustedTime", "0130", "0", "True"))},
                          Query("SELECT Subject, Score, Total, GradePercent, Grade, Done, PercentComplete, TimeLeft FROM Schedule WHERE Subject = 'Essay'"))
+
+            Dim quiz As Date = Today.AddDays(3).AddHours(9)
+            EditCell(main.MainGrid, view, Column(view, 26572), 1, Today.AddDays(3))
+            view.FocusedRowHandle = 0
+            Assert.Equal({Convert.ToString(quiz) & "|" & Convert.ToString(quiz.AddMinutes(10))}, Query("SELECT StartDate, EndDate FROM Schedule WHERE Subject = 'Quiz'"))
 
             Dim texts = Work(Sub() EditCell(main.MainGrid, view, Column(view, 24242), Handle(view, "Quiz"), 1))
             Assert.Contains(App.ResourceStrings.GetString(70296), Assert.Single(texts))

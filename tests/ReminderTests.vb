@@ -39,6 +39,8 @@ Public Class ReminderTests
         End If
         Scalar("INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet, OccurrenceCount, ReminderSet, ReminderInfo, RecurrenceInfo) " &
                "VALUES (0, @p0, 'Essay', @p1, @p2, 0, 0, 22, 1, 2, 0, 1, -1, 1, @p3, @p4)", If(occurrences > 0, 1, 0), first, first.AddHours(1), reminder.ToString(), series)
+        Scalar("INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet, OccurrenceCount, ReminderSet, ReminderInfo) " &
+               "VALUES (0, 0, 'Two', @p0, @p1, 0, 0, 22, 1, 2, 0, 1, -1, 1, @p2)", first.AddMinutes(1), first.AddHours(1), reminder.ToString())
         start.Close()
 
         start.Start()
@@ -136,6 +138,19 @@ Public Class ReminderTests
             Assert.Equal(1, CInt(Scalar("SELECT OccurrenceCount FROM Schedule")))
             GetType(FormMain).GetMethod("CollectRecurringAlerts", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(start.Main, Nothing)
             Assert.Equal(0, start.Main.ReminderRecords.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TmpDismissAll()
+        Using home As New TempHome(), start As New MainStart()
+            Dim window As FormReminders = StartWithDueReminder(start)
+            Dim recs = start.Main.ReminderRecords.Cast(Of Appointment)().ToList()
+            Dim storedF = GetType(Appointment).GetField("Stored", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Dim texts2 = Dialogs.Answer(Sub() window.DismissAllButton.PerformClick(), DialogResult.Yes)
+            Dim info = String.Join(";", recs.Select(Function(a) a.Subject & "," & storedF.GetValue(a).ToString() & "," & Convert.ToString(a.CustomFields(m.c.colIndex)) & "," & a.HasReminder))
+            Dim info2 = String.Join(";", Enumerable.Range(0, start.Main.Storage.Appointments.Count).Select(Function(i) start.Main.Storage.Appointments(i)).Select(Function(a) a.Subject & "," & storedF.GetValue(a).ToString() & "," & Convert.ToString(a.CustomFields(m.c.colIndex)) & "," & a.HasReminder & "," & recs.Contains(a)))
+            Assert.Equal("x", info & " || " & info2 & " || " & Convert.ToString(Scalar("SELECT group_concat(ReminderSet) FROM Schedule")))
         End Using
     End Sub
 

@@ -383,6 +383,7 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
+    ' The date is edited; the time of day of EditValue is kept.
     Public Class DateEdit
         Inherits BaseEdit
 
@@ -392,7 +393,7 @@ Namespace DevExpress.XtraEditors
 
         Friend Sub New(properties As RepositoryItemDateEdit)
             MyBase.New(properties, New DateTimePicker With {.Format = DateTimePickerFormat.Short})
-            AddHandler Picker.ValueChanged, Sub(s, e) BoxValueChanged(Picker.Value.Date)
+            AddHandler Picker.ValueChanged, Sub(s, e) BoxValueChanged(Picker.Value.Date + If(TypeOf EditValue Is Date, CDate(EditValue).TimeOfDay, TimeSpan.Zero))
         End Sub
 
         Private ReadOnly Property Picker As DateTimePicker
