@@ -22,9 +22,10 @@ Public Class ReminderTests
 
     ' The program started a second time on a term "Fall" with its class, holding one assignment "Essay" of that class
     ' that starts in a minute with a reminder 5 minutes before it (so due now), stored as the scheduler stores it; a
-    ' series when occurrences > 0: daily from yesterday, that many times, its reminder on today's occurrence (index 1).
-    ' Returns the Reminders window once the program has raised it.
-    Private Shared Function StartWithDueReminder(start As MainStart, Optional occurrences As Integer = 0) As FormReminders
+    ' series when occurrences > 0: daily from yesterday, that many times, its reminder on today's occurrence (index 1);
+    ' and a second one like it a minute later when second is given. Returns the Reminders window once the program has
+    ' raised it.
+    Private Shared Function StartWithDueReminder(start As MainStart, Optional occurrences As Integer = 0, Optional second As String = Nothing) As FormReminders
         start.Start()
         start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
         Scalar("INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p1, 0)", Today.AddDays(-30), Today.AddDays(60))
@@ -39,8 +40,10 @@ Public Class ReminderTests
         End If
         Scalar("INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet, OccurrenceCount, ReminderSet, ReminderInfo, RecurrenceInfo) " &
                "VALUES (0, @p0, 'Essay', @p1, @p2, 0, 0, 22, 1, 2, 0, 1, -1, 1, @p3, @p4)", If(occurrences > 0, 1, 0), first, first.AddHours(1), reminder.ToString(), series)
-        Scalar("INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet, OccurrenceCount, ReminderSet, ReminderInfo) " &
-               "VALUES (0, 0, 'Two', @p0, @p1, 0, 0, 22, 1, 2, 0, 1, -1, 1, @p2)", first.AddMinutes(1), first.AddHours(1), reminder.ToString())
+        If second IsNot Nothing Then
+            Scalar("INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet, OccurrenceCount, ReminderSet, ReminderInfo) " &
+                   "VALUES (0, 0, @p0, @p1, @p2, 0, 0, 22, 1, 2, 0, 1, -1, 1, @p3)", second, first.AddMinutes(1), first.AddHours(1), reminder.ToString())
+        End If
         start.Close()
 
         start.Start()
@@ -105,6 +108,18 @@ Public Class ReminderTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DismissAllDismissesEveryReminder()
+        Using home As New TempHome(), start As New MainStart()
+            Dim window As FormReminders = StartWithDueReminder(start, second:="Lab report")
+            Assert.Equal(2, window.GridView.DataRowCount)
+
+            Assert.Equal({"Dismiss all reminders?"}, Dialogs.Press(window, "btnDismissAll", DialogResult.Yes))
+            Assert.Equal(0, window.GridView.DataRowCount)
+            Assert.Equal({"0", "0", "0"}, {Scalar("SELECT COUNT(ReminderInfo) FROM Schedule"), Scalar("SELECT MAX(ReminderSet) FROM Schedule"), Scalar("SELECT MIN(ReminderSet) FROM Schedule")}.Select(AddressOf Convert.ToString))
+        End Using
+    End Sub
+
     ' The combo's choices, as SnoozeReminder reads them when one is picked.
     <Theory>
     <InlineData("5 minutes", 5)>
@@ -138,19 +153,6 @@ Public Class ReminderTests
             Assert.Equal(1, CInt(Scalar("SELECT OccurrenceCount FROM Schedule")))
             GetType(FormMain).GetMethod("CollectRecurringAlerts", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(start.Main, Nothing)
             Assert.Equal(0, start.Main.ReminderRecords.Count)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub TmpDismissAll()
-        Using home As New TempHome(), start As New MainStart()
-            Dim window As FormReminders = StartWithDueReminder(start)
-            Dim recs = start.Main.ReminderRecords.Cast(Of Appointment)().ToList()
-            Dim storedF = GetType(Appointment).GetField("Stored", BindingFlags.Instance Or BindingFlags.NonPublic)
-            Dim texts2 = Dialogs.Answer(Sub() window.DismissAllButton.PerformClick(), DialogResult.Yes)
-            Dim info = String.Join(";", recs.Select(Function(a) a.Subject & "," & storedF.GetValue(a).ToString() & "," & Convert.ToString(a.CustomFields(m.c.colIndex)) & "," & a.HasReminder))
-            Dim info2 = String.Join(";", Enumerable.Range(0, start.Main.Storage.Appointments.Count).Select(Function(i) start.Main.Storage.Appointments(i)).Select(Function(a) a.Subject & "," & storedF.GetValue(a).ToString() & "," & Convert.ToString(a.CustomFields(m.c.colIndex)) & "," & a.HasReminder & "," & recs.Contains(a)))
-            Assert.Equal("x", info & " || " & info2 & " || " & Convert.ToString(Scalar("SELECT group_concat(ReminderSet) FROM Schedule")))
         End Using
     End Sub
 

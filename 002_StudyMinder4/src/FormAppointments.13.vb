@@ -30,7 +30,8 @@ Partial Public NotInheritable Class FormAppointments
 
     ''' <summary>
     ''' On closing, Mono validates every editor of the form, where the .NET Framework validates only the
-    ''' active one: the form keeps the latter, so closing runs only the active editor's Validating.
+    ''' active one: the form keeps the latter (Mono's Validate checks none), so closing does not run every
+    ''' editor's Validating.
     ''' </summary>
     Public Overrides Function ValidateChildren() As Boolean
         Return Validate()

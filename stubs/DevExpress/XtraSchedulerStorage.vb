@@ -295,10 +295,9 @@ Namespace DevExpress.XtraScheduler
             _owner.OnAppointmentsChanged(AppointmentChange.Deleted, apt)
         End Sub
 
+        ' The change is written before rows changed elsewhere are read again, so that reading them keeps it.
         Friend Sub WriteBack(apt As Appointment)
-            EnsureLoaded()
-            If Not apt.Stored Then Return
-            If apt.Row IsNot Nothing Then
+            If apt.Stored AndAlso apt.Row IsNot Nothing AndAlso apt.Row.RowState <> DataRowState.Deleted Then
                 _writing = True
                 Try
                     WriteRow(apt, apt.Row)
@@ -306,6 +305,8 @@ Namespace DevExpress.XtraScheduler
                     _writing = False
                 End Try
             End If
+            EnsureLoaded()
+            If Not apt.Stored Then Return
             _owner.OnAppointmentsChanged(AppointmentChange.Changed, apt)
         End Sub
 
