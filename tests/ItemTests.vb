@@ -89,9 +89,9 @@ Public Class ItemTests
     End Sub
 
     ' A task added in the calendar (its kind chosen in FormKind), an assignment from the calendar menu, the stored
-    ' assignment edited and the stored task deleted in the editor: each is in Schedule at once. A new row's ID is
-    ' fetched with the program's own query, a hidden string: that fails with a message, and the row keeps its
-    ' temporary ID; so the item that the first start's closing adds and removes again stays (row 3).
+    ' assignment edited and the stored task deleted in the editor: each is in Schedule at once. The program's own ID
+    ' query is a hidden string and fails with a message, but the adapter gives a new row its ID, so a new item can be
+    ' edited in the same session and the item that the first start's closing adds and removes again is gone.
     <Fact>
     Public Sub AddEditAndDeleteItems()
         Using home As New TempHome(), start As New MainStart()
@@ -110,6 +110,11 @@ Public Class ItemTests
                       form.ClassComboBox.SelectedIndex = 0
                       form.ConfirmButton.PerformClick()
                   End Sub)
+            Drive(Sub() Open(main, "Quiz"),
+                  Sub(form)
+                      form.SubjectEdit.Text = "Quiz 2"
+                      form.ConfirmButton.PerformClick()
+                  End Sub)
             Drive(Sub() Open(main, "Essay"),
                   Sub(form)
                       form.SubjectEdit.Text = "Long essay"
@@ -117,8 +122,8 @@ Public Class ItemTests
                   End Sub)
             Drive(Sub() Open(main, "Laundry"), Sub(form) form.CancelButton.PerformClick(), DialogResult.Yes)
 
-            Assert.Equal({"0|Long essay|1|2|22", "3||||0", "4|Call home|-1|-1|0", "0|Quiz|1|2|22"}, Rows())
-            Assert.Equal(2, main.Database.Tables(App.ResourceStrings.GetString(23961)).Select("[" & App.ResourceStrings.GetString(1272) & "] < 0").Length)
+            Assert.Equal({"0|Long essay|1|2|22", "4|Call home|-1|-1|0", "0|Quiz 2|1|2|22"}, Rows())
+            Assert.Equal(0, main.Database.Tables(App.ResourceStrings.GetString(23961)).Select("[" & App.ResourceStrings.GetString(1272) & "] < 0").Length)
         End Using
     End Sub
 

@@ -102,8 +102,11 @@ Namespace studyminderdataDataSetTableAdapters
                 "abel, @ResourceID, @RecurrenceInfo, @OccurrenceCount, @ReminderInfo, @ReminderTi"& _ 
                 "me, @ReminderSet, @ClassID, @TermID, @DueDate, @Priority, @EstTime, @PercentComp"& _ 
                 "lete, @Done, @DateSet, @Score, @Total, @Grade, @AssignmentType, @TimeLeft, @Grad"& _ 
-                "ePercent, @RTFDescription, @ScheduleTBD1, @ScheduleTBD2, @ScheduleTBD3)"
+                "ePercent, @RTFDescription, @ScheduleTBD1, @ScheduleTBD2, @ScheduleTBD3);"& _ 
+                "SELECT [ID] FROM [Schedule] WHERE ([ID] = last_insert_rowid())"
             Me._adapter.InsertCommand.CommandType = Global.System.Data.CommandType.Text
+            'the new row takes the ID the database gave it, as a refreshing table adapter does
+            Me._adapter.InsertCommand.UpdatedRowSource = Global.System.Data.UpdateRowSource.FirstReturnedRecord
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.SqlServerCe.SqlCeParameter("@Kind", Global.System.Data.SqlDbType.Int, 0, Global.System.Data.ParameterDirection.Input, true, CType(0,Byte), CType(0,Byte), "Kind", Global.System.Data.DataRowVersion.Current, Nothing))
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.SqlServerCe.SqlCeParameter("@Type", Global.System.Data.SqlDbType.Int, 0, Global.System.Data.ParameterDirection.Input, true, CType(0,Byte), CType(0,Byte), "Type", Global.System.Data.DataRowVersion.Current, Nothing))
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.SqlServerCe.SqlCeParameter("@StartDate", Global.System.Data.SqlDbType.DateTime, 0, Global.System.Data.ParameterDirection.Input, true, CType(0,Byte), CType(0,Byte), "StartDate", Global.System.Data.DataRowVersion.Current, Nothing))
