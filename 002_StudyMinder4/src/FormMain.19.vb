@@ -50,6 +50,7 @@ Partial Public NotInheritable Class FormMain
         Me.AboutButton = New DevExpress.XtraBars.BarButtonItem()
         Me.PrimaryButton = New DevExpress.XtraBars.BarButtonItem()
         Me.OptionsButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.BarButtonReminders = New DevExpress.XtraBars.BarButtonItem()
         Me.RibbonButtonSixth = New DevExpress.XtraBars.BarButtonItem()
         Me.DeleteButton2 = New DevExpress.XtraBars.BarButtonItem()
         Me.SkinGalleryItem = New DevExpress.XtraBars.RibbonGalleryBarItem()
@@ -235,6 +236,7 @@ Partial Public NotInheritable Class FormMain
         Me.AboutButton.Caption = "Terms"
         Me.PrimaryButton.Caption = "Labels"
         Me.OptionsButton.Caption = "Options"
+        Me.BarButtonReminders.Caption = "Reminders"
         Me.RibbonButtonSixth.Caption = "GPA"
         Me.DeleteButton2.Caption = "Data Folder"
         Me.SkinGalleryItem.Caption = "Skins"
@@ -259,6 +261,7 @@ Partial Public NotInheritable Class FormMain
         Me.ViewGroup.ItemLinks.Add(Me.RibbonCheckSecond)
         Me.ViewGroup.ItemLinks.Add(Me.RibbonCheckThird)
         Me.ViewGroup.ItemLinks.Add(Me.ToggleCheckItem)
+        Me.ViewGroup.ItemLinks.Add(Me.BarButtonReminders)
         Me.AppointmentGroup.ItemLinks.Add(Me.NewAppointmentButton)
         Me.AppointmentGroup.ItemLinks.Add(Me.SecondaryButton)
         Me.AppointmentGroup.ItemLinks.Add(Me.TertiaryButton)
