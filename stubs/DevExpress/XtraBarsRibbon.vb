@@ -51,7 +51,7 @@ Namespace DevExpress.XtraBars.Ribbon
 
     Public Class RibbonPage
         Inherits TabPage
-        Private ReadOnly _panel As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .WrapContents = False}
+        Private ReadOnly _panel As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .WrapContents = True}
 
         Public Sub New()
             Controls.Add(_panel)

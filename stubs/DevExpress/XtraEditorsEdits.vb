@@ -152,6 +152,8 @@ Namespace DevExpress.XtraEditors
         Friend Sub New(properties As RepositoryItemSpinEdit)
             MyBase.New(properties, New NumericUpDown)
             AddHandler Spinner.ValueChanged, Sub(s, e) BoxValueChanged(Spinner.Value)
+            ' A typed number counts at once, before the box itself takes it on leaving.
+            AddHandler Spinner.TextChanged, Sub(s, e) TypedValueChanged()
             ApplyProperties()
             MyBase.EditValue = 0D
         End Sub
@@ -179,6 +181,11 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub ShowEditValue()
             Spinner.Value = Math.Max(Spinner.Minimum, Math.Min(Spinner.Maximum, Value))
+        End Sub
+
+        Private Sub TypedValueChanged()
+            Dim typed As Decimal
+            If Decimal.TryParse(Spinner.Text, typed) AndAlso typed >= Spinner.Minimum AndAlso typed <= Spinner.Maximum Then BoxValueChanged(typed)
         End Sub
 
         ' MinValue = MaxValue (both 0 by default) means no limit.
