@@ -6,16 +6,6 @@ Imports Xunit
 
 Public Class GpaTests
 
-    Private Shared Sub Execute(sql As String, ParamArray values() As Object)
-        Using connection As New SqlCeConnection("Data Source=" & MainStart.Database), command As New SqlCeCommand(sql, connection)
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.Add(New SqlCeParameter() With {.ParameterName = "@p" & i, .Value = values(i)})
-            Next
-            connection.Open()
-            command.ExecuteNonQuery()
-        End Using
-    End Sub
-
     ''' <summary>
     ''' A first start (the term prompt cancelled; the trial's record is term 1), then the term "Fall" (ID 2) and a deleted
     ''' term of that name (ID 3) put in its database, and the next start run.
@@ -23,19 +13,19 @@ Public Class GpaTests
     Private Shared Sub StartWithTerm(start As MainStart, addItems As Action)
         start.Start()
         start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
-        Execute("INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p1, 0)", Today.AddDays(-30), Today.AddDays(60))
-        Execute("INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p0, 1)", Today)
+        MainStart.Execute("INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p1, 0)", Today.AddDays(-30), Today.AddDays(60))
+        MainStart.Execute("INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p0, 1)", Today)
         addItems()
         start.Close()
         start.Start()
     End Sub
 
     Private Shared Sub AddClass(term As Integer, name As String, credits As Integer, notes As String)
-        Execute("INSERT INTO Classes (TermID, ClassName, Credits, BackColor, Notes, Deleted) VALUES (@p0, @p1, @p2, '#FF0000', @p3, 0)", term, name, credits, notes)
+        MainStart.Execute("INSERT INTO Classes (TermID, ClassName, Credits, BackColor, Notes, Deleted) VALUES (@p0, @p1, @p2, '#FF0000', @p3, 0)", term, name, credits, notes)
     End Sub
 
     Private Shared Sub AddAssignment(classId As Integer, estTime As String, score As String, total As String)
-        Execute("INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet, EstTime, Score, Total) VALUES (0, 0, 'Work', @p0, @p0, 0, 0, 22, @p1, 2, 0, 1, @p2, @p3, @p4)", Today.AddHours(9), classId, estTime, score, total)
+        MainStart.Execute("INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet, EstTime, Score, Total) VALUES (0, 0, 'Work', @p0, @p0, 0, 0, 22, @p1, 2, 0, 1, @p2, @p3, @p4)", Today.AddHours(9), classId, estTime, score, total)
     End Sub
 
     ''' <summary>Shows the main window, clicks its GPA button and returns the GPA page (credits, items, study time, GPA).</summary>

@@ -59,8 +59,7 @@ Public Class ItemTests
                         ElseIf TypeOf shown Is FormKind Then
                             DirectCast(shown, FormKind).TaskButton.PerformClick()
                         Else
-                            Dim field As FieldInfo = shown.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                            texts.Add(If(field Is Nothing, shown.Text, CStr(field.GetValue(shown))))
+                            texts.Add(MessageText(shown))
                             shown.DialogResult = If(texts.Count <= answers.Length, answers(texts.Count - 1), DialogResult.OK)
                         End If
                     Next

@@ -71,8 +71,7 @@ Public Class ListTests
                             editor.BeginInvoke(New Action(AddressOf editor.Close))
                             Continue For
                         End If
-                        Dim field As FieldInfo = shown.GetType().GetField("msgbox_text", Hidden)
-                        texts.Add(If(TypeOf shown Is PrintPreviewDialog, "preview", If(field Is Nothing, shown.Text, CStr(field.GetValue(shown)))))
+                        texts.Add(If(TypeOf shown Is PrintPreviewDialog, "preview", MessageText(shown)))
                         Dim answer As DialogResult = If(texts.Count <= answers.Length, answers(texts.Count - 1), DialogResult.OK)
                         shown.BeginInvoke(Sub() shown.DialogResult = answer)
                     Next

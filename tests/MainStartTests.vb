@@ -48,6 +48,17 @@ Public NotInheritable Class MainStart
         End Get
     End Property
 
+    ''' <summary>Runs one statement on the user database, values as @p0, @p1, ….</summary>
+    Public Shared Sub Execute(sql As String, ParamArray values() As Object)
+        Using connection As New SqlCeConnection("Data Source=" & Database), command As New SqlCeCommand(sql, connection)
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.Add(New SqlCeParameter() With {.ParameterName = "@p" & i, .Value = values(i)})
+            Next
+            connection.Open()
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Runs the start-up handler. The application object is left unconstructed: constructed, it would take over
     ''' the test run's unhandled exceptions (its handler shows the error window and ends the process).

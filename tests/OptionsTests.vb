@@ -13,16 +13,6 @@ Public Class OptionsTests
 
     Private Shared ReadOnly Settings As Global.StudyMinder4.My.MySettings = Global.StudyMinder4.My.Settings
 
-    Private Shared Sub Execute(sql As String, ParamArray values() As Object)
-        Using connection As New SqlCeConnection("Data Source=" & MainStart.Database), command As New SqlCeCommand(sql, connection)
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.Add(New SqlCeParameter() With {.ParameterName = "@p" & i, .Value = values(i)})
-            Next
-            connection.Open()
-            command.ExecuteNonQuery()
-        End Using
-    End Sub
-
     ''' <summary>
     ''' Runs action while a timer works the dialogs it opens, as the user does on the shown dialog: a dialog of type T
     ''' gets onDialog, the others (message boxes) get answers in order (OK past the end). Returns the others' texts. A
@@ -48,8 +38,7 @@ Public Class OptionsTests
                                     End Try
                                 End Sub)
                         Else
-                            Dim field As FieldInfo = shown.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                            texts.Add(If(field Is Nothing, shown.Text, CStr(field.GetValue(shown))))
+                            texts.Add(MessageText(shown))
                             shown.DialogResult = If(texts.Count <= answers.Length, answers(texts.Count - 1), DialogResult.OK)
                         End If
                     Next
@@ -222,12 +211,12 @@ Public Class OptionsTests
     Public Sub StatisticsSumTheOpenSessions()
         Using home As New TempHome(), start As New MainStart()
             StartProgram(start)
-            Execute("INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p1, 0)", Today.AddDays(-30), Today.AddDays(60))
-            Execute("INSERT INTO Classes (TermID, ClassName, BackColor, Deleted) VALUES (2, 'Math', '#FF0000', 0)")
-            Execute("INSERT INTO Classes (TermID, ClassName, BackColor, Deleted) VALUES (2, 'Art', '#0000FF', 1)")
+            MainStart.Execute("INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p1, 0)", Today.AddDays(-30), Today.AddDays(60))
+            MainStart.Execute("INSERT INTO Classes (TermID, ClassName, BackColor, Deleted) VALUES (2, 'Math', '#FF0000', 0)")
+            MainStart.Execute("INSERT INTO Classes (TermID, ClassName, BackColor, Deleted) VALUES (2, 'Art', '#0000FF', 1)")
             For Each row As Object() In {New Object() {0, 1, "0100", 0, 0}, New Object() {0, 1, "0400", 3, 0}, New Object() {0, 1, "0200", 0, 1},
                                          New Object() {1, 1, "0200", 0, 0}, New Object() {0, 2, "0200", 0, 0}}
-                Execute("INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet, TimeLeft) " &
+                MainStart.Execute("INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet, TimeLeft) " &
                         "VALUES (@p0, 0, 'Study', @p1, @p1, 0, 0, 22, @p2, 2, @p3, 1, @p4)", row(0), Today.AddDays(CInt(row(3))).AddHours(9), row(1), row(4) = 1, row(2))
             Next
             start.Close()

@@ -64,9 +64,7 @@ Public Module Dialogs
                 Sub()
                     For Each dialog As Form In Application.OpenForms.Cast(Of Form)().ToList()
                         If dialog.Modal AndAlso seen.Add(dialog) Then
-                            ' Mono's message box draws its text itself and keeps it in msgbox_text.
-                            Dim field As FieldInfo = dialog.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                            texts.Add(If(field Is Nothing, dialog.Text, CStr(field.GetValue(dialog))))
+                            texts.Add(MessageText(dialog))
                             dialog.DialogResult = If(texts.Count <= answers.Length, answers(texts.Count - 1), DialogResult.OK)
                         End If
                     Next
@@ -75,6 +73,12 @@ Public Module Dialogs
             action()
         End Using
         Return texts
+    End Function
+
+    ''' <summary>A dialog's text: Mono's message box draws its text itself and keeps it in msgbox_text.</summary>
+    Public Function MessageText(dialog As Form) As String
+        Dim field As FieldInfo = dialog.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Return If(field Is Nothing, dialog.Text, CStr(field.GetValue(dialog)))
     End Function
 
     ''' <summary>Presses the named button of a shown form, answering the dialogs it opens as Answer does.</summary>
