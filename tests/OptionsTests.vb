@@ -91,15 +91,14 @@ Public Class OptionsTests
         End Using
     End Sub
 
-    ' The holiday locations come from the holidays file; a ticked location is saved, puts its holidays among the
-    ' calendar's work days, where the day header shows them, and is ticked again at the next start.
+    ' The holiday locations come from the holiday file shipped beside the program; a ticked location is saved, puts its
+    ' holidays, and only them, among the calendar's work days, where the day header shows them, and is ticked again at
+    ' the next start.
     <Fact>
     Public Sub TickedHolidayLocationsShowInTheCalendarAndAreKept()
         Using home As New TempHome(), start As New MainStart()
-            Dim file As String = Path.Combine(home.Folder, "holidays.hol")
-            IO.File.WriteAllLines(file, {"[Canada] 2", "Canada Day,2026/7/1", "Boxing Day,2026/12/26", "[New Zealand] 1", "Waitangi Day,2026/2/6"})
+            Dim zealand As String() = {"Waitangi Day", "ANZAC Day", "Waitangi Day"}
             start.Start()
-            start.Main.filepathHolidays = file
             start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
 
             Dim items As String() = Nothing
@@ -110,22 +109,21 @@ Public Class OptionsTests
                     f.OkButton.PerformClick()
                 End Sub)
 
-            Assert.Equal({"Canada|Unchecked", "New Zealand|Unchecked"}, items)
+            Assert.Equal({"Canada|Unchecked", "New Zealand|Unchecked", "United Kingdom|Unchecked"}, items)
             Assert.Equal("New Zealand", Settings.HolidayLocations)
             Dim scheduler = start.Main.Scheduler
-            Assert.Equal({"Waitangi Day"}, scheduler.WorkDays.OfType(Of DevExpress.Schedule.Holiday)().Select(Function(h) h.DisplayName))
+            Assert.Equal(zealand, scheduler.WorkDays.OfType(Of DevExpress.Schedule.Holiday)().Select(Function(h) h.DisplayName))
             start.Main.RibbonCheckSecond.PerformClick()
-            scheduler.Start = New Date(2026, 2, 6)
+            scheduler.Start = New Date(2027, 2, 6)
             scheduler.RefreshData()
-            Dim header As ListViewItem = scheduler.Controls.OfType(Of ListView)().Single().Items.Cast(Of ListViewItem)().Single(Function(i) Equals(i.Tag, New Date(2026, 2, 6)))
+            Dim header As ListViewItem = scheduler.Controls.OfType(Of ListView)().Single().Items.Cast(Of ListViewItem)().Single(Function(i) Equals(i.Tag, New Date(2027, 2, 6)))
             Assert.Equal({App.ResourceStrings.GetString(70250), Color.DarkRed.ToArgb().ToString()}, {header.SubItems(1).Text, header.ForeColor.ToArgb().ToString()})
 
             start.Close()
             start.Start()
-            start.Main.filepathHolidays = file
             start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
-            Assert.Equal({"Canada|Unchecked", "New Zealand|Checked"}, Global.StudyMinder4.My.MyProject.Forms.FormOptions.HolidaysCheckedList.Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem)().Select(Function(i) CStr(i.Value) & "|" & i.CheckState.ToString()))
-            Assert.Equal({"Waitangi Day"}, start.Main.Scheduler.WorkDays.OfType(Of DevExpress.Schedule.Holiday)().Select(Function(h) h.DisplayName))
+            Assert.Equal({"Canada|Unchecked", "New Zealand|Checked", "United Kingdom|Unchecked"}, Global.StudyMinder4.My.MyProject.Forms.FormOptions.HolidaysCheckedList.Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem)().Select(Function(i) CStr(i.Value) & "|" & i.CheckState.ToString()))
+            Assert.Equal(zealand, start.Main.Scheduler.WorkDays.OfType(Of DevExpress.Schedule.Holiday)().Select(Function(h) h.DisplayName))
         End Using
     End Sub
 

@@ -194,7 +194,7 @@ Partial Public NotInheritable Class FormMain
     ' State that only the AppOptions callers keep.
     Friend CurrentClassName As String = ""
     Friend WasLoadedIntoList As Boolean = False
-    Friend filepathHolidays As String = ""
+    Friend filepathHolidays As String = My.Application.Info.DirectoryPath & "\Holidays.hol"
     Friend ShowToolTips As Boolean = True
     Friend SuppressMessage As Boolean = False
     Friend CGPA As Boolean = False
