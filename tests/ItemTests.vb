@@ -152,6 +152,38 @@ Public Class ItemTests
         End Using
     End Sub
 
+    ' On a term without classes a new assignment opens with no class picked; saving says so, keeps the editor open
+    ' and stores nothing.
+    <Fact>
+    Public Sub NewAssignmentOnATermWithoutClasses()
+        Using home As New TempHome(), start As New MainStart()
+            start.Start()
+            start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
+            Using connection As New SqlCeConnection("Data Source=" & MainStart.Database), command As New SqlCeCommand("INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Winter', @p0, @p0, 0)", connection)
+                command.Parameters.Add(New SqlCeParameter() With {.ParameterName = "@p0", .Value = Today})
+                connection.Open()
+                command.ExecuteNonQuery()
+            End Using
+            start.Close()
+            start.Start()
+            start.Show()
+            Dim selected As Integer, stayed As Boolean
+            Dim texts = Drive(Sub() Invoke(start.Main, GetType(FormMain), "MyNewAssignment", start.Main, EventArgs.Empty),
+                              Sub(form)
+                                  selected = form.ClassComboBox.SelectedIndex
+                                  form.SubjectEdit.Text = "Quiz"
+                                  form.ConfirmButton.PerformClick()
+                                  stayed = form.Visible
+                                  form.Close()
+                              End Sub, DialogResult.OK, DialogResult.No)
+
+            Assert.Equal(-1, selected)
+            Assert.True(stayed)
+            Assert.Equal(App.ResourceStrings.GetString(35994), texts(0))
+            Assert.Empty(Rows())
+        End Using
+    End Sub
+
     ' A task's percent done is kept to a whole 0 to 100 (anything else is 0%), and exactly 0% ticks Done.
     ' An assignment's estimated time is kept to hh:mm (99:59 at most) and its time left is that time less the
     ' percent done, as hours and minutes. Total points that are not a number are refused; 0 gives no grade.

@@ -236,7 +236,7 @@ Namespace DevExpress.XtraEditors
                 Return Combo.SelectedIndex
             End Get
             Set(value As Integer)
-                Combo.SelectedIndex = value
+                Combo.SelectedIndex = If(value < Combo.Items.Count, value, -1)
             End Set
         End Property
 
