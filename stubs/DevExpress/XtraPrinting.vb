@@ -9,14 +9,14 @@ Namespace DevExpress.XtraPrinting
         Inherits Component
 
         Friend Shared Sub ShowPrintPreview(control As Control)
-            Using document As New PrintDocument, preview As New PrintPreviewDialog With {.Document = document}
+            ' The control is copied from the screen as shown: under Mono DrawToBitmap paints none of its child controls.
+            Using document As New PrintDocument, preview As New PrintPreviewDialog With {.Document = document},
+                  image As New Bitmap(Math.Max(1, control.Width), Math.Max(1, control.Height)), g As Graphics = Graphics.FromImage(image)
+                g.CopyFromScreen(control.PointToScreen(Point.Empty), Point.Empty, image.Size)
                 AddHandler document.PrintPage,
                     Sub(s, e)
-                        Using image As New Bitmap(Math.Max(1, control.Width), Math.Max(1, control.Height))
-                            control.DrawToBitmap(image, New Rectangle(Point.Empty, image.Size))
-                            Dim scale = Math.Min(1, Math.Min(e.MarginBounds.Width / image.Width, e.MarginBounds.Height / image.Height))
-                            e.Graphics.DrawImage(image, e.MarginBounds.Left, e.MarginBounds.Top, CSng(image.Width * scale), CSng(image.Height * scale))
-                        End Using
+                        Dim scale = Math.Min(1, Math.Min(e.MarginBounds.Width / image.Width, e.MarginBounds.Height / image.Height))
+                        e.Graphics.DrawImage(image, e.MarginBounds.Left, e.MarginBounds.Top, CSng(image.Width * scale), CSng(image.Height * scale))
                     End Sub
                 preview.ShowDialog(control.FindForm())
             End Using
