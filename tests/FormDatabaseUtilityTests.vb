@@ -10,7 +10,7 @@ Imports Xunit
 ''' </summary>
 Public Class FormDatabaseUtilityTests
 
-    Private Const Folder As String = "StudyMinder4"
+    Private Const Folder As String = "QuadeVik/StudyMinder4"
 
     ' Adds Terms rows through parameters, so that the file spans pages enough to lose some and to shrink.
     Private Shared Sub AddTerms(file As String, count As Integer)

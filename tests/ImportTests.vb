@@ -67,7 +67,7 @@ Public Class ImportTests
     <Fact>
     Public Sub ImportAddsTermsClassesAssignmentsAndTasks()
         Using home As New TempHome(), form As New FormImport()
-            Dim file As String = home.CopySeed("StudyMinder4")
+            Dim file As String = home.CopySeed("QuadeVik/StudyMinder4")
             Using connection As New SqlCeConnection("Data Source=" & file), command As New SqlCeCommand("INSERT INTO [Terms] ([TermName], [Deleted]) VALUES (@p1, 0)", connection)
                 command.Parameters.Add(New SqlCeParameter With {.ParameterName = "@p1", .Value = "fall 2010 (imported)"})
                 connection.Open()

@@ -95,9 +95,9 @@ Public Class FormImport
 
 
     Private Sub FormImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Sets DataDirectory to ApplicationData\StudyMinder4. This must happen before the table
+        ' Sets DataDirectory to ApplicationData\QuadeVik\StudyMinder4. This must happen before the table
         ' adapters below open any connection string that uses |DataDirectory|.
-        AppDomain.CurrentDomain.SetData("DataDirectory", Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\StudyMinder4")
+        AppDomain.CurrentDomain.SetData("DataDirectory", Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\QuadeVik\StudyMinder4")
 
         ' ClearBeforeFill empties each table first, so loading again does not duplicate rows.
         Me.ResourcesTableAdapter.Fill(Me.Studyminder_dataDataSet.Resources)

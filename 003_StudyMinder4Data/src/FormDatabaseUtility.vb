@@ -12,7 +12,7 @@ Public Class FormDatabaseUtility
     '---------------------------
     Private Sub FormDatabaseUtility_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'set the data directory so that settings go to the right place
-        AppDomain.CurrentDomain.SetData("DataDirectory", Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\StudyMinder4")
+        AppDomain.CurrentDomain.SetData("DataDirectory", Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\QuadeVik\StudyMinder4")
 
         GetSizeandLocation()
     End Sub
@@ -27,7 +27,7 @@ Public Class FormDatabaseUtility
         Try
 
             ' Same path as the backup handler builds; keep the two in step.
-            strDBFileName = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\StudyMinder4\" & "studyminder_data.sdf"
+            strDBFileName = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\QuadeVik\StudyMinder4\" & "studyminder_data.sdf"
 
             'check that database file exists
             If My.Computer.FileSystem.FileExists(strDBFileName) = False Then
@@ -120,8 +120,8 @@ Public Class FormDatabaseUtility
         Try
 
             'create backup database
-            Dim strBackupName As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\StudyMinder4\" & "studyminder_data_BACKUP_" & strThisTime & ".sdf"
-            Dim strDBName As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\StudyMinder4\" & "studyminder_data.sdf"
+            Dim strBackupName As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\QuadeVik\StudyMinder4\" & "studyminder_data_BACKUP_" & strThisTime & ".sdf"
+            Dim strDBName As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\QuadeVik\StudyMinder4\" & "studyminder_data.sdf"
 
             ' With overwrite False, a backup name that already exists makes the copy throw rather
             ' than replace it.
