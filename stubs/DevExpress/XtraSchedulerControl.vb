@@ -21,7 +21,7 @@ Namespace DevExpress.XtraScheduler
         Private _selectedDay As Date = Today
         Private _refreshPending As Boolean
         Private ReadOnly _caption As New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleLeft}
-        Private WithEvents _list As New ListView With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True,
+        Private WithEvents _list As New DayList With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True,
             .HideSelection = False, .MultiSelect = False}
         Public Event InitNewAppointment As EventHandler(Of AppointmentEventArgs)
         Public Event EditAppointmentFormShowing As EventHandler(Of AppointmentFormEventArgs)
@@ -307,6 +307,25 @@ Namespace DevExpress.XtraScheduler
         Private Shared Function MenuItem(caption As String, id As SchedulerMenuItemId, click As Action) As SchedulerMenuItem
             Return New SchedulerMenuItem(caption, Sub(s, e) click(), Nothing) With {.Id = id}
         End Function
+    End Class
+
+    ' The day list takes the focus on a click and raises KeyDown before Mono's ListView acts on the key: Mono moves the
+    ' selection on an arrow before any key event, and a click after a dialog closed does not always focus the list.
+    Friend Class DayList
+        Inherits ListView
+
+        Public Overrides Function PreProcessMessage(ByRef msg As Message) As Boolean
+            Const WM_KEYDOWN = &H100
+            If msg.Msg <> WM_KEYDOWN Then Return MyBase.PreProcessMessage(msg)
+            Dim e As New KeyEventArgs(CType(msg.WParam.ToInt32(), Keys) Or ModifierKeys)
+            OnKeyDown(e)
+            Return e.Handled OrElse MyBase.PreProcessMessage(msg)
+        End Function
+
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            Focus()
+            MyBase.OnMouseDown(e)
+        End Sub
     End Class
 
     ' A month calendar; picking a date moves the scheduler to it.
