@@ -74,6 +74,9 @@ Public Class ImportTests
                 command.ExecuteNonQuery()
             End Using
             WriteOld(home, "terms.xml", "term_data", "term", "id=1|name=Fall 2010|start=2010-09-01|end=2010-12-20", "id=2|name=Spring 2011|start=2011.01.10|end=2011.05.15")
+            ' A space after a closing tag is read as if it were not there.
+            Dim terms As String = Path.Combine(home.AppData, "StudyMinder", "terms.xml")
+            IO.File.WriteAllText(terms, IO.File.ReadAllText(terms).Replace("Fall 2010</name>", "Fall 2010</name> "))
             WriteOld(home, "classes.xml", "class_data", "class",
                      "id=10|term=1|name=Biology|credits=4|forecolor=0|backcolor=255|notes=",
                      "id=11|term=1|name=History|credits=3.5|forecolor=0|backcolor=65280|notes=",
@@ -105,6 +108,29 @@ Public Class ImportTests
             Assert.Contains("then write", rtf(0))
             Assert.Contains("Campus store", rtf(3))
             Assert.DoesNotContain("Campus store", rtf(1))
+        End Using
+    End Sub
+
+    ' Another program locks the database once the terms and classes are in: saving the appointments fails, and the
+    ' import stops with that error instead of reporting success.
+    <Fact>
+    Public Sub AFailedSaveOfTheAppointmentsIsNotReportedAsSuccess()
+        Using home As New TempHome(), form As New FormImport(), other As New SqlCeConnection("Data Source=" & home.CopySeed("QuadeVik/StudyMinder4"))
+            WriteOld(home, "terms.xml", "term_data", "term", "id=1|name=Fall|start=2010-09-01|end=2010-12-20")
+            WriteOld(home, "classes.xml", "class_data", "class", "id=10|term=1|name=Biology|credits=4|forecolor=0|backcolor=255|notes=")
+            WriteOld(home, "assignments_1.xml", "assignment_data", "assignment", Assignment(1, 10, "2010-09-15", "Cell essay", "True", "83", "100", ""))
+            WriteOld(home, "tasks.xml", "task_data", "task")
+            Assert.Empty(Dialogs.Answer(AddressOf form.Show))
+            Dim progress As Label = Dialogs.Find(Of Label)(form, "LabelProgress")
+            AddHandler progress.TextChanged,
+                Sub()
+                    If progress.Text.StartsWith("Importing: Fall") Then
+                        other.Open()
+                        Call New SqlCeCommand("BEGIN EXCLUSIVE", other).ExecuteNonQuery()
+                    End If
+                End Sub
+
+            Assert.Contains("locked", Assert.ThrowsAny(Of Exception)(Function() InFolder(Function() Dialogs.Press(form, "ButtonImport"))).Message)
         End Using
     End Sub
 

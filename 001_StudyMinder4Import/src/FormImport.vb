@@ -211,11 +211,12 @@ Public Class FormImport
                         TermInput = Mid(TLine, 2, i - 2)
 
                         ' A value may span several lines. Following lines are joined with
-                        ' vbNewLine until the text ends with the matching closing tag, so the tag
-                        ' must carry no attributes and the closing tag must end its line.
+                        ' vbNewLine until the text ends with the matching closing tag (spaces after
+                        ' it are dropped) or the file ends, so the tag must carry no attributes.
                         CheckData = False
-                        Do Until CheckData = True
-                            If Strings.Right(TLine, Len(TermInput) + 3) = "</" & TermInput & ">" Then
+                        Do Until CheckData = True Or sInput Is Nothing
+                            If Strings.Right(RTrim(TLine), Len(TermInput) + 3) = "</" & TermInput & ">" Then
+                                TLine = RTrim(TLine)
                                 CheckData = True
                             Else
                                 sInput = sFileReader.ReadLine
@@ -294,8 +295,9 @@ Public Class FormImport
                             ClassInput = Mid(TLine, 2, i - 2)
 
                             CheckData = False
-                            Do Until CheckData = True
-                                If Strings.Right(TLine, Len(ClassInput) + 3) = "</" & ClassInput & ">" Then
+                            Do Until CheckData = True Or sInput Is Nothing
+                                If Strings.Right(RTrim(TLine), Len(ClassInput) + 3) = "</" & ClassInput & ">" Then
+                                    TLine = RTrim(TLine)
                                     CheckData = True
                                 Else
                                     sInput = sFileReader.ReadLine
@@ -327,9 +329,11 @@ Public Class FormImport
                 sFileReader.Close()
             Else
                 'error in file structure
+                sFileReader.Close()
             End If
         Else
             'error in file structure
+            sFileReader.Close()
         End If
 
     End Sub
@@ -571,14 +575,14 @@ Public Class FormImport
 
     Private Sub OnApptChangedInsertedDeleted(ByVal sender As Object, ByVal e As DevExpress.XtraScheduler.PersistentObjectsEventArgs) Handles SchedulerStorage1.AppointmentsInserted, SchedulerStorage1.AppointmentsDeleted, SchedulerStorage1.AppointmentsChanged
         ' This runs on every insert, change or delete in the storage, so each imported appointment
-        ' is written as soon as it is added. Any exception here is caught and ignored, so a failed
-        ' write shows no message.
+        ' is written as soon as it is added. A failed write is thrown on, as the term and class
+        ' saves are, so the import stops there and reports no success.
         Try
             Me.ScheduleTableAdapter.Update(Studyminder_dataDataSet)
             ' This resets the row states so the next Update sends only rows added after this one.
             Studyminder_dataDataSet.AcceptChanges()
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -703,8 +707,9 @@ Public Class FormImport
                         DataInput = Mid(DataLine, 2, i - 2)
 
                         CheckData = False
-                        Do Until CheckData = True
-                            If Strings.Right(DataLine, Len(DataInput) + 3) = "</" & DataInput & ">" Then
+                        Do Until CheckData = True Or sInput Is Nothing
+                            If Strings.Right(RTrim(DataLine), Len(DataInput) + 3) = "</" & DataInput & ">" Then
+                                DataLine = RTrim(DataLine)
                                 CheckData = True
                             Else
                                 sInput = sFileReader.ReadLine
@@ -764,6 +769,8 @@ Public Class FormImport
                     End If
                 End If
             Loop
+            sFileReader.Close()
+        Else
             sFileReader.Close()
         End If
     End Sub
@@ -891,8 +898,9 @@ Public Class FormImport
                         DataInput = Mid(DataLine, 2, i - 2)
 
                         CheckData = False
-                        Do Until CheckData = True
-                            If Strings.Right(DataLine, Len(DataInput) + 3) = "</" & DataInput & ">" Then
+                        Do Until CheckData = True Or sInput Is Nothing
+                            If Strings.Right(RTrim(DataLine), Len(DataInput) + 3) = "</" & DataInput & ">" Then
+                                DataLine = RTrim(DataLine)
                                 CheckData = True
                             Else
                                 sInput = sFileReader.ReadLine
@@ -942,6 +950,8 @@ Public Class FormImport
                     End If
                 End If
             Loop
+            sFileReader.Close()
+        Else
             sFileReader.Close()
         End If
     End Sub
@@ -998,8 +1008,9 @@ Public Class FormImport
                         DataInput = Mid(DataLine, 2, i - 2)
 
                         CheckData = False
-                        Do Until CheckData = True
-                            If Strings.Right(DataLine, Len(DataInput) + 3) = "</" & DataInput & ">" Then
+                        Do Until CheckData = True Or sInput Is Nothing
+                            If Strings.Right(RTrim(DataLine), Len(DataInput) + 3) = "</" & DataInput & ">" Then
+                                DataLine = RTrim(DataLine)
                                 CheckData = True
                             Else
                                 sInput = sFileReader.ReadLine
@@ -1067,6 +1078,8 @@ Public Class FormImport
                     End If
                 End If
             Loop
+            sFileReader.Close()
+        Else
             sFileReader.Close()
         End If
     End Sub

@@ -87,6 +87,7 @@ Public Class FormDatabaseUtility
             'db is OK
             MessageBox.Show("Database file is OK.", "StudyMinder Database", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End If
+        ceEngine.Dispose()
 
 
     End Sub
@@ -97,6 +98,7 @@ Public Class FormDatabaseUtility
         'compact
         Dim ceEngine As New SqlCeEngine(My.Settings.studyminder_dataConnectionString)
         ceEngine.Shrink()
+        ceEngine.Dispose()
         ButtonCompact.Enabled = False
         MessageBox.Show("Compact complete.", "StudyMinder Database", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         ButtonCompact.Enabled = True

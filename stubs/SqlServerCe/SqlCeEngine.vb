@@ -8,6 +8,7 @@ Public Enum RepairOption
 End Enum
 
 Public NotInheritable Class SqlCeEngine
+    Implements IDisposable
     Private ReadOnly _connectionString As String
 
     Public Sub New(connectionString As String)
@@ -68,6 +69,10 @@ Public NotInheritable Class SqlCeEngine
 
     Public Sub Shrink()
         Scalar(_connectionString, "VACUUM")
+    End Sub
+
+    ' Each call opens and closes its own connection, so there is nothing left to release.
+    Public Sub Dispose() Implements IDisposable.Dispose
     End Sub
 
     Private Shared Function Scalar(connectionString As String, text As String) As Object
