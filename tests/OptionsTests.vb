@@ -62,21 +62,25 @@ Public Class OptionsTests
     End Sub
 
     ' The ribbon's Options: each choice is written to the settings as it is made, OK closes the dialog, and the next
-    ' start's dialog shows them again.
+    ' start's dialog shows them again. The font dialog opens on the saved font, so OK there keeps it.
     <Fact>
     Public Sub OptionsAreKeptForTheNextStart()
         Using home As New TempHome(), start As New MainStart()
             StartProgram(start)
+            Dim font As New Font(Settings.DefaultFont.FontFamily, 12, FontStyle.Bold Or FontStyle.Italic)
+            Settings.DefaultFont = font
             Work(Of FormOptions)(Sub() start.Main.OptionsButton.PerformClick(),
                 Sub(f)
                     f.StartDayCombo.EditValue = "Monday"
                     f.RemindersCheck.Checked = False
                     f.SpellCheckCheck.Checked = True
+                    f.FontButton.PerformClick()
                     f.OkButton.PerformClick()
                 End Sub)
 
             Assert.False(Global.StudyMinder4.My.MyProject.Forms.FormOptions.Visible)
             Assert.Equal({"Monday", "False", "True"}, {Settings.StartDayOfWeek, CStr(Settings.ReminderSound), CStr(Settings.AutoSpellCheck)})
+            Assert.Equal(font, Settings.DefaultFont)
 
             start.Close()
             start.Start()

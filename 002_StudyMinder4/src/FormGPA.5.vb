@@ -6,7 +6,7 @@ Partial Public NotInheritable Class FormGPA
 
     ''' <summary>
     ''' Prompts only when GradesChanged is set; any answer other than Yes (No or Cancel) leaves the
-    ''' form as it is, and Yes lets the load go ahead without saving here.
+    ''' form as it is, and Yes saves the course shown, then lets the load go ahead.
     ''' </summary>
     Private Sub OnLoadRecordClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadRecordButton.Click
 
@@ -25,6 +25,7 @@ Partial Public NotInheritable Class FormGPA
             If result <> Windows.Forms.DialogResult.Yes Then 'not wanting to save - exit without saving
                 Exit Sub
             End If
+            If _classCount > 0 Then OnSaveGradesClick(PreviousButton, EventArgs.Empty)
 
         End If
 
@@ -265,7 +266,8 @@ Partial Public NotInheritable Class FormGPA
 
             'Act on the result
             If result = System.Windows.Forms.DialogResult.Yes Then 'saving the current state
-                'do nothing, just allow it to go forward
+                ' _selectedIndex2 still names the course shown, so its edits are saved before going forward.
+                If _selectedIndex2 > 0 Then SaveButtonClick(CalculateButton, EventArgs.Empty)
             Else
                 'they've chosen to not save, so overwrite the current page back to where it was before clicking
                 _isUpdating = True

@@ -273,9 +273,11 @@ Public NotInheritable Class FormOptions
             FontDialog.Font = Nothing
         Else
             Try
-                ' Builds a string such as "Tahoma 8.25 Bold" for FontConverter. If the conversion
-                ' fails, the dialog keeps whatever font it had before.
-                FontDialog.Font = cnv.ConvertFromString(FontNameEdit.Text & " " & SizeTextEdit.Text & " " & FontStyleEdit.Text)
+                ' Builds a string such as "Tahoma, 8.25pt, style=Bold, Italic" for FontConverter, with
+                ' the culture's list separator. If the conversion fails, the dialog keeps whatever
+                ' font it had before.
+                Dim sep As String = Globalization.CultureInfo.CurrentCulture.TextInfo.ListSeparator & " "
+                FontDialog.Font = cnv.ConvertFromString(FontNameEdit.Text & sep & SizeTextEdit.Text & "pt" & sep & "style=" & Replace(FontStyleEdit.Text, " ", sep))
             Catch ex As Exception
             End Try
         End If
