@@ -21,17 +21,17 @@ Public Class ReminderTests
     End Function
 
     ' The program started a second time on a term "Fall" with its class, holding one assignment "Essay" of that class
-    ' that starts in a minute with a reminder 5 minutes before it (so due now), stored as the scheduler stores it; a
-    ' series when occurrences > 0: daily from yesterday, that many times, its reminder on today's occurrence (index 1);
-    ' and a second one like it a minute later when second is given. Returns the Reminders window once the program has
-    ' raised it.
-    Private Shared Function StartWithDueReminder(start As MainStart, Optional occurrences As Integer = 0, Optional second As String = Nothing) As FormReminders
+    ' that starts in a minute (and daysAhead days) with a reminder 5 minutes (and those days) before it (so due now),
+    ' stored as the scheduler stores it; a series when occurrences > 0: daily from yesterday, that many times, its
+    ' reminder on today's occurrence (index 1); and a second one like it a minute later when second is given. Returns
+    ' the Reminders window once the program has raised it.
+    Private Shared Function StartWithDueReminder(start As MainStart, Optional occurrences As Integer = 0, Optional second As String = Nothing, Optional daysAhead As Integer = 0) As FormReminders
         start.Start()
         start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
         Scalar("INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p1, 0)", Today.AddDays(-30), Today.AddDays(60))
         Scalar("INSERT INTO Classes (TermID, ClassName, BackColor, Deleted) VALUES (2, 'Math', '#FF0000', 0)")
-        Dim first As Date = Now.AddMinutes(1).AddDays(If(occurrences > 0, -1, 0))
-        Dim reminder As New XElement("Reminder", New XAttribute("TimeBeforeStart", TimeSpan.FromMinutes(5)), New XAttribute("AlertTime", Now.AddMinutes(-4)))
+        Dim first As Date = Now.AddMinutes(1).AddDays(If(occurrences > 0, -1, daysAhead))
+        Dim reminder As New XElement("Reminder", New XAttribute("TimeBeforeStart", TimeSpan.FromMinutes(5).Add(TimeSpan.FromDays(daysAhead))), New XAttribute("AlertTime", Now.AddMinutes(-4)))
         Dim series As Object = DBNull.Value
         If occurrences > 0 Then
             reminder.Add(New XAttribute("AlertOccurrenceIndex", 1))
@@ -63,11 +63,12 @@ Public Class ReminderTests
     <Fact>
     Public Sub DueReminderRaisesTheRemindersWindow()
         Using home As New TempHome(), start As New MainStart()
-            Dim window As FormReminders = StartWithDueReminder(start)
+            Dim window As FormReminders = StartWithDueReminder(start, daysAhead:=3)
 
             Assert.True(window.Visible)
             Assert.Equal(1, window.GridView.DataRowCount)
             Assert.Equal("Essay", Cell(window, "Description"))
+            Assert.Equal("3 Days Till Due", Cell(window, "Time"))
             Assert.Equal(0, CInt(Cell(window, "Icon")))
             Assert.Equal("Essay", window.EventDescriptionLabel.Text)
             Assert.Same(start.Main.ReminderRecords(1), start.Main.Storage.Appointments(0))

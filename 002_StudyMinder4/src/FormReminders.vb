@@ -46,9 +46,10 @@ Public NotInheritable Class FormReminders
     End Sub
 
     ''' <summary>
-    ''' Closing never disposes the window. After the check below it is cancelled and the form is
-    ''' only hidden, so the timer and the grid stay alive and RefreshReminders can show the same
-    ''' instance again later.
+    ''' Closing by the user never disposes the window. After the check below it is cancelled and
+    ''' the form is only hidden, so the timer and the grid stay alive and RefreshReminders can show
+    ''' the same instance again later. A close for any other reason, such as application exit or
+    ''' system shutdown, goes ahead.
     ''' </summary>
     Private Sub FormReminder_Closing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
@@ -65,8 +66,10 @@ Public NotInheritable Class FormReminders
 
         ' Cancelling the close and then hiding keeps this one instance reusable for every later
         ' reminder.
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
 
     End Sub
 
@@ -235,27 +238,27 @@ Public NotInheritable Class FormReminders
         Dim daysAgo As Double = DateDiff("d", Now.Date, firstDate.Date)
 
         ' The day checks come first. A Start three calendar days ahead gives daysAgo 3 and returns
-        ' "3 Days Overdue", and one day ahead returns "Due tomorrow", whatever the minutes are.
+        ' "3 Days Till Due", and one day ahead returns "Due tomorrow", whatever the minutes are.
         If daysAgo > 1 Then
-            Return daysAgo & " Days Overdue"
+            Return daysAgo & " Days Till Due"
         ElseIf daysAgo = 1 Then
             Return "Due tomorrow"
         Else
             ' This branch handles the same calendar day or earlier. For 150 minutes ahead, 150 >
-            ' 119, so Int(150/60) = 2 and the text is "2 Hours Overdue". For 61 to 119 minutes the
-            ' text is "1 Hour Overdue", and for 2 to 60 minutes it gives the count, for example
-            ' "45 Mins Overdue".
+            ' 119, so Int(150/60) = 2 and the text is "2 Hours Till Due". For 61 to 119 minutes the
+            ' text is "1 Hour Till Due", and for 2 to 60 minutes it gives the count, for example
+            ' "45 Mins Till Due".
             If minutesAgo > 119 Then
-                Return Int(minutesAgo / 60) & " Hours Overdue"
+                Return Int(minutesAgo / 60) & " Hours Till Due"
 
             ElseIf minutesAgo > 60 Then
-                Return "1 Hour Overdue"
+                Return "1 Hour Till Due"
 
             ElseIf minutesAgo > 1 Then
-                Return minutesAgo & " Mins Overdue"
+                Return minutesAgo & " Mins Till Due"
 
             ElseIf minutesAgo = 1 Then
-                Return "1 Minute Overdue"
+                Return "1 Minute Till Due"
 
             ElseIf minutesAgo = 0 Then
                 Return "Due Now"
@@ -270,9 +273,9 @@ Public NotInheritable Class FormReminders
 
             ElseIf Math.Abs(minutesAgo) > 119 Then
                 ' The same day 150 minutes back gives minutesAgo -150, and Int(150/60) = 2 yields
-                ' "2 Hours Till Due". Smaller gaps fall through to the hour, minute and "Due Now"
+                ' "2 Hours Overdue". Smaller gaps fall through to the hour, minute and "Due Now"
                 ' texts below.
-                Return Int(Math.Abs(minutesAgo) / 60) & " Hours Till Due"
+                Return Int(Math.Abs(minutesAgo) / 60) & " Hours Overdue"
 
             ElseIf Math.Abs(minutesAgo) > 60 Then
                 Return "1 Hour Overdue"

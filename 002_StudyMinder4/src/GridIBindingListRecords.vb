@@ -30,8 +30,8 @@ Public NotInheritable Class GridIBindingListReminderRecord
     ''' </summary>
     Private mbCommitted As Boolean
     ''' <summary>
-    ''' Set by BeginEdit and cleared by EndEdit; CancelEdit restores the snapshot only while it
-    ''' is True.
+    ''' Set by the first BeginEdit of an edit and cleared by EndEdit or CancelEdit; CancelEdit
+    ''' restores the snapshot only while it is True.
     ''' </summary>
     Private mbChanged As Boolean
     ''' <summary>
@@ -235,28 +235,30 @@ Public NotInheritable Class GridIBindingListReminderRecord
     End Property
 
     ''' <summary>
-    ''' Takes a snapshot of the current values. For example, Label is "Math" at BeginEdit, the
-    ''' user types "Physics", and CancelEdit copies "Math" back.
+    ''' Takes a snapshot of the current values when an edit starts; a further BeginEdit during
+    ''' the same edit keeps it. For example, Label is "Math" at BeginEdit, the user types
+    ''' "Physics", and CancelEdit copies "Math" back.
     ''' </summary>
     Public Sub BeginEdit() Implements System.ComponentModel.IEditableObject.BeginEdit
-        mbChanged = True
-        TempRecord.Assign(Me)
+        If mbChanged = False Then
+            mbChanged = True
+            TempRecord.Assign(Me)
+        End If
 
     End Sub
 
     ''' <summary>
-    ''' Undoes the edit in two steps: a row that was never committed is first removed from the
-    ''' list, which raises ItemDeleted, and then the snapshot values are copied back if
-    ''' BeginEdit ran since the last EndEdit.
+    ''' Undoes the edit: a row that was never committed is removed from the list, which raises
+    ''' ItemDeleted; a committed row gets the snapshot values back if BeginEdit ran since the
+    ''' last EndEdit or CancelEdit.
     ''' </summary>
     Public Sub CancelEdit() Implements System.ComponentModel.IEditableObject.CancelEdit
         If mbCommitted = False Then
             CType(mfRecords, IList).Remove(Me)
-        End If
-
-        If mbChanged = True Then
+        ElseIf mbChanged = True Then
             Me.Assign(TempRecord)
         End If
+        mbChanged = False
 
     End Sub
 
@@ -689,27 +691,29 @@ Public NotInheritable Class GridIBindingListTodayRecord
     End Property
 
     ''' <summary>
-    ''' The snapshot taken here is what CancelEdit restores; for example, if DoneData is False
-    ''' at BeginEdit and gets ticked to True, cancelling sets it back to False.
+    ''' The snapshot taken when an edit starts is what CancelEdit restores; a further BeginEdit
+    ''' during the same edit keeps it. For example, if DoneData is False at BeginEdit and gets
+    ''' ticked to True, cancelling sets it back to False.
     ''' </summary>
     Public Sub BeginEdit() Implements System.ComponentModel.IEditableObject.BeginEdit
-        mbChanged = True
-        TempRecord.Assign(Me)
+        If mbChanged = False Then
+            mbChanged = True
+            TempRecord.Assign(Me)
+        End If
 
     End Sub
 
     ''' <summary>
-    ''' An uncommitted row from AddNew is removed first, which raises ItemDeleted; values are
-    ''' then restored only if BeginEdit ran since the last EndEdit.
+    ''' An uncommitted row from AddNew is removed, which raises ItemDeleted; a committed row's
+    ''' values are restored only if BeginEdit ran since the last EndEdit or CancelEdit.
     ''' </summary>
     Public Sub CancelEdit() Implements System.ComponentModel.IEditableObject.CancelEdit
         If mbCommitted = False Then
             CType(mfRecords, IList).Remove(Me)
-        End If
-
-        If mbChanged = True Then
+        ElseIf mbChanged = True Then
             Me.Assign(TempRecord)
         End If
+        mbChanged = False
 
     End Sub
 
