@@ -90,7 +90,8 @@ Public Class ItemTests
     ' A task added in the calendar (its kind chosen in FormKind), an assignment from the calendar menu, the stored
     ' assignment edited and the stored task deleted in the editor: each is in Schedule at once. The program's own ID
     ' query is a hidden string and fails with a message, but the adapter gives a new row its ID, so a new item can be
-    ' edited in the same session and the item that the first start's closing adds and removes again is gone.
+    ' edited in the same session and the item that the first start's closing adds and removes again is gone. An edit
+    ' that the database does not take (its row removed meanwhile) is reported in the same way.
     <Fact>
     Public Sub AddEditAndDeleteItems()
         Using home As New TempHome(), start As New MainStart()
@@ -123,6 +124,14 @@ Public Class ItemTests
 
             Assert.Equal({"0|Long essay|1|2|22", "4|Call home|-1|-1|0", "0|Quiz 2|1|2|22"}, Rows())
             Assert.Equal(0, main.Database.Tables(App.ResourceStrings.GetString(23961)).Select("[" & App.ResourceStrings.GetString(1272) & "] < 0").Length)
+
+            MainStart.Execute("DELETE FROM Schedule WHERE Subject = 'Quiz 2'")
+            texts = Drive(Sub() Open(main, "Quiz 2"),
+                          Sub(form)
+                              form.SubjectEdit.Text = "Quiz 3"
+                              form.ConfirmButton.PerformClick()
+                          End Sub)
+            Assert.Contains("UpdateCommand", Assert.Single(texts))
         End Using
     End Sub
 

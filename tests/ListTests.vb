@@ -248,21 +248,22 @@ Public Class ListTests
     End Sub
 
     ' The rules under the grids: percent of score and total (nothing when either is not a number or the total is 0);
-    ' the grade is the label of the first threshold in the class's notes that the percent reaches (as text), the last
-    ' when none is; time left is the estimate less the share done, at least a minute until done, none when done.
+    ' the grade is the label of the first threshold in the class's notes that the percent (a number and its sign; the
+    ' program's format is hidden, so given here as plain text) reaches as a number, the last when none is; time left is
+    ' the estimate less the share done, at least a minute until done, none when done.
     <Theory>
-    <InlineData("3", "4", 75.0, 24167)>
-    <InlineData("1", "4", 25.0, 26365)>
+    <InlineData("3", "4", 75.0, 35913)>
+    <InlineData("4", "4", 100.0, 24167)>
     <InlineData("1", "10", 10.0, 35916)>
     <InlineData("3", "0", -1.0, 0)>
     Public Sub GradeFromScoreAndTotal(score As String, total As String, percent As Double, grade As Integer)
         Using home As New TempHome(), start As New MainStart()
             start.Start()
             start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
-            Query("INSERT INTO Classes (TermID, ClassName, BackColor, Notes, Deleted) VALUES (2, 'Math', '#FF0000', '7,5,3,2,1|1,1,1,1,1', 0)")
+            Query("INSERT INTO Classes (TermID, ClassName, BackColor, Notes, Deleted) VALUES (2, 'Math', '#FF0000', '90,80,70,60,0|4,3,2,1,0', 0)")
             Dim text As String = CStr(Rule(start.Main, "ComputePercentage", score, total))
             Assert.Equal(If(percent < 0, "", Format(percent, App.ResourceStrings.GetString(35959)) & App.ResourceStrings.GetString(35657)), text)
-            If percent >= 0 Then Assert.Equal(App.ResourceStrings.GetString(grade), Rule(start.Main, "ResolveScheduleLabel", text, 1))
+            If percent >= 0 Then Assert.Equal(App.ResourceStrings.GetString(grade), Rule(start.Main, "ResolveScheduleLabel", percent & "%", 1))
         End Using
     End Sub
 

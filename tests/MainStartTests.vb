@@ -144,7 +144,8 @@ Public Class MainStartTests
     End Sub
 
     ' Closing keeps the window's place in the settings; the next start on the same HOME finds the seeds in place,
-    ' shows only the trial dialog and opens on the newest term with its items in the list, in the same place.
+    ' shows only the trial dialog and opens on the newest term with its items in the list (not one whose class is no
+    ' longer in the database, as with a deleted class), in the same place.
     <Fact>
     Public Sub SecondStartReusesDataAndLayout()
         Using home As New TempHome(), start As New MainStart()
@@ -154,7 +155,8 @@ Public Class MainStartTests
                 connection.Open()
                 For Each sql As String In {"INSERT INTO Terms (TermName, StartDate, EndDate, Deleted) VALUES ('Fall', @p0, @p1, 0)",
                                            "INSERT INTO Classes (TermID, ClassName, BackColor, Deleted) VALUES (2, 'Math', '#FF0000', 0)",
-                                           "INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet) VALUES (0, 0, 'Essay', @p2, @p2, 0, 0, 22, 1, 2, 0, 1)"}
+                                           "INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet) VALUES (0, 0, 'Essay', @p2, @p2, 0, 0, 22, 1, 2, 0, 1)",
+                                           "INSERT INTO Schedule (Kind, Type, Subject, StartDate, EndDate, AllDay, Status, Label, ClassID, TermID, Done, DateSet) VALUES (0, 0, 'Lab', @p2, @p2, 0, 0, 23, 9, 2, 0, 1)"}
                     Using command As New SqlCeCommand(sql, connection)
                         command.Parameters.Add(New SqlCeParameter() With {.ParameterName = "@p0", .Value = Today.AddDays(-30)})
                         command.Parameters.Add(New SqlCeParameter() With {.ParameterName = "@p1", .Value = Today.AddDays(60)})
@@ -173,7 +175,7 @@ Public Class MainStartTests
             Assert.Equal(New Rectangle(40, 30, 900, 650), start.Main.Bounds)
             Assert.Equal("Fall", start.Main.DetailLabelFourth.Text)
             Dim list = CType(start.Main.MainGridControl.DataSource, GridIBindingListTodayRecords)
-            Assert.Contains("Essay", list.Cast(Of GridIBindingListTodayRecord)().Select(Function(r) r.Description))
+            Assert.Equal({"Essay"}, list.Cast(Of GridIBindingListTodayRecord)().Select(Function(r) r.Description).Where(Function(d) d <> ""))
         End Using
     End Sub
 

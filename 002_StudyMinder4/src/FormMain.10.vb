@@ -54,6 +54,7 @@ Partial Public NotInheritable Class FormMain
                         myGraphic.DrawRectangle(Pens.Black, 0, 0, 15, 15)
                         myBrush = New SolidBrush(ColorTranslator.FromHtml(row.BackColor))
                         myGraphic.FillRectangle(myBrush, myRectangle)
+                        myGraphic.Dispose()
                         '-add class to DB ID Keyvalue pair
                         .Items.Add(New ImageComboBoxItem(row.ClassName.ToString, row.ID, myItem))
                         ClassList.Add(row.ID)
@@ -351,6 +352,8 @@ Partial Public NotInheritable Class FormMain
         myGraphic = Graphics.FromImage(myBitmap)
         myGraphic.DrawRectangle(Pens.Black, 0, 0, 15, 15)
         myGraphic.FillRectangle(brush, myRectangle)
+        myGraphic.Dispose()
+        brush.Dispose()
         ImageCollection02.AddImage(myBitmap)
     End Sub
 #End Region
@@ -366,6 +369,8 @@ Partial Public NotInheritable Class FormMain
         myGraphic = Graphics.FromImage(myBitmap)
         myGraphic.DrawRectangle(Pens.Black, 0, 0, 15, 15)
         myGraphic.FillRectangle(brush, myRectangle)
+        myGraphic.Dispose()
+        brush.Dispose()
         ImageCollection01.AddImage(myBitmap)
     End Sub
 #End Region

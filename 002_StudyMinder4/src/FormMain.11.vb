@@ -173,7 +173,7 @@ Partial Public NotInheritable Class FormMain
             DetailLabelSeventh.Left = 15
             DetailLabelSeventh.Top = DetailLabelSecond.Bottom + 5
             DetailLabelSixth.Left = 15
-            DetailLabelSixth.Top = DetailLabelFourth.Bottom + 4
+            DetailLabelSixth.Top = DetailLabelSeventh.Bottom + 4
             DetailLabelFourth.Left = 118
             DetailLabelFourth.Top = DetailLabelSecond.Bottom + 5
             DetailLabelThird.Left = 118

@@ -21,9 +21,9 @@ Partial Public Class FormMain
 #Region "Auto Scheduling Sessions for Assessments"
     ''' <summary>
     ''' Returns one of the resource strings below, picked by the first threshold in the class's
-    ''' stored notes that the trimmed date text reaches. The comparisons are between strings, not
-    ''' numbers. Example: notes "7,5,3,2,1|1,1,1,1,1" and date text "4d" give "4"; "4" is below "7"
-    ''' and "5" but reaches "3", so index 2 of the five-entry list is returned.
+    ''' stored notes that the trimmed date text reaches. The comparisons are between the numbers
+    ''' that the texts begin with. Example: notes "7,5,3,2,1|1,1,1,1,1" and date text "4d" give 4;
+    ''' 4 is below 7 and 5 but reaches 3, so index 2 of the five-entry list is returned.
     ''' </summary>
     Private Function ResolveScheduleLabel(ByVal strDateText As String, ByVal intClassID As Integer) As Object
 
@@ -76,32 +76,32 @@ Partial Public Class FormMain
         ' Now decide which string to send back
         If UBound(strDailyAssessNotesArr) > 5 Then
             ' There are AM and PM sessions - so send back a string from the longer list
-            If strDateText >= strDailyAssessNotesArr(0) Then
+            If Val(strDateText) >= Val(strDailyAssessNotesArr(0)) Then
                 ' This date label is for the same day or later than the assessment therefore return the red text
                 Return constAssessmentFourteenTimesRed(0)
-            ElseIf strDateText >= strDailyAssessNotesArr(1) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(1)) Then
                 ' Each branch is reached only when every earlier threshold was missed, so the
                 ' thresholds are expected to run from largest to smallest.
                 Return constAssessmentFourteenTimesRed(1)
-            ElseIf strDateText >= strDailyAssessNotesArr(2) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(2)) Then
                 Return constAssessmentFourteenTimesRed(2)
-            ElseIf strDateText >= strDailyAssessNotesArr(3) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(3)) Then
                 Return constAssessmentFourteenTimesRed(3)
-            ElseIf strDateText >= strDailyAssessNotesArr(4) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(4)) Then
                 Return constAssessmentFourteenTimesRed(4)
-            ElseIf strDateText >= strDailyAssessNotesArr(5) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(5)) Then
                 Return constAssessmentFourteenTimesRed(5)
-            ElseIf strDateText >= strDailyAssessNotesArr(6) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(6)) Then
                 Return constAssessmentFourteenTimesRed(6)
-            ElseIf strDateText >= strDailyAssessNotesArr(7) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(7)) Then
                 Return constAssessmentFourteenTimesRed(7)
-            ElseIf strDateText >= strDailyAssessNotesArr(8) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(8)) Then
                 Return constAssessmentFourteenTimesRed(8)
-            ElseIf strDateText >= strDailyAssessNotesArr(9) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(9)) Then
                 Return constAssessmentFourteenTimesRed(9)
-            ElseIf strDateText >= strDailyAssessNotesArr(10) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(10)) Then
                 Return constAssessmentFourteenTimesRed(10)
-            ElseIf strDateText >= strDailyAssessNotesArr(11) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(11)) Then
                 Return constAssessmentFourteenTimesRed(11)
             Else
                 ' None of the twelve thresholds at indices 0 to 11 was reached, so the last label
@@ -111,13 +111,13 @@ Partial Public Class FormMain
         Else
             ' A five-entry group uses indices 0 to 3 as thresholds, and index 4 of the label list
             ' covers every smaller date.
-            If strDateText >= strDailyAssessNotesArr(0) Then
+            If Val(strDateText) >= Val(strDailyAssessNotesArr(0)) Then
                 Return constAssessmentFiveTimesRed(0)
-            ElseIf strDateText >= strDailyAssessNotesArr(1) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(1)) Then
                 Return constAssessmentFiveTimesRed(1)
-            ElseIf strDateText >= strDailyAssessNotesArr(2) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(2)) Then
                 Return constAssessmentFiveTimesRed(2)
-            ElseIf strDateText >= strDailyAssessNotesArr(3) Then
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(3)) Then
                 Return constAssessmentFiveTimesRed(3)
             Else
                 Return constAssessmentFiveTimesRed(4)

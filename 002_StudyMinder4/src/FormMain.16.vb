@@ -62,7 +62,7 @@ Partial Public NotInheritable Class FormMain
 
         'total time left as hours and minutes
         ceDatedue = Strings.Right("" & CStr(ceTotHrs \ 60), 3) & "" & Strings.Right("00" & CStr(ceTotHrs Mod 60), 2)
-        If Strings.Left(ceDatedue, 1) = "00" Then
+        If Strings.Left(ceDatedue, 1) = "0" Then
             ceDatedue = Strings.Right(ceDatedue, Len(ceDatedue) - 1)
         End If
         TitleEdit.Text = ceDatedue

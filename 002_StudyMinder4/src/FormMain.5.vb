@@ -420,14 +420,15 @@ Partial Public NotInheritable Class FormMain
 
     ''' <summary>
     ''' One handler serves inserts, deletes and changes. Update writes all pending rows of Database,
-    ''' and AcceptChanges marks them unchanged. If Update throws, the error is swallowed and the
-    ''' rows stay pending for the next event.
+    ''' and AcceptChanges marks them unchanged. If Update throws, the error is shown in a message box
+    ''' and the rows stay pending for the next event.
     ''' </summary>
     Private Sub SaveAppointments(ByVal sender As Object, ByVal e As PersistentObjectsEventArgs) Handles Storage.AppointmentsInserted, Storage.AppointmentsDeleted, Storage.AppointmentsChanged
         Try
             Dim updatedRows As Integer = ScheduleAdapter.Update(Database)
             Database.AcceptChanges()
         Catch ex As Exception
+            Dim result As DialogResult = MessageBox.Show(ex.Message, App.ResourceStrings.GetString(70353), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 

@@ -286,9 +286,9 @@ Partial Public NotInheritable Class FormMain
             ElseIf My.Forms.FormKind._selectedIndex = 4 Then
 
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1502)) = 4
+                e.Appointment.AllDay = False
                 Dim tsDuration As New TimeSpan(0, 0, 10, 0, 0)
                 e.Appointment.Duration = tsDuration
-                e.Appointment.AllDay = False
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1809)) = App.ResourceStrings.GetString(30958)
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1881)) = True
                 e.Appointment.CustomFields(App.ResourceStrings.GetString(1872)) = False

@@ -39,7 +39,7 @@ Partial Public NotInheritable Class FormMain
                 Dim LDB As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
                 Dim LQuery = From Classes In LDB.Classes Where Classes.ID = Index Select Classes
                 LClass = LQuery.FirstOrDefault
-                HasNoClassTagForCheckin = CBool(LClass.Deleted)
+                HasNoClassTagForCheckin = LClass Is Nothing OrElse CBool(LClass.Deleted)
                 LDB.Dispose()
             Else
                 HasNoClassTagForCheckin = True
