@@ -249,8 +249,9 @@ Public Class ListTests
 
     ' The rules under the grids: percent of score and total (nothing when either is not a number or the total is 0);
     ' the grade is the label of the first threshold in the class's notes that the percent (a number and its sign; the
-    ' program's format is hidden, so given here as plain text) reaches as a number, the last when none is; time left is
-    ' the estimate less the share done, at least a minute until done, none when done.
+    ' program's format is hidden, so given here as plain text) reaches as a number, the last when none is, and a class no
+    ' longer in the database grades as one without notes; time left is the estimate less the share done, at least a
+    ' minute until done, none when done.
     <Theory>
     <InlineData("3", "4", 75.0, 35913)>
     <InlineData("4", "4", 100.0, 24167)>
@@ -264,6 +265,8 @@ Public Class ListTests
             Dim text As String = CStr(Rule(start.Main, "ComputePercentage", score, total))
             Assert.Equal(If(percent < 0, "", Format(percent, App.ResourceStrings.GetString(35959)) & App.ResourceStrings.GetString(35657)), text)
             If percent >= 0 Then Assert.Equal(App.ResourceStrings.GetString(grade), Rule(start.Main, "ResolveScheduleLabel", percent & "%", 1))
+            Query("INSERT INTO Classes (TermID, ClassName, BackColor, Deleted) VALUES (2, 'Art', '#00FF00', 0)")
+            If percent >= 0 Then Assert.Equal(Rule(start.Main, "ResolveScheduleLabel", percent & "%", 2), Rule(start.Main, "ResolveScheduleLabel", percent & "%", 9))
         End Using
     End Sub
 

@@ -55,9 +55,9 @@ Partial Public Class FormMain
         objClass = (From tblClass In db.Classes
                     Where tblClass.ID = intClassID
                     Select tblClass).FirstOrDefault
-        ' FirstOrDefault yields Nothing when no class has this ID, so the ID must exist before
-        ' Notes is read.
-        strAssessNotes = objClass.Notes
+        ' FirstOrDefault yields Nothing when no class has this ID; such a class has no notes, and
+        ' the fallback below is used.
+        If objClass IsNot Nothing Then strAssessNotes = objClass.Notes
         db.Dispose()
 
         If IsValidNotes(strAssessNotes) = False Then
