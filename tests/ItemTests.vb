@@ -88,10 +88,11 @@ Public Class ItemTests
     End Sub
 
     ' A task added in the calendar (its kind chosen in FormKind), an assignment from the calendar menu, the stored
-    ' assignment edited and the stored task deleted in the editor: each is in Schedule at once. The program's own ID
-    ' query is a hidden string and fails with a message, but the adapter gives a new row its ID, so a new item can be
-    ' edited in the same session and the item that the first start's closing adds and removes again is gone. An edit
-    ' that the database does not take (its row removed meanwhile) is reported in the same way.
+    ' assignment edited and the stored task edited, then deleted in the editor (Yes to any prompt, so a save of the
+    ' deleted task would bring it back): each is in Schedule at once. The program's own ID query is a hidden string
+    ' and fails with a message, but the adapter gives a new row its ID, so a new item can be edited in the same
+    ' session and the item that the first start's closing adds and removes again is gone. An edit that the database
+    ' does not take (its row removed meanwhile) is reported in the same way.
     <Fact>
     Public Sub AddEditAndDeleteItems()
         Using home As New TempHome(), start As New MainStart()
@@ -120,7 +121,11 @@ Public Class ItemTests
                       form.SubjectEdit.Text = "Long essay"
                       form.ConfirmButton.PerformClick()
                   End Sub)
-            Drive(Sub() Open(main, "Laundry"), Sub(form) form.CancelButton.PerformClick(), DialogResult.Yes)
+            Drive(Sub() Open(main, "Laundry"),
+                  Sub(form)
+                      form.SubjectEdit.Text = "Wash"
+                      form.CancelButton.PerformClick()
+                  End Sub, DialogResult.Yes, DialogResult.Yes)
 
             Assert.Equal({"0|Long essay|1|2|22", "4|Call home|-1|-1|0", "0|Quiz 2|1|2|22"}, Rows())
             Assert.Equal(0, main.Database.Tables(App.ResourceStrings.GetString(23961)).Select("[" & App.ResourceStrings.GetString(1272) & "] < 0").Length)
@@ -193,13 +198,16 @@ Public Class ItemTests
         End Using
     End Sub
 
-    ' A task's percent done is kept to a whole 0 to 100 (anything else is 0%), and exactly 0% ticks Done.
+    ' A task's percent done is kept to a whole 0 to 100 (anything else is 0%), and exactly 100% ticks Done.
     ' An assignment's estimated time is kept to hh:mm (99:59 at most) and its time left is that time less the
-    ' percent done, as hours and minutes. Total points that are not a number are refused; 0 gives no grade.
+    ' percent done, as hours and minutes; its percent falls back to 0 as a task's does, which ticks its Done and
+    ' leaves no time. Total points that are not a number are refused; 0 gives no grade.
     <Theory>
     <InlineData("Laundry", "75", "75%|False")>
-    <InlineData("Laundry", "150", "0%|True")>
-    <InlineData("Laundry", "7a", "0%|True")>
+    <InlineData("Laundry", "100", "100%|True")>
+    <InlineData("Laundry", "150", "0%|False")>
+    <InlineData("Laundry", "7a", "0%|False")>
+    <InlineData("Essay", "150|01:00", "True|20#35678" & "20")>
     <InlineData("Essay", "20:40|50", "20:40|10#35678" & "20")>
     <InlineData("Essay", "130 : 75|0", "99:59|99#35678" & "59")>
     <InlineData("Essay", "45|0", "0||")>
@@ -221,6 +229,11 @@ Public Class ItemTests
                                       form.EndTimeEdit.EditValue = values(1)
                                       Invoke(form, GetType(FormAppointments), "CommitDuration")
                                       result = form.DurationComboBox.EditValue & "|" & form.DescriptionTextEdit.EditValue
+                                  ElseIf values(1).Contains(":") Then
+                                      form.EndTimeEdit.EditValue = values(0)
+                                      form.DurationComboBox.EditValue = values(1)
+                                      Invoke(form, GetType(FormAppointments), "CommitPercent")
+                                      result = form.AllDayCheck2.Checked & "|" & form.DescriptionTextEdit.EditValue
                                   Else
                                       Editor(Of DevExpress.XtraEditors.TextEdit)(form, "PointsEarnedEdit").EditValue = values(0)
                                       Editor(Of DevExpress.XtraEditors.TextEdit)(form, "DescriptionEdit2").EditValue = values(1)

@@ -111,13 +111,14 @@ Partial Public NotInheritable Class FormAppointments
         ''' <summary>
         ''' The Source properties below read and write the saved appointment (SourceAppointment)
         ''' rather than the edited copy. They are private because only the change check and the
-        ''' apply step use them.
+        ''' apply step use them. A field that has never been filled holds DBNull and reads as the
+        ''' same value its edited counterpart gives, so an unfilled field matches on both sides.
         ''' </summary>
         Private Property SourceKind() As Integer
             Get
-                ' The raw field value is converted with CType, so the stored value must be
-                ' convertible to Integer for the comparison in IsAppointmentChanged to run.
-                Return CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1502)), Integer)
+                ' Any other raw field value is converted with CType, so it must be convertible
+                ' to Integer for the comparison in IsAppointmentChanged to run.
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1502))), 0, CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1502)), Integer))
             End Get
             Set(ByVal value As Integer)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1502)) = value
@@ -126,7 +127,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceClassID() As Integer
             Get
-                Return CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1779)), Integer)
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1779))), -1, CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1779)), Integer))
             End Get
             Set(ByVal value As Integer)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1779)) = value
@@ -135,7 +136,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceTermID() As Integer
             Get
-                Return CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1277)), Integer)
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1277))), -1, CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1277)), Integer))
             End Get
             Set(ByVal value As Integer)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1277)) = value
@@ -148,7 +149,7 @@ Partial Public NotInheritable Class FormAppointments
         ''' </summary>
         Private Property SourceDueDate() As Date
             Get
-                Return CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1794)), Date)
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1794))), Today, CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1794)), Date))
             End Get
             Set(ByVal value As Date)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1794)) = value
@@ -157,7 +158,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceOccurrenceCount() As Integer
             Get
-                Return CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1675)), Integer)
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1675))), -1, CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1675)), Integer))
             End Get
             Set(ByVal value As Integer)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1675)) = value
@@ -166,7 +167,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceReminderSet() As Integer
             Get
-                Return CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1756)), Integer)
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1756))), 0, CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1756)), Integer))
             End Get
             Set(ByVal value As Integer)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1756)) = value
@@ -180,7 +181,7 @@ Partial Public NotInheritable Class FormAppointments
         ''' </summary>
         Private Property SourceDateSet() As Boolean
             Get
-                Return CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1881)), Integer) <> 0
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1881))), False, CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1881)), Integer) <> 0)
             End Get
             Set(ByVal value As Boolean)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1881)) = value
@@ -194,7 +195,7 @@ Partial Public NotInheritable Class FormAppointments
         ''' </summary>
         Private Property SourcePriority() As String
             Get
-                Return CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1809)))
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1809))), "", CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1809))))
             End Get
             Set(ByVal value As String)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1809)) = value
@@ -203,7 +204,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceEstTime() As String
             Get
-                Return CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1826)))
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1826))), "", CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1826))))
             End Get
             Set(ByVal value As String)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1826)) = value
@@ -212,7 +213,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourcePercentComplete() As String
             Get
-                Return CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1841)))
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1841))), "", CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1841))))
             End Get
             Set(ByVal value As String)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1841)) = value
@@ -225,7 +226,7 @@ Partial Public NotInheritable Class FormAppointments
         ''' </summary>
         Private Property SourceDone() As Boolean
             Get
-                Return CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1872)), Boolean)
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1872))), False, CType(SourceAppointment.CustomFields(ResourceStrings.GetString(1872)), Boolean))
             End Get
             Set(ByVal value As Boolean)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1872)) = value
@@ -234,7 +235,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceScore() As String
             Get
-                Return CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1896)))
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1896))), "", CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1896))))
             End Get
             Set(ByVal value As String)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1896)) = value
@@ -243,7 +244,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceTotal() As String
             Get
-                Return CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1907)))
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1907))), "", CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1907))))
             End Get
             Set(ByVal value As String)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1907)) = value
@@ -252,7 +253,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceGrade() As String
             Get
-                Return CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1918)))
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1918))), "", CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1918))))
             End Get
             Set(ByVal value As String)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1918)) = value
@@ -265,7 +266,7 @@ Partial Public NotInheritable Class FormAppointments
         ''' </summary>
         Private Property SourceRTFDescription() As String
             Get
-                Return CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(2000)))
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(2000))), "", CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(2000))))
             End Get
             Set(ByVal value As String)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(2000)) = value
@@ -274,7 +275,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceReminderTime() As String
             Get
-                Return CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1731)))
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1731))), "", CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1731))))
             End Get
             Set(ByVal value As String)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1731)) = value
@@ -283,7 +284,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceAssignmentType() As String
             Get
-                Return CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1929)))
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1929))), "", CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1929))))
             End Get
             Set(ByVal value As String)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1929)) = value
@@ -292,7 +293,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceTimeLeft() As String
             Get
-                Return CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1958)))
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1958))), "", CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1958))))
             End Get
             Set(ByVal value As String)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1958)) = value
@@ -301,7 +302,7 @@ Partial Public NotInheritable Class FormAppointments
 
         Private Property SourceGradePercent() As String
             Get
-                Return CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1975)))
+                Return If(IsDBNull(SourceAppointment.CustomFields(ResourceStrings.GetString(1975))), "", CStr(SourceAppointment.CustomFields(ResourceStrings.GetString(1975))))
             End Get
             Set(ByVal value As String)
                 SourceAppointment.CustomFields(ResourceStrings.GetString(1975)) = value

@@ -266,7 +266,8 @@ A0:             ReminderTimeItem.EditValue = InS
         _isUpdating = True
         EndTimeEdit.EditValue = sa & vbTab
 
-        If EndTimeEdit.EditValue = "0" Then
+        ' The committed value is compared without the tab, which the editor's value now carries.
+        If sa = "0" Then
             ' The CheckedChanged event this raises returns early, because _isUpdating is already
             ' True.
             AllDayCheck2.Checked = True

@@ -49,9 +49,9 @@ Partial Public NotInheritable Class FormAppointments
         _isUpdating = True
         IntervalCombo.EditValue = value2 & "%"
 
-        ' Only an exact "0%" sets the done check and green colors; every other percentage clears
+        ' Only an exact "100%" sets the done check and green colors; every other percentage clears
         ' it and uses the other color.
-        If IntervalCombo.EditValue = "0%" Then
+        If IntervalCombo.EditValue = "100%" Then
             CheckEditTaskDone.Checked = True
             CheckEditTaskDone.BackColor = Color.Green
             EndLabel.BackColor = Color.Green

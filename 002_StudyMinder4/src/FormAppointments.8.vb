@@ -188,6 +188,9 @@ Partial Public NotInheritable Class FormAppointments
                     ' Sets the shared SuppressMessage option before the form closes after a
                     ' delete.
                     App.MyShortcuts.AppSession.AppOptions.SuppressMessage = True
+                    ' Edits made before the delete belong to the deleted entry, so closing does not
+                    ' offer to save them.
+                    _isDirty = False
                     Me.Close()
                 Else
                     intChoice = MessageBox.Show(App.ResourceStrings.GetString(36649), App.ResourceStrings.GetString(36516), MessageBoxButtons.OK, MessageBoxIcon.Information)

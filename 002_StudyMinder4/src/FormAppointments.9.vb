@@ -114,12 +114,13 @@ Partial Public NotInheritable Class FormAppointments
                     EndDateEdit.Width = 207
                     DateCombo.Width = 83
                 Else
-                    SubjectEdit.Width = ScheduleGroup.Left - labelgap - MoreOptionsHeight
                     DescriptionEdit.Width = ClientSize.Width - labelgap - labelgap
                     ' Right-aligns both groups: with client width 900 and a group 240 wide, Left
                     ' becomes 900 - 12 - 240 = 648.
                     ScheduleGroup.Left = ClientSize.Width - labelgap - ScheduleGroup.Width
                     DetailsGroup.Left = ClientSize.Width - labelgap - DetailsGroup.Width
+                    ' Taken from the group's new Left, so SubjectEdit ends the same gap before it.
+                    SubjectEdit.Width = ScheduleGroup.Left - labelgap - MoreOptionsHeight
                 End If
 
                 ' Stretches the description down to a gap above the bottom edge; in a short enough
