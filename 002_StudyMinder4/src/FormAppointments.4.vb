@@ -33,6 +33,7 @@ Partial Public NotInheritable Class FormAppointments
                     Me._termId = item.ID
                 End If
             Next
+            dbMe.Dispose()
 
             'Routine to list classes of the filtered term
             Dim db3 As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
@@ -61,6 +62,8 @@ Partial Public NotInheritable Class FormAppointments
                 ' red.
                 Dim sb As New SolidBrush(System.Drawing.ColorTranslator.FromHtml(classtitle.BackColor))
                 g.FillRectangle(sb, rec)
+                sb.Dispose()
+                g.Dispose()
 
                 ' Each item shows the class name, carries the class ID as its value, and uses
                 ' count as its image; for example, the third class listed gets image 2.
@@ -69,6 +72,7 @@ Partial Public NotInheritable Class FormAppointments
                 Me.ColorImages.AddImage(ColourImage)
                 count += 1
             Next classtitle
+            db3.Dispose()
 
             ' Assigned after the loop so the picker uses the complete image collection.
             .SmallImages = Me.ColorImages
@@ -192,6 +196,7 @@ Partial Public NotInheritable Class FormAppointments
         Dim g As Graphics = Graphics.FromImage(ColourImage)
         g.DrawRectangle(Pens.Black, 0, 0, 15, 15)
         g.FillRectangle(bitmapBrush, rec)
+        g.Dispose()
         Me.ColorImages.AddImage(ColourImage)
 
     End Sub
@@ -250,10 +255,10 @@ Partial Public NotInheritable Class FormAppointments
         ' The result is read before disposing, so the form can be released straight after it
         ' closes.
         form.Dispose()
-        ' On Cancel the check mark is inverted from whatever its current state is, and the
-        ' recurrence itself is left alone.
+        ' On Cancel the check mark is set back to whether the appointment recurs (a toolbar click
+        ' has already flipped it), and the recurrence itself is left alone.
         If result = System.Windows.Forms.DialogResult.Cancel Then
-            If RecurrenceItem.Checked = True Then
+            If pattern Is Nothing Then
                 RecurrenceItem.Checked = False
             Else
                 RecurrenceItem.Checked = True

@@ -203,13 +203,16 @@ bitklar:
 
                 Dim db As New DataClassStudyMinderDataContext(AppConfig.Settings.studyminder_dataConnectionString)
                 ' Reads the Notes of the class whose ID matches the chosen combo value. The data
-                ' context is disposed as soon as the value is copied.
-                Dim cls = (From c In db.Classes Where c.ID = b.Counter Select c).FirstOrDefault
+                ' context is disposed as soon as the value is copied, or when the query fails.
                 Dim _NotesStr As String = Nothing
-                If cls IsNot Nothing Then
-                    _NotesStr = cls.Notes
-                End If
-                db.Dispose()
+                Try
+                    Dim cls = (From c In db.Classes Where c.ID = b.Counter Select c).FirstOrDefault
+                    If cls IsNot Nothing Then
+                        _NotesStr = cls.Notes
+                    End If
+                Finally
+                    db.Dispose()
+                End Try
 
                 ' If the class is missing, or its notes fail the option check, the application's
                 ' default notes are used instead.

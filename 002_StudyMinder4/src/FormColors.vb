@@ -28,8 +28,8 @@ Public NotInheritable Class FormColors
     End Sub
 
     ''' <summary>
-    ''' Runs on every close path, including the title bar X, the Cancel button and the Close call at
-    ''' the end of saving. With unsaved changes it shows Yes/No/Cancel: Yes saves, No discards the
+    ''' Runs on every close path, including the title bar X, the Cancel button and the OK button's
+    ''' Close after saving. With unsaved changes it shows Yes/No/Cancel: Yes saves, No discards the
     ''' edits, and Cancel keeps the form open. When DataIsChanged is False it does nothing and the
     ''' form closes.
     ''' </summary>
@@ -203,11 +203,12 @@ Public NotInheritable Class FormColors
     End Sub
 
     ''' <summary>
-    ''' Saves and closes. The save routine clears DataIsChanged before it closes the form, so
+    ''' Saves and closes. The save routine clears DataIsChanged before the form closes, so
     ''' FormClosing shows no prompt on this path.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
         AddLabelAndStatusCustomColorsToSettings()
+        Me.Close()
     End Sub
 
     ''' <summary>
@@ -221,7 +222,7 @@ Public NotInheritable Class FormColors
 
     ''' <summary>
     ''' Writes each grid row's name and colour into the Custom* pair chosen by the row's key, then
-    ''' clears DataIsChanged and closes the form. Values are read through the view, so they are the
+    ''' clears DataIsChanged. Values are read through the view, so they are the
     ''' grid's current cell values, including restored defaults.
     ''' </summary>
     Private Sub AddLabelAndStatusCustomColorsToSettings()
@@ -346,11 +347,8 @@ Public NotInheritable Class FormColors
                 My.Settings.CustomStatusColor10() = View.GetRowCellValue(ListIndex, LabelColorColumn)
             End If
         Next
-        ' Cleared before Close so that FormClosing sees no unsaved changes and closes without
-        ' asking again.
+        ' Cleared before the OK button closes the form, so that FormClosing sees no unsaved
+        ' changes and closes without asking. The Yes answer in FormClosing lets its own close go on.
         DataIsChanged = False
-        ' Every call to this routine ends by closing the form, whether it comes from the OK button
-        ' or from the Yes answer in FormClosing.
-        Me.Close()
     End Sub
 End Class
