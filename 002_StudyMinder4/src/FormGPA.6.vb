@@ -129,8 +129,8 @@ Partial Public NotInheritable Class FormGPA
 
     ''' <summary>
     ''' Parses the course's description the same way ApplyCurrentCourse does. The layout comes from
-    ''' the value count, not from DetailedCheck, and the method ends by setting ClassesChanged, so
-    ''' even a plain load makes the next switch or reset ask first.
+    ''' the value count, not from DetailedCheck, and the method ends by setting ClassesChanged; after a
+    ''' plain load ApplyClassSelection clears it again, so the next switch or reset does not ask.
     ''' </summary>
     Private Sub LoadCourseDetails()
 
