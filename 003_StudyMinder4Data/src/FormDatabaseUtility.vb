@@ -67,9 +67,9 @@ Public Class FormDatabaseUtility
         'verify DB
         If ceEngine.Verify() = False Then
 
-            Dim blah As DialogResult = MessageBox.Show("Database is corrupted. Click OK to attempt repair." & vbCrLf & vbCrLf & _
+            Dim answer As DialogResult = MessageBox.Show("Database is corrupted. Click OK to attempt repair." & vbCrLf & vbCrLf & _
                             "Note that unreadable records will be removed from the database file.", "StudyMinder Database", MessageBoxButtons.OKCancel, MessageBoxIcon.Error)
-            If blah = DialogResult.OK Then
+            If answer = DialogResult.OK Then
                 'user wants to try to repair
 
                 'Repair DB
