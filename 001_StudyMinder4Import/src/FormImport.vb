@@ -402,9 +402,9 @@ Public Class FormImport
             ' The new term's ID is read back as the highest ID in the table, from a fresh context.
             ' TermNewIDArray(i) pairs with TermIDArray(i) only while IDs grow with each insert and
             ' nothing else writes to Terms during the import.
-            Dim BoxQuery1 = Aggregate tm In db2.Terms _
+            Dim NewTermID = Aggregate tm In db2.Terms _
                        Select tm.ID Into Max()
-            TermNewIDArray.Add(BoxQuery1)
+            TermNewIDArray.Add(NewTermID)
             db2.Dispose()
         Next
         db.Dispose()
@@ -451,9 +451,9 @@ Public Class FormImport
             Dim db4 As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
             ' This is the same read-back as for terms, so ClassNewIDArray(i) is the highest class
             ' ID after class i is saved.
-            Dim BoxQuery2 = Aggregate cls In db4.Classes _
+            Dim NewClassID = Aggregate cls In db4.Classes _
                        Select cls.ID Into Max()
-            ClassNewIDArray.Add(BoxQuery2)
+            ClassNewIDArray.Add(NewClassID)
             db4.Dispose()
         Next
         db3.Dispose()
