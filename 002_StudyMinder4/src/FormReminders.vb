@@ -126,7 +126,7 @@ Public NotInheritable Class FormReminders
             Dim appointment2 As Appointment = AppOptions.ReminderRecords(j)
 
             indexList.Add( _
-                New GridIBindingListReminderRecord(indexList, CInt(appointment2.CustomFields(m.c.colLabelID)), _
+                New GridIBindingListReminderRecord(indexList, CInt(appointment2.CustomFields(CustomFieldNames.ScheduleColumns.Kind)), _
                     AppOptions.SchedulerStorage2.Appointments.Labels(appointment2.LabelId).ToString, _
                     appointment2.Subject, nearestTime(appointment2.Start), _
                     j.ToString, _
@@ -418,7 +418,7 @@ Public NotInheritable Class FormReminders
                             ' stored as text, for example "2", and the = compares it loosely
                             ' against the integer.
                             If Me.GridView.GetRowCellValue(gridIndex, colIndex) = i2 Then
-                                Me.GridView.SetRowCellValue(gridIndex, colItemType, itemAppointment.CustomFields(m.c.colLabelID))
+                                Me.GridView.SetRowCellValue(gridIndex, colItemType, itemAppointment.CustomFields(CustomFieldNames.ScheduleColumns.Kind))
                                 Me.GridView.SetRowCellValue(gridIndex, colComment, AppOptions.SchedulerStorage2.Appointments.Labels(itemAppointment.LabelId).ToString)
                                 Me.GridView.SetRowCellValue(gridIndex, colDescription, itemAppointment.Subject)
                                 Me.GridView.SetRowCellValue(gridIndex, colTime, nearestTime(itemAppointment.Start))
@@ -669,7 +669,7 @@ Public NotInheritable Class FormReminders
                                             If rRem.AlertOccurrenceIndex = -1 Then
                                                 'Set max here
                                                 If itempoint.RecurrenceIndex = itempoint.RecurrenceInfo.OccurrenceCount - 1 Then
-                                                    CType(itempoint.RecurrencePattern, Appointment).CustomFields(m.c.colParentMax) = itempoint.RecurrenceIndex
+                                                    CType(itempoint.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = itempoint.RecurrenceIndex
                                                     validSelectedIndex = False
                                                 End If
                                             Else
@@ -680,8 +680,8 @@ Public NotInheritable Class FormReminders
                                                 ' skipped. A stored max of 3 or more lets Dismiss
                                                 ' run.
                                                 If (rRem.AlertOccurrenceIndex - 1 = itempoint.RecurrenceIndex) Then
-                                                    If CDbl(CType(itempoint.RecurrencePattern, Appointment).CustomFields(m.c.colParentMax)) < itempoint.RecurrenceIndex Then
-                                                        CType(itempoint.RecurrencePattern, Appointment).CustomFields(m.c.colParentMax) = itempoint.RecurrenceIndex
+                                                    If CDbl(CType(itempoint.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax)) < itempoint.RecurrenceIndex Then
+                                                        CType(itempoint.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = itempoint.RecurrenceIndex
                                                         validSelectedIndex = False
                                                     End If
                                                 End If
@@ -694,28 +694,28 @@ Public NotInheritable Class FormReminders
 
                                     Else
                                         'recurrencePattern not found for some reason
-                                        itempoint.CustomFields(m.c.colIndex) = 0
+                                        itempoint.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
                                     End If
                                 Else
                                     'appointment is a recurrencePattern, new snooze behavior disabled
-                                    itempoint.CustomFields(m.c.colIndex) = 0
+                                    itempoint.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
                                 End If
 
                             Else
                                 'No reminder exists.
-                                itempoint.CustomFields(m.c.colIndex) = 0
+                                itempoint.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
                             End If
 
                         Else
                             'Not a recurring item
-                            itempoint.CustomFields(m.c.colIndex) = 0
+                            itempoint.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
                         End If
 
 
                     End If
 
                     ' In every other case, for example a non-recurring item, a pattern, no
-                    ' reminder, or an exception in the block above, colIndex was set to 0 and the
+                    ' reminder, or an exception in the block above, ReminderSet was set to 0 and the
                     ' reminder is dismissed.
                     If itempoint.HasReminder And validSelectedIndex Then
                         itempoint.Reminder.Dismiss()
@@ -773,13 +773,13 @@ Public NotInheritable Class FormReminders
                                             If rRem.AlertOccurrenceIndex = -1 Then
                                                 'Set max here
                                                 If reminder.RecurrenceIndex = reminder.RecurrenceInfo.OccurrenceCount - 1 Then
-                                                    CType(reminder.RecurrencePattern, Appointment).CustomFields(m.c.colParentMax) = reminder.RecurrenceIndex
+                                                    CType(reminder.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = reminder.RecurrenceIndex
                                                     WasCaught = False
                                                 End If
                                             Else
                                                 If (rRem.AlertOccurrenceIndex - 1 = reminder.RecurrenceIndex) Then
-                                                    If CDbl(CType(reminder.RecurrencePattern, Appointment).CustomFields(m.c.colParentMax)) < reminder.RecurrenceIndex Then
-                                                        CType(reminder.RecurrencePattern, Appointment).CustomFields(m.c.colParentMax) = reminder.RecurrenceIndex
+                                                    If CDbl(CType(reminder.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax)) < reminder.RecurrenceIndex Then
+                                                        CType(reminder.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = reminder.RecurrenceIndex
                                                         WasCaught = False
                                                     End If
                                                 End If
@@ -791,19 +791,19 @@ Public NotInheritable Class FormReminders
 
                                     Else
                                         'recurrencePattern not found for some reason
-                                        reminder.CustomFields(m.c.colIndex) = 0
+                                        reminder.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
                                     End If
                                 Else
                                     'appointment is a recurrencePattern, new snooze behavior disabled
-                                    reminder.CustomFields(m.c.colIndex) = 0
+                                    reminder.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
 
                                 End If
                             Else
-                                reminder.CustomFields(m.c.colIndex) = 0
+                                reminder.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
 
                             End If
                         Else
-                            reminder.CustomFields(m.c.colIndex) = 0
+                            reminder.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
 
                         End If
 
@@ -897,7 +897,7 @@ Public NotInheritable Class FormReminders
 
                         Dim iconcode As Object
 
-                        iconcode = itemAppointment.CustomFields(m.c.colLabelID)
+                        iconcode = itemAppointment.CustomFields(CustomFieldNames.ScheduleColumns.Kind)
 
                         ' Label IDs 0 to 3 pick the same images ImageColumn gives the Type column.
                         ' Any other value, including a missing field that throws into the empty
