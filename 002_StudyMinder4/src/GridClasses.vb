@@ -7,7 +7,7 @@ Public NotInheritable Class GridIBindingListRecord
     End Sub
 
     ''' <summary>
-    ''' Used when the grid starts a new row: fills defaults and leaves bInSelectMode False, marking
+    ''' Used when the grid starts a new row: fills defaults and leaves bCommitted False, marking
     ''' the row as uncommitted so that CancelEdit removes it from mRecords until EndEdit has run
     ''' once.
     ''' </summary>
@@ -17,10 +17,10 @@ Public NotInheritable Class GridIBindingListRecord
         Me.mCredits = 1
         Me.mClassColor = Color.White
         Me.mClassID = 0
-        bInSelectMode = False
+        bCommitted = False
     End Sub
     ''' <summary>
-    ''' Used for rows loaded with existing values: bInSelectMode starts True, so cancelling an edit
+    ''' Used for rows loaded with existing values: bCommitted starts True, so cancelling an edit
     ''' restores the old values but never removes the row.
     ''' </summary>
     Public Sub New(ByVal fRecords As GridIBindingListRecords, ByVal fClassName As String, ByVal fCredits As Double, ByVal fClassColor As Color, ByVal fOriginalName As String, ByVal fClassID As Integer)
@@ -30,7 +30,7 @@ Public NotInheritable Class GridIBindingListRecord
         mClassColor = fClassColor
         mOriginalName = fOriginalName
         mClassID = fClassID
-        bInSelectMode = True
+        bCommitted = True
     End Sub
     ''' <summary>
     ''' Reports this record's position to listeners as an ItemChanged event, found by IndexOf on the
@@ -111,10 +111,10 @@ Public NotInheritable Class GridIBindingListRecord
     End Sub
 
     ''' <summary>
-    ''' bInSelectMode becomes True once a row is committed (by the loading constructor or EndEdit);
+    ''' bCommitted becomes True once a row is committed (by the loading constructor or EndEdit);
     ''' bInEditMode is True from BeginEdit until EndEdit.
     ''' </summary>
-    Private bInSelectMode As Boolean
+    Private bCommitted As Boolean
     Private bInEditMode As Boolean
     Private mRecords As GridIBindingListRecords
     Private mSaved As GridIBindingListRecord
@@ -141,7 +141,7 @@ Public NotInheritable Class GridIBindingListRecord
     Public Sub CancelEdit() Implements IEditableObject.CancelEdit
         ' A row that was never committed is taken out of the owning list through IList.Remove,
         ' which in turn reports an ItemDeleted to the grid, before any values are restored.
-        If Not bInSelectMode Then CType(mRecords, IList).Remove(Me)
+        If Not bCommitted Then CType(mRecords, IList).Remove(Me)
         ' Restoring goes through Assign, so an owned record raises one ItemChanged per field as
         ' the old values return.
         If bInEditMode Then
@@ -153,7 +153,7 @@ Public NotInheritable Class GridIBindingListRecord
     ''' cleared, a cancel without a new BeginEdit restores nothing.
     ''' </summary>
     Public Sub EndEdit() Implements IEditableObject.EndEdit
-        bInSelectMode = True
+        bCommitted = True
         bInEditMode = False
     End Sub
 
@@ -166,7 +166,7 @@ Public NotInheritable Class GridIBindingListRecords
     End Sub
 
     Public Sub Add(ByVal [record] As GridIBindingListRecord)
-        Dim i As Integer = List.Add([record])
+        List.Add([record])
     End Sub
     Default Public ReadOnly Property Item(ByVal idx As Integer) As GridIBindingListRecord
         Get
@@ -279,7 +279,7 @@ Public NotInheritable Class GridIBindingListColorRecord
     End Sub
 
     ''' <summary>
-    ''' New-row defaults are empty strings and White; bInSelectMode False lets a cancelled new row
+    ''' New-row defaults are empty strings and White; bCommitted False lets a cancelled new row
     ''' remove itself.
     ''' </summary>
     Public Sub New(ByVal fRecords As GridIBindingListColorRecords)
@@ -289,7 +289,7 @@ Public NotInheritable Class GridIBindingListColorRecord
         Me.mName = ""
         Me.mLabelColor = Color.White
         Me.mLabelName = ""
-        bInSelectMode = False
+        bCommitted = False
     End Sub
     ''' <summary>
     ''' Loaded rows start committed, so CancelEdit only restores values.
@@ -301,7 +301,7 @@ Public NotInheritable Class GridIBindingListColorRecord
         mName = fName
         mLabelColor = fLabelColor
         mLabelName = fLabelName
-        bInSelectMode = True
+        bCommitted = True
     End Sub
     Private Sub Changed()
         If (mRecords Is Nothing) Then
@@ -375,7 +375,7 @@ Public NotInheritable Class GridIBindingListColorRecord
         LabelName = rec.LabelName
     End Sub
 
-    Private bInSelectMode As Boolean
+    Private bCommitted As Boolean
     Private bInEditMode As Boolean
     Private mRecords As GridIBindingListColorRecords
     Private mSaved As GridIBindingListColorRecord
@@ -397,7 +397,7 @@ Public NotInheritable Class GridIBindingListColorRecord
     Public Sub CancelEdit() Implements IEditableObject.CancelEdit
         ' An uncommitted row removes itself first, then any open edit is rolled back from the
         ' snapshot.
-        If Not bInSelectMode Then CType(mRecords, IList).Remove(Me)
+        If Not bCommitted Then CType(mRecords, IList).Remove(Me)
         If bInEditMode Then
             Assign(Saved)
         End If
@@ -406,7 +406,7 @@ Public NotInheritable Class GridIBindingListColorRecord
     ''' After this, cancelling keeps the row in the list.
     ''' </summary>
     Public Sub EndEdit() Implements IEditableObject.EndEdit
-        bInSelectMode = True
+        bCommitted = True
         bInEditMode = False
     End Sub
 
@@ -429,7 +429,7 @@ Public NotInheritable Class GridIBindingListColorRecords
     ''' with.
     ''' </summary>
     Public Sub Add(ByVal [record] As GridIBindingListColorRecord)
-        Dim i As Integer = List.Add([record])
+        List.Add([record])
     End Sub
     ''' <summary>
     ''' An index outside 0 to Count minus 1 makes the inner list throw ArgumentOutOfRangeException.
@@ -586,7 +586,7 @@ Public NotInheritable Class GridIBindingListGPARecord
         Me.mNumFrom = 1
         Me.mNumTo = 1
         Me.mGrade = ""
-        bInSelectMode = False
+        bCommitted = False
     End Sub
     ''' <summary>
     ''' Rows built from existing values start committed, so cancelling never removes them.
@@ -596,7 +596,7 @@ Public NotInheritable Class GridIBindingListGPARecord
         mNumFrom = fNumFrom
         mNumTo = fNumTo
         mGrade = fGrade
-        bInSelectMode = True
+        bCommitted = True
     End Sub
     Private Sub Changed()
         If (mRecords Is Nothing) Then
@@ -644,7 +644,7 @@ Public NotInheritable Class GridIBindingListGPARecord
         Grade = rec.Grade
     End Sub
 
-    Private bInSelectMode As Boolean
+    Private bCommitted As Boolean
     Private bInEditMode As Boolean
     Private mRecords As GridIBindingListGPARecords
     Private mSaved As GridIBindingListGPARecord
@@ -665,7 +665,7 @@ Public NotInheritable Class GridIBindingListGPARecord
     End Sub
     Public Sub CancelEdit() Implements IEditableObject.CancelEdit
         ' An uncommitted row leaves the list (ItemDeleted) before the snapshot is restored.
-        If Not bInSelectMode Then CType(mRecords, IList).Remove(Me)
+        If Not bCommitted Then CType(mRecords, IList).Remove(Me)
         If bInEditMode Then
             Me.Assign(Saved)
         End If
@@ -674,7 +674,7 @@ Public NotInheritable Class GridIBindingListGPARecord
     ''' Commits the row, so later cancels keep it in the list.
     ''' </summary>
     Public Sub EndEdit() Implements IEditableObject.EndEdit
-        bInSelectMode = True
+        bCommitted = True
         bInEditMode = False
     End Sub
 
@@ -691,9 +691,7 @@ Public NotInheritable Class GridIBindingListGPARecords
     End Sub
 
     Public Sub Add(ByVal [record] As GridIBindingListGPARecord)
-        ' Only holds the index returned by List.Add, which is not used.
-        Dim Dummy As Integer
-        Dummy = List.Add([record])
+        List.Add([record])
     End Sub
     Default Public ReadOnly Property Item(ByVal idx As Integer) As GridIBindingListGPARecord
         Get

@@ -85,15 +85,12 @@ Public NotInheritable Class GridIBindingListReminderRecord
     ''' call, so the cost grows with the list length.
     ''' </summary>
     Private Sub Changed()
-        Dim fIndex As Integer
-
         ' Detached records, such as the edit snapshot, have no list to notify.
         If mfRecords Is Nothing Then Return
 
         ' The position is found by reference, since the record does not override Equals; for
         ' example, the third row yields 2, and the grid redraws row 2.
-        fIndex = mfRecords.IndexOf(Me)
-        mfRecords.OnListChanged(New ListChangedEventArgs(ListChangedType.ItemChanged, fIndex))
+        mfRecords.OnListChanged(New ListChangedEventArgs(ListChangedType.ItemChanged, mfRecords.IndexOf(Me)))
     End Sub
 
     ''' <summary>
@@ -292,8 +289,7 @@ Public NotInheritable Class GridIBindingListReminderRecords
     ''' ItemAdded at the new index; the record keeps whatever owning list it was built with.
     ''' </summary>
     Public Sub Add(ByVal [record] As GridIBindingListReminderRecord)
-        Dim fIndex As Integer
-        fIndex = Me.List.Add(Record)
+        Me.List.Add(Record)
 
     End Sub
 
@@ -325,11 +321,10 @@ Public NotInheritable Class GridIBindingListReminderRecords
     ''' </summary>
     Public Function AddNew() As Object Implements System.ComponentModel.IBindingList.AddNew
         Dim fRecord As GridIBindingListReminderRecord
-        Dim fIndex As Integer
 
         fRecord = New GridIBindingListReminderRecord(Me)
 
-        fIndex = Me.List.Add(fRecord)
+        Me.List.Add(fRecord)
 
         Return fRecord
     End Function
@@ -545,12 +540,9 @@ Public NotInheritable Class GridIBindingListTodayRecord
     ''' nothing for the snapshot record, which has no list.
     ''' </summary>
     Private Sub Changed()
-        Dim fIndex As Integer
-
         If mfRecords Is Nothing Then Return
 
-        fIndex = mfRecords.IndexOf(Me)
-        mfRecords.OnListChanged(New ListChangedEventArgs(ListChangedType.ItemChanged, fIndex))
+        mfRecords.OnListChanged(New ListChangedEventArgs(ListChangedType.ItemChanged, mfRecords.IndexOf(Me)))
     End Sub
 
     ''' <summary>
@@ -768,11 +760,10 @@ Public NotInheritable Class GridIBindingListTodayRecords
     ''' </summary>
     Public Function AddNew() As Object Implements System.ComponentModel.IBindingList.AddNew
         Dim fRecord As GridIBindingListTodayRecord
-        Dim fIndex As Integer
 
         fRecord = New GridIBindingListTodayRecord(Me)
 
-        fIndex = Me.List.Add(fRecord)
+        Me.List.Add(fRecord)
 
         Return fRecord
     End Function
