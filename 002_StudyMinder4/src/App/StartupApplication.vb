@@ -3,20 +3,20 @@ Imports Microsoft.VisualBasic.ApplicationServices
 Imports ApplicationPathManager
 
 Namespace Global.App
+''' <summary>
+''' Prepares the application's storage before the main form exists, then decides how unhandled
+''' exceptions end the run. The constructor fixes the application framework's behaviour, the two
+''' overrides name the splash and main forms, and the Startup handler creates the per-user
+''' folder under ApplicationData and the shared folder under CommonApplicationData. It then
+''' copies each bundled database from the program folder into place, but only where no file is
+''' there yet, so user data is never overwritten. The exception handler shows the error form and
+''' ends the process, except for an InvalidOperationException thrown from a Close call once the
+''' splash screen is closed, which it swallows.
+''' </summary>
 Partial Friend Class StartupApplication
     Inherits WindowsFormsApplicationBase
 
-    ''' <summary>
-    ''' Prepares the application's storage before the main form exists, then decides how unhandled
-    ''' exceptions end the run. The constructor fixes the application framework's behaviour, the two
-    ''' overrides name the splash and main forms, and the Startup handler creates the per-user
-    ''' folder under ApplicationData and the shared folder under CommonApplicationData. It then
-    ''' copies each bundled database from the program folder into place, but only where no file is
-    ''' there yet, so user data is never overwritten. The exception handler shows the error form and
-    ''' ends the process, except for an InvalidOperationException thrown from a Close call once the
-    ''' splash screen is closed, which it swallows.
-    ''' </summary>
-    Friend _userSettingsExisted As Boolean
+    Friend _userDatabaseExisted As Boolean
 
     <DebuggerStepThrough()> _
     Public Sub New()
@@ -59,14 +59,14 @@ Partial Friend Class StartupApplication
 
         'to prevent duplication with these folders and SM2, somehow we have to duplicate the whole structure of the data directory in
         'DataDirectory, not CAED!
-        Dim CAEDDirPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\QuadeVik\StudyMinder4"
+        Dim DataDirectoryPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\QuadeVik\StudyMinder4"
         ' Try with an empty Finally catches nothing, so a failing CreateDirectory or CopyFile
         ' leaves this handler and skips every step after it.
         Try
             ' This is the same path that DataDirectory was just set to, so connection strings that
             ' use the DataDirectory placeholder resolve into this folder.
-            If Not MyShortcuts.Computer.FileSystem.DirectoryExists(CAEDDirPath) Then
-                MyShortcuts.Computer.FileSystem.CreateDirectory(CAEDDirPath)
+            If Not MyShortcuts.Computer.FileSystem.DirectoryExists(DataDirectoryPath) Then
+                MyShortcuts.Computer.FileSystem.CreateDirectory(DataDirectoryPath)
             End If
         Finally
         End Try
@@ -88,9 +88,9 @@ Partial Friend Class StartupApplication
                 MyShortcuts.Computer.FileSystem.CopyFile(SourcePath, TargetPath, False)
                 ' The flag records whether the user database was already there before this run;
                 ' only this block sets it, and the other databases have no effect on it.
-                Me._userSettingsExisted = False
+                Me._userDatabaseExisted = False
             Else
-                Me._userSettingsExisted = True
+                Me._userDatabaseExisted = True
             End If
         Finally
         End Try

@@ -8,7 +8,7 @@ Namespace Global.App
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(),  _
      Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
-    Friend Module Resources2
+    Friend Module TrayIconResources
         
         ''' <summary>
         ''' Created on first access of ResourceManager and reused for every later lookup.
@@ -30,7 +30,7 @@ Namespace Global.App
                 ' Creates the manager for this assembly's resources on first use only; later calls
                 ' return the cached instance.
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
-                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("de.melrolio.sm40.Resources", GetType(Resources2).Assembly)
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("de.melrolio.sm40.Resources", GetType(TrayIconResources).Assembly)
                     resourceMan = temp
                 End If
                 Return resourceMan
