@@ -45,10 +45,10 @@ Partial Class FormColors
         Me.ColorEditor = New DevExpress.XtraEditors.Repository.RepositoryItemColorEdit
         Me.LabelNameColumn = New DevExpress.XtraGrid.Columns.GridColumn
         Me.ValueEditor = New DevExpress.XtraEditors.Repository.RepositoryItemSpinEdit
-        Me.FirstIconLabel = New DevExpress.XtraEditors.LabelControl
+        Me.TypeHelpLabel = New DevExpress.XtraEditors.LabelControl
         Me.ColorToolTips = New DevExpress.Utils.ToolTipController(Me.components)
-        Me.SecondIconLabel = New DevExpress.XtraEditors.LabelControl
-        Me.ThirdIconLabel = New DevExpress.XtraEditors.LabelControl
+        Me.ColorHelpLabel = New DevExpress.XtraEditors.LabelControl
+        Me.NameHelpLabel = New DevExpress.XtraEditors.LabelControl
         Me.CancelButton = New DevExpress.XtraEditors.SimpleButton
         Me.OkButton = New DevExpress.XtraEditors.SimpleButton
         Me.RestoreDefaultsButton = New DevExpress.XtraEditors.SimpleButton
@@ -64,9 +64,9 @@ Partial Class FormColors
         'ColorGroup
         '
         Me.ColorGroup.Controls.Add(Me.ColorGrid)
-        Me.ColorGroup.Controls.Add(Me.FirstIconLabel)
-        Me.ColorGroup.Controls.Add(Me.SecondIconLabel)
-        Me.ColorGroup.Controls.Add(Me.ThirdIconLabel)
+        Me.ColorGroup.Controls.Add(Me.TypeHelpLabel)
+        Me.ColorGroup.Controls.Add(Me.ColorHelpLabel)
+        Me.ColorGroup.Controls.Add(Me.NameHelpLabel)
         Me.ColorGroup.Location = New System.Drawing.Point(12, 12)
         Me.ColorGroup.Name = "GroupControl2"
         Me.ColorGroup.Size = New System.Drawing.Size(474, 318)
@@ -192,21 +192,21 @@ Partial Class FormColors
         Me.ValueEditor.MinValue = New Decimal(New Integer() {1, 0, 0, 0})
         Me.ValueEditor.Name = "RepositoryItemSpinEdit1"
         '
-        'FirstIconLabel
+        'TypeHelpLabel
         '
-        Me.FirstIconLabel.Appearance.Image = CType(resources.GetObject("LabelControl4.Appearance.Image"), System.Drawing.Image)
-        Me.FirstIconLabel.AutoSizeMode = DevExpress.XtraEditors.LabelAutoSizeMode.None
-        Me.FirstIconLabel.Location = New System.Drawing.Point(52, 24)
-        Me.FirstIconLabel.Name = "LabelControl4"
-        Me.FirstIconLabel.Size = New System.Drawing.Size(24, 24)
+        Me.TypeHelpLabel.Appearance.Image = CType(resources.GetObject("LabelControl4.Appearance.Image"), System.Drawing.Image)
+        Me.TypeHelpLabel.AutoSizeMode = DevExpress.XtraEditors.LabelAutoSizeMode.None
+        Me.TypeHelpLabel.Location = New System.Drawing.Point(52, 24)
+        Me.TypeHelpLabel.Name = "LabelControl4"
+        Me.TypeHelpLabel.Size = New System.Drawing.Size(24, 24)
         ToolTipTitleItem9.Text = "Type"
         ToolTipItem9.LeftIndent = 6
         ToolTipItem9.Text = resources.GetString("ToolTipItem9.Text")
         SuperToolTip8.Items.Add(ToolTipTitleItem9)
         SuperToolTip8.Items.Add(ToolTipItem9)
-        Me.FirstIconLabel.SuperTip = SuperToolTip8
-        Me.FirstIconLabel.TabIndex = 24
-        Me.FirstIconLabel.ToolTipController = Me.ColorToolTips
+        Me.TypeHelpLabel.SuperTip = SuperToolTip8
+        Me.TypeHelpLabel.TabIndex = 24
+        Me.TypeHelpLabel.ToolTipController = Me.ColorToolTips
         '
         'ColorToolTips
         '
@@ -214,37 +214,37 @@ Partial Class FormColors
         Me.ColorToolTips.InitialDelay = 400
         Me.ColorToolTips.Rounded = True
         '
-        'SecondIconLabel
+        'ColorHelpLabel
         '
-        Me.SecondIconLabel.Appearance.Image = CType(resources.GetObject("LabelControl2.Appearance.Image"), System.Drawing.Image)
-        Me.SecondIconLabel.AutoSizeMode = DevExpress.XtraEditors.LabelAutoSizeMode.None
-        Me.SecondIconLabel.Location = New System.Drawing.Point(322, 25)
-        Me.SecondIconLabel.Name = "LabelControl2"
-        Me.SecondIconLabel.Size = New System.Drawing.Size(24, 24)
+        Me.ColorHelpLabel.Appearance.Image = CType(resources.GetObject("LabelControl2.Appearance.Image"), System.Drawing.Image)
+        Me.ColorHelpLabel.AutoSizeMode = DevExpress.XtraEditors.LabelAutoSizeMode.None
+        Me.ColorHelpLabel.Location = New System.Drawing.Point(322, 25)
+        Me.ColorHelpLabel.Name = "LabelControl2"
+        Me.ColorHelpLabel.Size = New System.Drawing.Size(24, 24)
         ToolTipTitleItem11.Text = "Default label"
         ToolTipItem19.LeftIndent = 6
         ToolTipItem19.Text = "Optional built-in label to come up for new studies."
         SuperToolTip9.Items.Add(ToolTipTitleItem11)
         SuperToolTip9.Items.Add(ToolTipItem19)
-        Me.SecondIconLabel.SuperTip = SuperToolTip9
-        Me.SecondIconLabel.TabIndex = 22
-        Me.SecondIconLabel.ToolTipController = Me.ColorToolTips
+        Me.ColorHelpLabel.SuperTip = SuperToolTip9
+        Me.ColorHelpLabel.TabIndex = 22
+        Me.ColorHelpLabel.ToolTipController = Me.ColorToolTips
         '
-        'ThirdIconLabel
+        'NameHelpLabel
         '
-        Me.ThirdIconLabel.Appearance.Image = CType(resources.GetObject("LabelControl1.Appearance.Image"), System.Drawing.Image)
-        Me.ThirdIconLabel.AutoSizeMode = DevExpress.XtraEditors.LabelAutoSizeMode.None
-        Me.ThirdIconLabel.Location = New System.Drawing.Point(141, 25)
-        Me.ThirdIconLabel.Name = "LabelControl1"
-        Me.ThirdIconLabel.Size = New System.Drawing.Size(24, 24)
+        Me.NameHelpLabel.Appearance.Image = CType(resources.GetObject("LabelControl1.Appearance.Image"), System.Drawing.Image)
+        Me.NameHelpLabel.AutoSizeMode = DevExpress.XtraEditors.LabelAutoSizeMode.None
+        Me.NameHelpLabel.Location = New System.Drawing.Point(141, 25)
+        Me.NameHelpLabel.Name = "LabelControl1"
+        Me.NameHelpLabel.Size = New System.Drawing.Size(24, 24)
         ToolTipTitleItem10.Text = "Name"
         ToolTipItem18.LeftIndent = 6
         ToolTipItem18.Text = "Colors will be set for labels and statuses."
         SuperToolTip10.Items.Add(ToolTipTitleItem10)
         SuperToolTip10.Items.Add(ToolTipItem18)
-        Me.ThirdIconLabel.SuperTip = SuperToolTip10
-        Me.ThirdIconLabel.TabIndex = 21
-        Me.ThirdIconLabel.ToolTipController = Me.ColorToolTips
+        Me.NameHelpLabel.SuperTip = SuperToolTip10
+        Me.NameHelpLabel.TabIndex = 21
+        Me.NameHelpLabel.ToolTipController = Me.ColorToolTips
         '
         'CancelButton
         '
@@ -310,8 +310,8 @@ Partial Class FormColors
     Friend WithEvents OkButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents RestoreDefaultsButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents NameColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents FirstIconLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents SecondIconLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents ThirdIconLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents TypeHelpLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents ColorHelpLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents NameHelpLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents ColorToolTips As DevExpress.Utils.ToolTipController
 End Class

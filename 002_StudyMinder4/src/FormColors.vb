@@ -15,13 +15,13 @@ Public NotInheritable Class FormColors
     ''' settings. FormClosing reads it to decide whether to prompt.
     ''' </summary>
     Dim DataIsChanged As Boolean = False
-    Dim CloseAfterClickX As Boolean = False
+    Dim CancelClicked As Boolean = False
 
     ''' <summary>
     ''' Fills the grid from the current Custom* settings when the form first loads.
     ''' </summary>
-    Private Sub FormColorsNew_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        DefaultGridCellValues()
+    Private Sub FormColors_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LoadGridFromSettings()
         ' Cleared after binding so that a freshly opened form counts as unchanged and closing it
         ' without edits shows no prompt.
         DataIsChanged = False
@@ -33,10 +33,9 @@ Public NotInheritable Class FormColors
     ''' edits, and Cancel keeps the form open. When DataIsChanged is False it does nothing and the
     ''' form closes.
     ''' </summary>
-    Private Sub FormColorsNew_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub FormColors_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If DataIsChanged Then
-            Dim Button As MessageBoxButtons = MessageBoxButtons.YesNoCancel
-            Dim Result As System.Windows.Forms.DialogResult = MessageBox.Show("If you change them, your labels will be reset. Are you sure you want to continue?", "Confirm changes", Button, MessageBoxIcon.Exclamation)
+            Dim Result As System.Windows.Forms.DialogResult = MessageBox.Show("If you change them, your labels will be reset. Are you sure you want to continue?", "Confirm changes", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Result = DialogResult.Yes Then
                 ' Writes every grid row into the Custom* settings before the close goes ahead.
                 AddLabelAndStatusCustomColorsToSettings()
@@ -59,32 +58,31 @@ Public NotInheritable Class FormColors
     ''' "Label20", which is the row bound to CustomLabel21. That name can still change through
     ''' Restore defaults, and the other cells of that row, including its colour, stay editable.
     ''' </summary>
-    Private Sub GridView1_ShowingEditor(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ColorGridView.ShowingEditor
+    Private Sub ColorGridView_ShowingEditor(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ColorGridView.ShowingEditor
         ' The handler is wired only to ColorGridView, so the cast yields that view.
         Dim grid As GridView = TryCast(sender, GridView)
         ' The check uses FieldName, so changing the column's caption or its Name property leaves
         ' it working, but changing its FieldName would break it.
         If grid.FocusedColumn.FieldName = "Name" Then
-            If GetValueColumnValue(grid, grid.FocusedRowHandle) = "Label20" Then
+            If GetRowKey(grid, grid.FocusedRowHandle) = "Label20" Then
                 e.Cancel = True
             End If
         End If
     End Sub
 
     'returns the value of one cell on the grid control
-    Private Function GetValueColumnValue(ByVal View As GridView, ByVal RowHandle As Integer) As String
+    Private Function GetRowKey(ByVal View As GridView, ByVal RowHandle As Integer) As String
         ' Reads the key column by its field name "LabelName". That column is in the Columns
         ' collection but never made visible, so its values can be read although the user does not
         ' see them. Convert.ToString turns a null cell into an empty string, which matches no key.
-        Dim cellValueName As DevExpress.XtraGrid.Columns.GridColumn = View.Columns("LabelName")
-        Return (Convert.ToString(View.GetRowCellValue(RowHandle, cellValueName)))
+        Return Convert.ToString(View.GetRowCellValue(RowHandle, View.Columns("LabelName")))
     End Function
 
     ''' <summary>
     ''' Builds a fresh 31-row list from the Custom* settings and binds it to the grid. Each call
     ''' replaces the whole data source, so any grid edits not yet saved are lost.
     ''' </summary>
-    Private Sub DefaultGridCellValues()
+    Private Sub LoadGridFromSettings()
         Dim GrdLabelColorRecords = New GridIBindingListColorRecords
         ' The last argument uses the same strings that the save loop reads from the "LabelName"
         ' column, and it runs one behind the setting number: CustomLabel1 pairs with "Label",
@@ -140,12 +138,11 @@ Public NotInheritable Class FormColors
     ''' when closing.
     ''' </summary>
     Private Sub BtnRestoreDefaults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestoreDefaultsButton.Click
-        Dim Button As MessageBoxButtons = MessageBoxButtons.YesNoCancel
-        Dim Result As System.Windows.Forms.DialogResult = MessageBox.Show("All custom colors will be reset as default. Continue?", "Restore defaults", Button, MessageBoxIcon.Information)
+        Dim Result As System.Windows.Forms.DialogResult = MessageBox.Show("All custom colors will be reset as default. Continue?", "Restore defaults", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information)
         ' Only Yes acts; No and Cancel both leave the grid as it was.
         If Result = DialogResult.Yes Then
             Dim GrdLabelColorRecords = New GridIBindingListColorRecords
-            ' Uses the same keys and order as DefaultGridCellValues but reads the Default*
+            ' Uses the same keys and order as LoadGridFromSettings but reads the Default*
             ' settings. Saving therefore writes each default into the Custom* setting with the
             ' same number, for example DefaultLabel3 into CustomLabel3 through the key "Label2".
             GrdLabelColorRecords.Add(New GridIBindingListColorRecord(GrdLabelColorRecords, "Label", "Label", My.Settings.DefaultLabel1.ToString, My.Settings.DefaultLabelColor1, "Label"))
@@ -198,7 +195,7 @@ Public NotInheritable Class FormColors
     ''' Any committed edit in any column marks the grid as changed, including a value typed back to
     ''' its original. The event follows a posted editor value, not each keystroke.
     ''' </summary>
-    Private Sub Gridview1_CellValueChanged(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles ColorGridView.CellValueChanged
+    Private Sub ColorGridView_CellValueChanged(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles ColorGridView.CellValueChanged
         DataIsChanged = True
     End Sub
 
@@ -216,7 +213,7 @@ Public NotInheritable Class FormColors
     ''' them, so Cancel alone does not discard edits.
     ''' </summary>
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
-        CloseAfterClickX = True
+        CancelClicked = True
         Me.Close()
     End Sub
 
@@ -233,116 +230,115 @@ Public NotInheritable Class FormColors
         Dim LabelColorColumn As DevExpress.XtraGrid.Columns.GridColumn = View.Columns.ColumnByFieldName("LabelColor")
         Dim KeyColumn As DevExpress.XtraGrid.Columns.GridColumn = View.Columns.ColumnByFieldName("LabelName")
         'loops through the grid rows and stores each label and status with its color in the settings
-        Dim numRecords As Integer = View.DataRowCount
         ' DataRowCount counts data rows only, so the "Add label" new-item row is left out. While
         ' rows are not grouped, handles 0 to DataRowCount minus 1 are exactly those rows in
         ' display order.
-        For ListIndex As Integer = 0 To numRecords - 1
-            Dim ColorType As String
+        For ListIndex As Integer = 0 To View.DataRowCount - 1
+            Dim RowKey As String
             ' Example: a row with key "Status3" reaches the CustomStatus4 branch and stores its
             ' name and colour there. A key that matches none of the 31 strings writes nothing, so
             ' such a row is not saved.
-            ColorType = (View.GetRowCellValue(ListIndex, KeyColumn)).ToString
+            RowKey = (View.GetRowCellValue(ListIndex, KeyColumn)).ToString
             ' Each key maps to one setting pair. If two rows shared a key, the row that comes
             ' later in display order would overwrite the earlier one.
-            If ColorType = "Label" Then
+            If RowKey = "Label" Then
                 ' The name cell is turned into text before it is stored.
                 My.Settings.CustomLabel1() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 ' The colour cell value is assigned as read from the grid, without the text
                 ' conversion used for the name.
                 My.Settings.CustomLabelColor1() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label1" Then
+            ElseIf RowKey = "Label1" Then
                 My.Settings.CustomLabel2() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor2() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label2" Then
+            ElseIf RowKey = "Label2" Then
                 My.Settings.CustomLabel3() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor3() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label3" Then
+            ElseIf RowKey = "Label3" Then
                 My.Settings.CustomLabel4() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor4() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label4" Then
+            ElseIf RowKey = "Label4" Then
                 My.Settings.CustomLabel5() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor5() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label5" Then
+            ElseIf RowKey = "Label5" Then
                 My.Settings.CustomLabel6() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor6() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label6" Then
+            ElseIf RowKey = "Label6" Then
                 My.Settings.CustomLabel7() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor7() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label7" Then
+            ElseIf RowKey = "Label7" Then
                 My.Settings.CustomLabel8() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor8() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label8" Then
+            ElseIf RowKey = "Label8" Then
                 My.Settings.CustomLabel9() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor9() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label9" Then
+            ElseIf RowKey = "Label9" Then
                 My.Settings.CustomLabel10() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor10() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label10" Then
+            ElseIf RowKey = "Label10" Then
                 My.Settings.CustomLabel11() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor11() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label11" Then
+            ElseIf RowKey = "Label11" Then
                 My.Settings.CustomLabel12() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor12() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label12" Then
+            ElseIf RowKey = "Label12" Then
                 My.Settings.CustomLabel13() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor13() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label13" Then
+            ElseIf RowKey = "Label13" Then
                 My.Settings.CustomLabel14() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor14() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label14" Then
+            ElseIf RowKey = "Label14" Then
                 My.Settings.CustomLabel15() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor15() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label15" Then
+            ElseIf RowKey = "Label15" Then
                 My.Settings.CustomLabel16() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor16() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label16" Then
+            ElseIf RowKey = "Label16" Then
                 My.Settings.CustomLabel17() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor17() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label17" Then
+            ElseIf RowKey = "Label17" Then
                 My.Settings.CustomLabel18() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor18() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label18" Then
+            ElseIf RowKey = "Label18" Then
                 My.Settings.CustomLabel19() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor19() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label19" Then
+            ElseIf RowKey = "Label19" Then
                 My.Settings.CustomLabel20() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor20() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Label20" Then
+            ElseIf RowKey = "Label20" Then
                 ' The "Label20" row's name cannot be edited, so this writes back the name the grid
                 ' was loaded or restored with, together with any new colour.
                 My.Settings.CustomLabel21() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomLabelColor21() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Status" Then
+            ElseIf RowKey = "Status" Then
                 ' Status rows use the same off-by-one mapping, from "Status" for CustomStatus1 to
                 ' "Status9" for CustomStatus10.
                 My.Settings.CustomStatus1() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomStatusColor1() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Status1" Then
+            ElseIf RowKey = "Status1" Then
                 My.Settings.CustomStatus2() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomStatusColor2() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Status2" Then
+            ElseIf RowKey = "Status2" Then
                 My.Settings.CustomStatus3() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomStatusColor3() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Status3" Then
+            ElseIf RowKey = "Status3" Then
                 My.Settings.CustomStatus4() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomStatusColor4() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Status4" Then
+            ElseIf RowKey = "Status4" Then
                 My.Settings.CustomStatus5() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomStatusColor5() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Status5" Then
+            ElseIf RowKey = "Status5" Then
                 My.Settings.CustomStatus6() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomStatusColor6() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Status6" Then
+            ElseIf RowKey = "Status6" Then
                 My.Settings.CustomStatus7() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomStatusColor7() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Status7" Then
+            ElseIf RowKey = "Status7" Then
                 My.Settings.CustomStatus8() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomStatusColor8() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Status8" Then
+            ElseIf RowKey = "Status8" Then
                 My.Settings.CustomStatus9() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomStatusColor9() = View.GetRowCellValue(ListIndex, LabelColorColumn)
-            ElseIf ColorType = "Status9" Then
+            ElseIf RowKey = "Status9" Then
                 My.Settings.CustomStatus10() = (View.GetRowCellValue(ListIndex, LabelColumn)).ToString
                 My.Settings.CustomStatusColor10() = View.GetRowCellValue(ListIndex, LabelColorColumn)
             End If
