@@ -29,12 +29,12 @@ Partial Class FormOptions
         Me.StartupLabel = New DevExpress.XtraEditors.LabelControl()
         Me.StartupHintLabel = New DevExpress.XtraEditors.LabelControl()
         Me.StartupCombo = New DevExpress.XtraEditors.ComboBoxEdit()
-        Me.GeneralHeaderLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.RemindersHeaderLabel = New DevExpress.XtraEditors.LabelControl()
         Me.RemindersCheck = New DevExpress.XtraEditors.CheckEdit()
         Me.SpellCheckCheck = New DevExpress.XtraEditors.CheckEdit()
         Me.SizeLabel = New DevExpress.XtraEditors.LabelControl()
         Me.SizeTextEdit = New DevExpress.XtraEditors.TextEdit()
-        Me.SizeUnitLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.FontStyleLabel = New DevExpress.XtraEditors.LabelControl()
         Me.FontNameLabel = New DevExpress.XtraEditors.LabelControl()
         Me.FontButton = New DevExpress.XtraEditors.SimpleButton()
         Me.FontStyleEdit = New DevExpress.XtraEditors.TextEdit()
@@ -82,12 +82,12 @@ Partial Class FormOptions
         Me.OptionsTabPage.Controls.Add(Me.StartupLabel)
         Me.OptionsTabPage.Controls.Add(Me.StartupHintLabel)
         Me.OptionsTabPage.Controls.Add(Me.StartupCombo)
-        Me.OptionsTabPage.Controls.Add(Me.GeneralHeaderLabel)
+        Me.OptionsTabPage.Controls.Add(Me.RemindersHeaderLabel)
         Me.OptionsTabPage.Controls.Add(Me.RemindersCheck)
         Me.OptionsTabPage.Controls.Add(Me.SpellCheckCheck)
         Me.OptionsTabPage.Controls.Add(Me.SizeLabel)
         Me.OptionsTabPage.Controls.Add(Me.SizeTextEdit)
-        Me.OptionsTabPage.Controls.Add(Me.SizeUnitLabel)
+        Me.OptionsTabPage.Controls.Add(Me.FontStyleLabel)
         Me.OptionsTabPage.Controls.Add(Me.FontNameLabel)
         Me.OptionsTabPage.Controls.Add(Me.FontButton)
         Me.OptionsTabPage.Controls.Add(Me.FontStyleEdit)
@@ -126,14 +126,14 @@ Partial Class FormOptions
         Me.StartupCombo.Size = New System.Drawing.Size(112, 20)
         Me.StartupCombo.TabIndex = 13
         '
-        'GeneralHeaderLabel
+        'RemindersHeaderLabel
         '
-        Me.GeneralHeaderLabel.Appearance.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GeneralHeaderLabel.Location = New System.Drawing.Point(21, 22)
-        Me.GeneralHeaderLabel.Name = "LabelControl1"
-        Me.GeneralHeaderLabel.Size = New System.Drawing.Size(50, 13)
-        Me.GeneralHeaderLabel.TabIndex = 12
-        Me.GeneralHeaderLabel.Text = "Reminders"
+        Me.RemindersHeaderLabel.Appearance.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RemindersHeaderLabel.Location = New System.Drawing.Point(21, 22)
+        Me.RemindersHeaderLabel.Name = "LabelControl1"
+        Me.RemindersHeaderLabel.Size = New System.Drawing.Size(50, 13)
+        Me.RemindersHeaderLabel.TabIndex = 12
+        Me.RemindersHeaderLabel.Text = "Reminders"
         '
         'RemindersCheck
         '
@@ -169,13 +169,13 @@ Partial Class FormOptions
         Me.SizeTextEdit.Size = New System.Drawing.Size(35, 20)
         Me.SizeTextEdit.TabIndex = 8
         '
-        'SizeUnitLabel
+        'FontStyleLabel
         '
-        Me.SizeUnitLabel.Location = New System.Drawing.Point(223, 222)
-        Me.SizeUnitLabel.Name = "LabelControl5"
-        Me.SizeUnitLabel.Size = New System.Drawing.Size(24, 13)
-        Me.SizeUnitLabel.TabIndex = 7
-        Me.SizeUnitLabel.Text = "Style"
+        Me.FontStyleLabel.Location = New System.Drawing.Point(223, 222)
+        Me.FontStyleLabel.Name = "LabelControl5"
+        Me.FontStyleLabel.Size = New System.Drawing.Size(24, 13)
+        Me.FontStyleLabel.TabIndex = 7
+        Me.FontStyleLabel.Text = "Style"
         '
         'FontNameLabel
         '
@@ -303,7 +303,7 @@ Partial Class FormOptions
     Friend WithEvents SpellCheckCheck As DevExpress.XtraEditors.CheckEdit
     Friend WithEvents SizeLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents SizeTextEdit As DevExpress.XtraEditors.TextEdit
-    Friend WithEvents SizeUnitLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents FontStyleLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents FontNameLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents FontButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents FontStyleEdit As DevExpress.XtraEditors.TextEdit
@@ -312,7 +312,7 @@ Partial Class FormOptions
     Friend WithEvents StartDayLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents StartDayCombo As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents FontDialog As System.Windows.Forms.FontDialog
-    Friend WithEvents GeneralHeaderLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents RemindersHeaderLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents StartupLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents StartupHintLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents StartupCombo As DevExpress.XtraEditors.ComboBoxEdit

@@ -91,11 +91,11 @@ Public NotInheritable Class FormOptions
             Catch ex As Exception
             End Try
         Else
-            Dim targetFile As String = My.Application.Info.DirectoryPath & "\StudyMinder.lnk"
+            Dim sourceLinkFile As String = My.Application.Info.DirectoryPath & "\StudyMinder.lnk"
             Dim linkFile As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Startup) & "\StudyMinder.lnk"
             Try
                 If Not My.Computer.FileSystem.FileExists(linkFile) Then
-                    My.Computer.FileSystem.CopyFile(targetFile, linkFile, False)
+                    My.Computer.FileSystem.CopyFile(sourceLinkFile, linkFile, False)
                 End If
             Catch ex As Exception
             End Try
@@ -132,14 +132,11 @@ Public NotInheritable Class FormOptions
     End Sub
 
     Friend Sub RefreshHolidays()
-        ' Order matters: the list and the lookup both read AllHolidays, and SelectedHolidays reads
+        ' Order matters: the list and the lookup both read AllHolidays, and SelectedLocations reads
         ' the ticks that CheckedListBoxHolidaysInit has just set from the saved setting.
         LoadAllHolidays()
         CheckedListBoxHolidaysInit(GetLocations(AllHolidays))
-        Dim holidays As HolidayBaseCollection
-        Dim list As List(Of String) = SelectedHolidays()
-        holidays = GetHolidaysByLocations(list)
-        SetWorkdaysHolidays(holidays)
+        SetWorkdaysHolidays(GetHolidaysByLocations(SelectedLocations()))
     End Sub
     ''' <summary>
     ''' Returns each location once, in the order it first appears; for example, holidays located A,
@@ -161,11 +158,11 @@ Public NotInheritable Class FormOptions
         Dim selection As New List(Of String)()
         ' Each saved entry must equal a location name exactly, since Contains compares whole
         ' strings with no trimming.
-        Dim holidayStartup() As String = Split(AppConfig.Settings.HolidayLocations, ",")
+        Dim savedLocations() As String = Split(AppConfig.Settings.HolidayLocations, ",")
         Dim i As Integer = 0
 
-        For i = 0 To UBound(holidayStartup)
-            selection.Add(holidayStartup(i))
+        For i = 0 To UBound(savedLocations)
+            selection.Add(savedLocations(i))
         Next i
         ' The list repaints once after all items are added, and EndUpdate sits in Finally so
         ' repainting resumes even if adding an item throws.
@@ -187,24 +184,23 @@ Public NotInheritable Class FormOptions
         End Try
     End Sub
     ''' <summary>
-    ''' DevExpress raises ItemCheck after the item's state has changed, so SelectedHolidays already
+    ''' DevExpress raises ItemCheck after the item's state has changed, so SelectedLocations already
     ''' includes the new tick.
     ''' </summary>
     Private Sub CheckedListBoxHolidays_ItemCheck(sender As System.Object, e As DevExpress.XtraEditors.Controls.ItemCheckEventArgs) Handles HolidaysCheckedList.ItemCheck
-        Dim list As List(Of String) = SelectedHolidays()
-        Dim holidays As HolidayBaseCollection = GetHolidaysByLocations(list)
-        SetWorkdaysHolidays(holidays)
+        Dim list As List(Of String) = SelectedLocations()
+        SetWorkdaysHolidays(GetHolidaysByLocations(list))
 
-        Dim str As String = ""
+        Dim locationsSetting As String = ""
         For Each item As String In list
-            str = String.Format("{0},{1}", str, item)
+            locationsSetting = String.Format("{0},{1}", locationsSetting, item)
         Next item
-        If Len(str) > 1 Then
-            str = Strings.Right(str, Len(str) - 1)
+        If Len(locationsSetting) > 1 Then
+            locationsSetting = Strings.Right(locationsSetting, Len(locationsSetting) - 1)
         Else
-            str = ""
+            locationsSetting = ""
         End If
-        AppConfig.Settings.HolidayLocations = str
+        AppConfig.Settings.HolidayLocations = locationsSetting
     End Sub
 
     Private Function GetHolidaysByLocations(ByVal locations As List(Of String)) As HolidayBaseCollection
@@ -219,13 +215,13 @@ Public NotInheritable Class FormOptions
         ' Holidays are kept in the same order as in AllHolidays.
         For Each holiday As Holiday In AllHolidays
             If locations.Contains(holiday.Location) Then
-                Dim addResult As Integer = result.Add(holiday)
+                result.Add(holiday)
             End If
         Next holiday
         Return result
     End Function
 
-    Private Function SelectedHolidays() As List(Of String)
+    Private Function SelectedLocations() As List(Of String)
         Dim result As New List(Of String)()
 
         Dim i As Integer = 0
@@ -254,14 +250,14 @@ Public NotInheritable Class FormOptions
         End Try
     End Sub
     Private Sub LoadAllHolidays()
-        Dim outlookHoldiaysFileName As [String] = My.Forms.AppOptions.filepathHolidays
+        Dim outlookHolidaysFileName As [String] = My.Forms.AppOptions.filepathHolidays
         ' If the file is missing, _holidays keeps its previous contents, which are empty on first
         ' use.
-        If Not IO.File.Exists(outlookHoldiaysFileName) Then
+        If Not IO.File.Exists(outlookHolidaysFileName) Then
             Return
         End If
         Dim loader As New OutlookHolidaysLoader()
-        _holidays = loader.FromFile(outlookHoldiaysFileName)
+        _holidays = loader.FromFile(outlookHolidaysFileName)
     End Sub
 
     Private Sub ButtonFont_Click(sender As System.Object, e As System.EventArgs) Handles FontButton.Click
