@@ -80,7 +80,7 @@ Public Class ReminderTests
         Using home As New TempHome(), start As New MainStart()
             Dim window As FormReminders = StartWithDueReminder(start)
             window.TimeComboBox.SelectedIndex = window.TimeComboBox.Properties.Items.IndexOf("2 hours")
-            window.ResetTimeButton.PerformClick()
+            window.SnoozeButton.PerformClick()
 
             Assert.Equal(0, window.GridView.DataRowCount)
             Assert.Equal(0, start.Main.ReminderRecords.Count)
@@ -121,7 +121,7 @@ Public Class ReminderTests
         End Using
     End Sub
 
-    ' The combo's choices, as SnoozeReminder reads them when one is picked.
+    ' The combo's choices, as ReadSnoozeTimespan reads them when one is picked.
     <Theory>
     <InlineData("5 minutes", 5)>
     <InlineData("1 hour", 60)>

@@ -38,7 +38,7 @@ Partial Class FormReminders
         Me.IconImageComboBox = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
         Me.ViewButton = New DevExpress.XtraEditors.SimpleButton()
         Me.DismissButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.ResetTimeButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.SnoozeButton = New DevExpress.XtraEditors.SimpleButton()
         Me.TimeComboBox = New DevExpress.XtraEditors.ComboBoxEdit()
         Me.ReminderLabel = New DevExpress.XtraEditors.LabelControl()
         Me.DismissAllButton = New DevExpress.XtraEditors.SimpleButton()
@@ -221,13 +221,13 @@ Partial Class FormReminders
         Me.DismissButton.TabIndex = 3
         Me.DismissButton.Text = "Dismiss"
         '
-        'ResetTimeButton
+        'SnoozeButton
         '
-        Me.ResetTimeButton.Location = New System.Drawing.Point(369, 288)
-        Me.ResetTimeButton.Name = "btnResetTime"
-        Me.ResetTimeButton.Size = New System.Drawing.Size(120, 23)
-        Me.ResetTimeButton.TabIndex = 5
-        Me.ResetTimeButton.Text = "Snooze"
+        Me.SnoozeButton.Location = New System.Drawing.Point(369, 288)
+        Me.SnoozeButton.Name = "btnResetTime"
+        Me.SnoozeButton.Size = New System.Drawing.Size(120, 23)
+        Me.SnoozeButton.TabIndex = 5
+        Me.SnoozeButton.Text = "Snooze"
         '
         'TimeComboBox
         '
@@ -297,7 +297,7 @@ Partial Class FormReminders
         Me.Controls.Add(Me.DismissAllButton)
         Me.Controls.Add(Me.ReminderLabel)
         Me.Controls.Add(Me.TimeComboBox)
-        Me.Controls.Add(Me.ResetTimeButton)
+        Me.Controls.Add(Me.SnoozeButton)
         Me.Controls.Add(Me.DismissButton)
         Me.Controls.Add(Me.ViewButton)
         Me.Controls.Add(Me.GridControl)
@@ -321,7 +321,7 @@ Partial Class FormReminders
     Friend WithEvents TimeColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents ViewButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents DismissButton As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents ResetTimeButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SnoozeButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents TimeComboBox As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents ReminderLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents DismissAllButton As DevExpress.XtraEditors.SimpleButton

@@ -36,7 +36,7 @@ Public NotInheritable Class FormReminders
 
     ''' <summary>
     ''' Setting SelectedIndex to 0 picks the first snooze choice, "5 minutes", and raises
-    ''' SelectedIndexChanged, so ItemReminderCclick calls SnoozeReminder once during load.
+    ''' SelectedIndexChanged, so TimeComboBox_SelectedIndexChanged calls ReadSnoozeTimespan once during load.
     ''' ImageColumn then attaches the icon editor to the Type column before any rows are shown.
     ''' </summary>
     Private Sub DefaultTime(sender As Object, e As System.EventArgs) Handles MyBase.Load
@@ -90,7 +90,7 @@ Public NotInheritable Class FormReminders
         IsLoading = True
 
         Dim ColumnView As DevExpress.XtraGrid.Views.Base.ColumnView = Me.GridView
-        Dim indexList As New GridIBindingListReminderRecords
+        Dim reminderRows As New GridIBindingListReminderRecords
 
         'First, remove items that no longer have a reminder
         Dim y As Int32
@@ -123,15 +123,15 @@ Public NotInheritable Class FormReminders
             ' subject, the nearestTime text, j as the Index back into ReminderRecords, the "ID"
             ' custom field, and the minutes from now until Start as the Sort key used by
             ' GridSortingHandler.
-            Dim appointment2 As Appointment = AppOptions.ReminderRecords(j)
+            Dim itemAppointment As Appointment = AppOptions.ReminderRecords(j)
 
-            indexList.Add( _
-                New GridIBindingListReminderRecord(indexList, CInt(appointment2.CustomFields(CustomFieldNames.ScheduleColumns.Kind)), _
-                    AppOptions.SchedulerStorage2.Appointments.Labels(appointment2.LabelId).ToString, _
-                    appointment2.Subject, nearestTime(appointment2.Start), _
+            reminderRows.Add( _
+                New GridIBindingListReminderRecord(reminderRows, CInt(itemAppointment.CustomFields(CustomFieldNames.ScheduleColumns.Kind)), _
+                    AppOptions.SchedulerStorage2.Appointments.Labels(itemAppointment.LabelId).ToString, _
+                    itemAppointment.Subject, nearestTime(itemAppointment.Start), _
                     j.ToString, _
-                    CStr(appointment2.CustomFields("ID")), _
-                        DateDiff("n", Now, appointment2.Start)))
+                    CStr(itemAppointment.CustomFields("ID")), _
+                        DateDiff("n", Now, itemAppointment.Start)))
 
             j -= 1
         Loop
@@ -139,7 +139,7 @@ Public NotInheritable Class FormReminders
 
         ' Replacing the DataSource discards every old row, so Index values from before this call
         ' are stale after it.
-        Me.GridControl.DataSource = indexList
+        Me.GridControl.DataSource = reminderRows
 
 
         If ColumnView.FocusedRowHandle > ColumnView.DataRowCount - 1 Then
@@ -177,7 +177,7 @@ Public NotInheritable Class FormReminders
         ' With an empty list every action control is disabled and the snooze prompt is greyed.
         ' Otherwise the prompt takes the same colour as the time label.
         If AppOptions.ReminderRecords.Count < 1 Then
-            ResetTimeButton.Enabled = False
+            SnoozeButton.Enabled = False
             DismissButton.Enabled = False
             ViewButton.Enabled = False
             DismissAllButton.Enabled = False
@@ -186,7 +186,7 @@ Public NotInheritable Class FormReminders
             ReminderLabel.ForeColor = Color.Gray
 
         Else
-            ResetTimeButton.Enabled = True
+            SnoozeButton.Enabled = True
             DismissButton.Enabled = True
             ViewButton.Enabled = True
             DismissAllButton.Enabled = True
@@ -232,58 +232,58 @@ Public NotInheritable Class FormReminders
     ''' </summary>
     Private Function nearestTime(ByVal firstDate As DateTime)
 
-        ' minutesAgo is Start minus Now in whole minutes, so it is positive when Start lies ahead.
-        ' daysAgo is the same difference counted in calendar days.
-        Dim minutesAgo As Double = DateDiff("n", Now, firstDate)
-        Dim daysAgo As Double = DateDiff("d", Now.Date, firstDate.Date)
+        ' minutesUntilDue is Start minus Now in whole minutes, so it is positive when Start lies ahead.
+        ' daysUntilDue is the same difference counted in calendar days.
+        Dim minutesUntilDue As Double = DateDiff("n", Now, firstDate)
+        Dim daysUntilDue As Double = DateDiff("d", Now.Date, firstDate.Date)
 
-        ' The day checks come first. A Start three calendar days ahead gives daysAgo 3 and returns
+        ' The day checks come first. A Start three calendar days ahead gives daysUntilDue 3 and returns
         ' "3 Days Till Due", and one day ahead returns "Due tomorrow", whatever the minutes are.
-        If daysAgo > 1 Then
-            Return daysAgo & " Days Till Due"
-        ElseIf daysAgo = 1 Then
+        If daysUntilDue > 1 Then
+            Return daysUntilDue & " Days Till Due"
+        ElseIf daysUntilDue = 1 Then
             Return "Due tomorrow"
         Else
             ' This branch handles the same calendar day or earlier. For 150 minutes ahead, 150 >
             ' 119, so Int(150/60) = 2 and the text is "2 Hours Till Due". For 61 to 119 minutes the
             ' text is "1 Hour Till Due", and for 2 to 60 minutes it gives the count, for example
             ' "45 Mins Till Due".
-            If minutesAgo > 119 Then
-                Return Int(minutesAgo / 60) & " Hours Till Due"
+            If minutesUntilDue > 119 Then
+                Return Int(minutesUntilDue / 60) & " Hours Till Due"
 
-            ElseIf minutesAgo > 60 Then
+            ElseIf minutesUntilDue > 60 Then
                 Return "1 Hour Till Due"
 
-            ElseIf minutesAgo > 1 Then
-                Return minutesAgo & " Mins Till Due"
+            ElseIf minutesUntilDue > 1 Then
+                Return minutesUntilDue & " Mins Till Due"
 
-            ElseIf minutesAgo = 1 Then
+            ElseIf minutesUntilDue = 1 Then
                 Return "1 Minute Till Due"
 
-            ElseIf minutesAgo = 0 Then
+            ElseIf minutesUntilDue = 0 Then
                 Return "Due Now"
 
-            ElseIf Math.Abs(daysAgo) > 1 Then
+            ElseIf Math.Abs(daysUntilDue) > 1 Then
                 ' The branches from here on handle a Start in the past. Two or more calendar days
                 ' back give "N Days Overdue", and one day back gives "Due yesterday".
-                Return Math.Abs(daysAgo) & " Days Overdue"
+                Return Math.Abs(daysUntilDue) & " Days Overdue"
 
-            ElseIf Math.Abs(daysAgo) = 1 Then
+            ElseIf Math.Abs(daysUntilDue) = 1 Then
                 Return "Due yesterday"
 
-            ElseIf Math.Abs(minutesAgo) > 119 Then
-                ' The same day 150 minutes back gives minutesAgo -150, and Int(150/60) = 2 yields
+            ElseIf Math.Abs(minutesUntilDue) > 119 Then
+                ' The same day 150 minutes back gives minutesUntilDue -150, and Int(150/60) = 2 yields
                 ' "2 Hours Overdue". Smaller gaps fall through to the hour, minute and "Due Now"
                 ' texts below.
-                Return Int(Math.Abs(minutesAgo) / 60) & " Hours Overdue"
+                Return Int(Math.Abs(minutesUntilDue) / 60) & " Hours Overdue"
 
-            ElseIf Math.Abs(minutesAgo) > 60 Then
+            ElseIf Math.Abs(minutesUntilDue) > 60 Then
                 Return "1 Hour Overdue"
 
-            ElseIf Math.Abs(minutesAgo) > 1 Then
-                Return Math.Abs(minutesAgo) & " Mins Overdue"
+            ElseIf Math.Abs(minutesUntilDue) > 1 Then
+                Return Math.Abs(minutesUntilDue) & " Mins Overdue"
 
-            ElseIf Math.Abs(minutesAgo) = 1 Then
+            ElseIf Math.Abs(minutesUntilDue) = 1 Then
                 Return "1 Minute Overdue"
             Else
 
@@ -344,15 +344,15 @@ Public NotInheritable Class FormReminders
         Dim colItemType As DevExpress.XtraGrid.Columns.GridColumn = Me.GridView.Columns.ColumnByFieldName("Icon")
         Dim colTime As DevExpress.XtraGrid.Columns.GridColumn = Me.GridView.Columns.ColumnByFieldName("Time")
         Dim colDescription As DevExpress.XtraGrid.Columns.GridColumn = Me.GridView.Columns.ColumnByFieldName("Description")
-        Dim colComment As DevExpress.XtraGrid.Columns.GridColumn = Me.GridView.Columns.ColumnByFieldName("Label")
+        Dim colLabel As DevExpress.XtraGrid.Columns.GridColumn = Me.GridView.Columns.ColumnByFieldName("Label")
         Dim colIndex As DevExpress.XtraGrid.Columns.GridColumn = Me.GridView.Columns.ColumnByFieldName("Index") ' The column index associated with from this row
         Dim colID As DevExpress.XtraGrid.Columns.GridColumn = Me.GridView.Columns.ColumnByFieldName("ID")
 
         ' Either flag forces the full rebuild below. ClearSelection covers a pending
-        ' WasLoadedIntoList request and any removed record, and HasDismissedItem covers the case
+        ' WasLoadedIntoList request and any removed record, and HasNewRecords covers the case
         ' where ReminderRecords has grown beyond the grid.
         Dim ClearSelection As Boolean = False
-        Dim HasDismissedItem As Boolean = False
+        Dim HasNewRecords As Boolean = False
 
         'Since we preserve selection, we clear the selection to prevent changing the value of a random item that is selected.
         If AppOptions.WasLoadedIntoList Then
@@ -364,7 +364,7 @@ Public NotInheritable Class FormReminders
         ' More records than rows means entries were added to ReminderRecords since the last
         ' rebuild. Marking this sets NewRemindersAdded so the rebuild alerts the user.
         If AppOptions.ReminderRecords.Count > GridCount Then
-            HasDismissedItem = True
+            HasNewRecords = True
         End If
 
         'Remove dismissed reminder items
@@ -391,8 +391,8 @@ Public NotInheritable Class FormReminders
         Loop
 
         'Reload records if necessary
-        If HasDismissedItem Or ClearSelection Then
-            If HasDismissedItem Then
+        If HasNewRecords Or ClearSelection Then
+            If HasNewRecords Then
                 NewRemindersAdded = True
             End If
             RefreshReminders(-1)
@@ -419,7 +419,7 @@ Public NotInheritable Class FormReminders
                             ' against the integer.
                             If Me.GridView.GetRowCellValue(gridIndex, colIndex) = i2 Then
                                 Me.GridView.SetRowCellValue(gridIndex, colItemType, itemAppointment.CustomFields(CustomFieldNames.ScheduleColumns.Kind))
-                                Me.GridView.SetRowCellValue(gridIndex, colComment, AppOptions.SchedulerStorage2.Appointments.Labels(itemAppointment.LabelId).ToString)
+                                Me.GridView.SetRowCellValue(gridIndex, colLabel, AppOptions.SchedulerStorage2.Appointments.Labels(itemAppointment.LabelId).ToString)
                                 Me.GridView.SetRowCellValue(gridIndex, colDescription, itemAppointment.Subject)
                                 Me.GridView.SetRowCellValue(gridIndex, colTime, nearestTime(itemAppointment.Start))
                                 ' Rewriting Sort with the current minutes-until-Start keeps
@@ -455,7 +455,6 @@ Public NotInheritable Class FormReminders
     Private Sub ImageColumn()
 
         Dim riImageCombo As RepositoryItemImageComboBox
-        Dim gcItemType As DevExpress.XtraGrid.Columns.GridColumn
 
         ' Add creates a new repository item by editor name and registers it with the grid control.
         ' TryCast returns Nothing if the type does not match.
@@ -475,36 +474,35 @@ Public NotInheritable Class FormReminders
         riImageCombo.SmallImages = images
 
         ' Add names and values to the .Items collection of the RepositoryItemImageComboBox. 
-        Dim noImage As Integer = riImageCombo.Items.Add(New ImageComboBoxItem("Appointment", 0, 0))
-        Dim birdImage As Integer = riImageCombo.Items.Add(New ImageComboBoxItem("Birthday", 1, 1))
-        Dim penImage As Integer = riImageCombo.Items.Add(New ImageComboBoxItem("Exam", 2, 2))
-        Dim taskImage As Integer = riImageCombo.Items.Add(New ImageComboBoxItem("Task", 3, 3))
-        Dim blankImage As Integer = riImageCombo.Items.Add(New ImageComboBoxItem("Unknown", 4, 4))
+        riImageCombo.Items.Add(New ImageComboBoxItem("Appointment", 0, 0))
+        riImageCombo.Items.Add(New ImageComboBoxItem("Birthday", 1, 1))
+        riImageCombo.Items.Add(New ImageComboBoxItem("Exam", 2, 2))
+        riImageCombo.Items.Add(New ImageComboBoxItem("Task", 3, 3))
+        riImageCombo.Items.Add(New ImageComboBoxItem("Unknown", 4, 4))
 
 
         ' Use the default glyph alignment in the ComboBoxEdit box. 
         riImageCombo.GlyphAlignment = DevExpress.Utils.HorzAlignment.Default
 
         ' Apply the custom images to the GridColumn. 
-        gcItemType = GridView.Columns("Icon")
         ' The Icon column now draws its numeric label ID as image plus caption through this
         ' editor.
-        gcItemType.ColumnEdit = riImageCombo
+        GridView.Columns("Icon").ColumnEdit = riImageCombo
 
     End Sub
 #End Region
 
     ''' <summary>
-    ''' Pressing Enter in the snooze combo applies the choice through SnoozeReminder.
+    ''' Pressing Enter in the snooze combo applies the choice through ReadSnoozeTimespan.
     ''' </summary>
-    Private Sub ItemReminderCkeyPress(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TimeComboBox.KeyDown
+    Private Sub TimeComboBox_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TimeComboBox.KeyDown
 
         If IsSorting = True Then
             Exit Sub
         End If
 
         If e.KeyCode = Keys.Enter Then
-            SnoozeReminder()
+            ReadSnoozeTimespan()
         End If
     End Sub
 
@@ -512,30 +510,30 @@ Public NotInheritable Class FormReminders
     ''' Fires for every selection change, including the one DefaultTime makes at load. Index -1,
     ''' meaning no selection, is ignored.
     ''' </summary>
-    Private Sub ItemReminderCclick(sender As Object, e As System.EventArgs) Handles TimeComboBox.SelectedIndexChanged
+    Private Sub TimeComboBox_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles TimeComboBox.SelectedIndexChanged
 
         If IsSorting = True Then
             Exit Sub
         End If
 
         If TimeComboBox.SelectedIndex >= 0 Then
-            SnoozeReminder()
+            ReadSnoozeTimespan()
         End If
     End Sub
 
     ''' <summary>
-    ''' Leaving the combo also runs SnoozeReminder, so a typed value is applied when focus moves
+    ''' Leaving the combo also runs ReadSnoozeTimespan, so a typed value is applied when focus moves
     ''' away.
     ''' </summary>
-    Private Sub SnoozeReminderCornAway(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TimeComboBox.Validating
-        SnoozeReminder()
+    Private Sub TimeComboBox_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TimeComboBox.Validating
+        ReadSnoozeTimespan()
     End Sub
 
     ''' <summary>
     ''' Turns the combo's text, a count and a unit ("5 minutes", "1 hour", "2 days", "1 week"),
     ''' into SnoozeTimespan. Text without a count and a known unit leaves the span as it was.
     ''' </summary>
-    Private Sub SnoozeReminder()
+    Private Sub ReadSnoozeTimespan()
         Dim words() As String = Split(Trim(TimeComboBox.Text), " ")
         If words.Length < 2 OrElse Not IsNumeric(words(0)) Then Exit Sub
 
@@ -556,14 +554,11 @@ Public NotInheritable Class FormReminders
     ''' again. An appointment whose reminder was switched off gets a reminder at start time
     ''' (TimeBeforeStart zero) before being snoozed.
     ''' </summary>
-    Private Sub ReminderSnooze(sender As Object, e As System.EventArgs) Handles ResetTimeButton.Click
+    Private Sub ReminderSnooze(sender As Object, e As System.EventArgs) Handles SnoozeButton.Click
 
         IsLoading = True
 
-        Dim CurrentView As DevExpress.XtraGrid.Views.Grid.GridView
-        CurrentView = Me.GridView
-
-        Dim indexToFocus As Integer = 0
+        Dim recordIndex As Integer = 0
 
         Try
             If AppOptions.ReminderRecords.Count > 0 Then
@@ -574,12 +569,12 @@ Public NotInheritable Class FormReminders
 
                     ' The Index cell is the row's position in ReminderRecords. The check below
                     ' guards against an Index beyond the collection's current Count.
-                    indexToFocus = CInt(Me.GridView.GetRowCellValue(Me.GridView.FocusedRowHandle, Me.GridView.Columns.Item("Index")))
+                    recordIndex = CInt(Me.GridView.GetRowCellValue(Me.GridView.FocusedRowHandle, Me.GridView.Columns.Item("Index")))
 
-                    If indexToFocus <= AppOptions.ReminderRecords.Count Then
+                    If recordIndex <= AppOptions.ReminderRecords.Count Then
 
                         Dim itemAppointment As Appointment
-                        itemAppointment = AppOptions.ReminderRecords.Item(indexToFocus)
+                        itemAppointment = AppOptions.ReminderRecords.Item(recordIndex)
 
 
                         If itemAppointment.HasReminder Then
@@ -588,8 +583,7 @@ Public NotInheritable Class FormReminders
                         Else
                             itemAppointment.HasReminder = True
 
-                            Dim newTimeSpan As New System.TimeSpan(0, 0, 0, 0, 0)
-                            itemAppointment.Reminder.TimeBeforeStart = newTimeSpan
+                            itemAppointment.Reminder.TimeBeforeStart = New System.TimeSpan(0, 0, 0, 0, 0)
                             itemAppointment.Reminder.Snooze(SnoozeTimespan)
 
                         End If
@@ -599,7 +593,7 @@ Public NotInheritable Class FormReminders
                         ' example, old record 3 becomes 2. RefreshReminders renumbers all Index
                         ' cells straight away, and it keeps focus on the same row handle, clamped
                         ' to the new last row.
-                        AppOptions.ReminderRecords.Remove(indexToFocus)
+                        AppOptions.ReminderRecords.Remove(recordIndex)
                         RefreshReminders(Me.GridView.FocusedRowHandle)
 
                     End If
@@ -616,22 +610,19 @@ Public NotInheritable Class FormReminders
     End Sub
     ''' <summary>
     ''' Dismisses the focused reminder and always removes it from ReminderRecords.
-    ''' validSelectedIndex decides whether Reminder.Dismiss is actually called.
+    ''' shouldDismiss decides whether Reminder.Dismiss is actually called.
     ''' </summary>
     Private Sub ReminderDismiss(sender As Object, e As System.EventArgs) Handles DismissButton.Click
 
         IsLoading = True
 
-        Dim validSelectedIndex As Boolean
+        Dim shouldDismiss As Boolean
 
-        Dim CurrentView As DevExpress.XtraGrid.Views.Grid.GridView
-        CurrentView = Me.GridView
-
-        Dim indexToFocus As Integer = 0
+        Dim recordIndex As Integer = 0
 
         If AppOptions.ReminderRecords.Count > 0 Then
             If Me.GridView.FocusedRowHandle >= 0 Then
-                validSelectedIndex = True
+                shouldDismiss = True
 
                 Dim datasource As GridIBindingListReminderRecords
                 Dim row As GridIBindingListReminderRecord = DirectCast(Me.GridView.GetRow(Me.GridView.FocusedRowHandle), GridIBindingListReminderRecord)
@@ -643,21 +634,21 @@ Public NotInheritable Class FormReminders
 
                 ' Index maps the focused row back to its Appointment in ReminderRecords; see
                 ' RefreshReminders.
-                indexToFocus = CInt(Me.GridView.GetRowCellValue(Me.GridView.FocusedRowHandle, Me.GridView.Columns.Item("Index")))
+                recordIndex = CInt(Me.GridView.GetRowCellValue(Me.GridView.FocusedRowHandle, Me.GridView.Columns.Item("Index")))
 
-                If indexToFocus <= AppOptions.ReminderRecords.Count Then
+                If recordIndex <= AppOptions.ReminderRecords.Count Then
 
-                    Dim itempoint As Appointment = AppOptions.ReminderRecords(indexToFocus)
+                    Dim itemAppointment As Appointment = AppOptions.ReminderRecords(recordIndex)
 
-                    If itempoint IsNot Nothing Then
-                        If itempoint.IsRecurring Then
-                            If itempoint.HasReminder = True Then
-                                If itempoint.Type = AppointmentType.Occurrence Then
-                                    If itempoint.RecurrencePattern IsNot Nothing Then
+                    If itemAppointment IsNot Nothing Then
+                        If itemAppointment.IsRecurring Then
+                            If itemAppointment.HasReminder = True Then
+                                If itemAppointment.Type = AppointmentType.Occurrence Then
+                                    If itemAppointment.RecurrencePattern IsNot Nothing Then
 
                                         Try
 
-                                            Dim rp As Appointment = itempoint.RecurrencePattern
+                                            Dim rp As Appointment = itemAppointment.RecurrencePattern
 
                                             Dim rRem As RecurringReminder = DirectCast(rp.Reminder, RecurringReminder)
 
@@ -668,9 +659,9 @@ Public NotInheritable Class FormReminders
                                             ' pattern's colParentMax field and Dismiss is skipped.
                                             If rRem.AlertOccurrenceIndex = -1 Then
                                                 'Set max here
-                                                If itempoint.RecurrenceIndex = itempoint.RecurrenceInfo.OccurrenceCount - 1 Then
-                                                    CType(itempoint.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = itempoint.RecurrenceIndex
-                                                    validSelectedIndex = False
+                                                If itemAppointment.RecurrenceIndex = itemAppointment.RecurrenceInfo.OccurrenceCount - 1 Then
+                                                    itemAppointment.RecurrencePattern.CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = itemAppointment.RecurrenceIndex
+                                                    shouldDismiss = False
                                                 End If
                                             Else
                                                 ' Otherwise the occurrence just before
@@ -679,10 +670,10 @@ Public NotInheritable Class FormReminders
                                                 ' stored max of 2, the max becomes 3 and Dismiss is
                                                 ' skipped. A stored max of 3 or more lets Dismiss
                                                 ' run.
-                                                If (rRem.AlertOccurrenceIndex - 1 = itempoint.RecurrenceIndex) Then
-                                                    If CDbl(CType(itempoint.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax)) < itempoint.RecurrenceIndex Then
-                                                        CType(itempoint.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = itempoint.RecurrenceIndex
-                                                        validSelectedIndex = False
+                                                If (rRem.AlertOccurrenceIndex - 1 = itemAppointment.RecurrenceIndex) Then
+                                                    If CDbl(itemAppointment.RecurrencePattern.CustomFields(CustomFieldNames.ScheduleColumns.colParentMax)) < itemAppointment.RecurrenceIndex Then
+                                                        itemAppointment.RecurrencePattern.CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = itemAppointment.RecurrenceIndex
+                                                        shouldDismiss = False
                                                     End If
                                                 End If
                                             End If
@@ -694,21 +685,21 @@ Public NotInheritable Class FormReminders
 
                                     Else
                                         'recurrencePattern not found for some reason
-                                        itempoint.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
+                                        itemAppointment.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
                                     End If
                                 Else
                                     'appointment is a recurrencePattern, new snooze behavior disabled
-                                    itempoint.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
+                                    itemAppointment.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
                                 End If
 
                             Else
                                 'No reminder exists.
-                                itempoint.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
+                                itemAppointment.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
                             End If
 
                         Else
                             'Not a recurring item
-                            itempoint.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
+                            itemAppointment.CustomFields(CustomFieldNames.ScheduleColumns.ReminderSet) = 0
                         End If
 
 
@@ -717,14 +708,14 @@ Public NotInheritable Class FormReminders
                     ' In every other case, for example a non-recurring item, a pattern, no
                     ' reminder, or an exception in the block above, ReminderSet was set to 0 and the
                     ' reminder is dismissed.
-                    If itempoint.HasReminder And validSelectedIndex Then
-                        itempoint.Reminder.Dismiss()
+                    If itemAppointment.HasReminder And shouldDismiss Then
+                        itemAppointment.Reminder.Dismiss()
                     End If
 
 
                     ' The record leaves the list even when Dismiss was skipped. The rebuild then
                     ' renumbers Index and keeps the focus position.
-                    AppOptions.ReminderRecords.Remove(indexToFocus)
+                    AppOptions.ReminderRecords.Remove(recordIndex)
                     RefreshReminders(Me.GridView.FocusedRowHandle)
 
                 End If
@@ -744,7 +735,7 @@ Public NotInheritable Class FormReminders
 
         IsLoading = True
 
-        Dim WasCaught As Boolean
+        Dim shouldDismiss As Boolean
 
         Dim ReminderQuery As String = "Dismiss all reminders?"
         Dim ReminderCaption As String = "StudyMinder: Dismiss All Reminders"
@@ -754,9 +745,9 @@ Public NotInheritable Class FormReminders
 
             If result = DialogResult.Yes Then
                 For Each reminder As Appointment In AppOptions.ReminderRecords
-                    ' WasCaught is reset to True for each item, so skipping Dismiss for one
+                    ' shouldDismiss is reset to True for each item, so skipping Dismiss for one
                     ' occurrence never carries over to the next.
-                    WasCaught = True
+                    shouldDismiss = True
                     If reminder IsNot Nothing Then
 
                         If reminder.IsRecurring Then
@@ -773,14 +764,14 @@ Public NotInheritable Class FormReminders
                                             If rRem.AlertOccurrenceIndex = -1 Then
                                                 'Set max here
                                                 If reminder.RecurrenceIndex = reminder.RecurrenceInfo.OccurrenceCount - 1 Then
-                                                    CType(reminder.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = reminder.RecurrenceIndex
-                                                    WasCaught = False
+                                                    reminder.RecurrencePattern.CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = reminder.RecurrenceIndex
+                                                    shouldDismiss = False
                                                 End If
                                             Else
                                                 If (rRem.AlertOccurrenceIndex - 1 = reminder.RecurrenceIndex) Then
-                                                    If CDbl(CType(reminder.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax)) < reminder.RecurrenceIndex Then
-                                                        CType(reminder.RecurrencePattern, Appointment).CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = reminder.RecurrenceIndex
-                                                        WasCaught = False
+                                                    If CDbl(reminder.RecurrencePattern.CustomFields(CustomFieldNames.ScheduleColumns.colParentMax)) < reminder.RecurrenceIndex Then
+                                                        reminder.RecurrencePattern.CustomFields(CustomFieldNames.ScheduleColumns.colParentMax) = reminder.RecurrenceIndex
+                                                        shouldDismiss = False
                                                     End If
                                                 End If
                                             End If
@@ -810,7 +801,7 @@ Public NotInheritable Class FormReminders
 
                     End If
 
-                    If reminder.HasReminder And WasCaught Then
+                    If reminder.HasReminder And shouldDismiss Then
                         reminder.Reminder.Dismiss()
                     End If
 
@@ -830,7 +821,7 @@ Public NotInheritable Class FormReminders
     ''' <summary>
     ''' Double-clicking a row and the View / Edit button both open the focused appointment's editor.
     ''' </summary>
-    Private Sub GridEventCcouldChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles GridView.DoubleClick, ViewButton.Click
+    Private Sub OpenFocusedAppointment(ByVal sender As Object, ByVal e As System.EventArgs) Handles GridView.DoubleClick, ViewButton.Click
         ShowAppointmentEditForm()
     End Sub
 
@@ -858,10 +849,7 @@ Public NotInheritable Class FormReminders
             RefreshReminders(-1)
         End If
 
-        Dim ColumnValue As Integer = 0
-
-        Dim CurrentView As DevExpress.XtraGrid.Views.Grid.GridView
-        CurrentView = Me.GridView
+        Dim recordIndex As Integer = 0
 
         If AppOptions.ReminderRecords.Count > 0 Then
             If Me.GridView.FocusedRowHandle >= 0 Then
@@ -869,7 +857,7 @@ Public NotInheritable Class FormReminders
 
                 ' Snooze is re-enabled for every new focus and turned off again below only when
                 ' the recurrence rules apply.
-                Me.ResetTimeButton.Enabled = True
+                Me.SnoozeButton.Enabled = True
 
                 Dim row As GridIBindingListReminderRecord = DirectCast(Me.GridView.GetRow(Me.GridView.FocusedRowHandle), GridIBindingListReminderRecord)
                 Dim datasource As GridIBindingListReminderRecords = DirectCast(Me.GridControl.DataSource, GridIBindingListReminderRecords)
@@ -877,16 +865,16 @@ Public NotInheritable Class FormReminders
 
                 Dim index As Int32 = datasource.IndexOf(row)
 
-                ColumnValue = CInt(Me.GridView.GetRowCellValue(Me.GridView.FocusedRowHandle, Me.GridView.Columns.Item("Index")))
+                recordIndex = CInt(Me.GridView.GetRowCellValue(Me.GridView.FocusedRowHandle, Me.GridView.Columns.Item("Index")))
 
-                If ColumnValue <= AppOptions.ReminderRecords.Count Then
+                If recordIndex <= AppOptions.ReminderRecords.Count Then
 
                     Try
 
 
                         Dim itemAppointment As Appointment
 
-                        itemAppointment = AppOptions.ReminderRecords(ColumnValue)
+                        itemAppointment = AppOptions.ReminderRecords(recordIndex)
 
                         Me.EventDescriptionLabel.Text = itemAppointment.Subject
                         ' The start is shown as "Time: ", then the short date, then a 12-hour time
@@ -930,12 +918,12 @@ Public NotInheritable Class FormReminders
                                                 ' An AlertOccurrenceIndex of -1 disables Snooze for
                                                 ' any occurrence of this pattern, whatever its
                                                 ' RecurrenceIndex.
-                                                ResetTimeButton.Enabled = False
+                                                SnoozeButton.Enabled = False
 
                                             Else
                                                 If (rRem.AlertOccurrenceIndex >= 0) Then
                                                     If (rRem.AlertOccurrenceIndex - 1 = itemAppointment.RecurrenceIndex) Then
-                                                        ResetTimeButton.Enabled = False
+                                                        SnoozeButton.Enabled = False
 
                                                     End If
                                                 End If
@@ -978,8 +966,7 @@ Public NotInheritable Class FormReminders
 
         IsLoading = True
 
-        Dim result As System.Windows.Forms.DialogResult
-        Dim ColumnIndex As Int32 = 0
+        Dim recordIndex As Int32 = 0
 
         Try
             If AppOptions.ReminderRecords.Count > 0 Then
@@ -990,14 +977,14 @@ Public NotInheritable Class FormReminders
 
 
                     Dim index As Int32 = datasource.IndexOf(row)
-                    ColumnIndex = CInt(Me.GridView.GetRowCellValue(Me.GridView.FocusedRowHandle, Me.GridView.Columns.Item("Index")))
+                    recordIndex = CInt(Me.GridView.GetRowCellValue(Me.GridView.FocusedRowHandle, Me.GridView.Columns.Item("Index")))
 
                     Dim ItemAppointment As Appointment
-                    ItemAppointment = AppOptions.ReminderRecords(ColumnIndex)
+                    ItemAppointment = AppOptions.ReminderRecords(recordIndex)
 
                     ' The edit dialog does not refresh the grid itself. Changes show up at the
                     ' next timer tick, or sooner if WasLoadedIntoList is set.
-                    result = AppOptions.AppointmentForms.ShowEditAppointmentForm(ItemAppointment)
+                    AppOptions.AppointmentForms.ShowEditAppointmentForm(ItemAppointment)
 
 
                 End If
