@@ -116,7 +116,7 @@ Public Class TermTests
             ClickTerms(start.Main,
                 Sub(f)
                     f.ComboBoxTerms.SelectedItem = "Fall"
-                    f._btnEditTerm.PerformClick()
+                    f.EditTermButton.PerformClick()
                 End Sub,
                 Sub(f)
                     Assert.Equal({"Math", "Art"}, Enumerable.Range(0, f.ClassGridView.DataRowCount).Select(Function(i) CStr(f.ClassGridView.GetRowCellValue(i, f.ClassNameColumn))))
@@ -145,7 +145,7 @@ Public Class TermTests
                     Sub(f)
                         Assert.Equal({"Fall", "Spring"}, f.ComboBoxTerms.Properties.Items.Cast(Of Object).Select(Function(i) i.ToString()))
                         f.ComboBoxTerms.SelectedItem = term
-                        f._btnChangeTerm.PerformClick()
+                        f.ChangeTermButton.PerformClick()
                     End Sub, Nothing)
 
                 Assert.Equal(term, Global.StudyMinder4.My.Settings.CurrentTerm)

@@ -25,64 +25,64 @@ Partial Class FormSelectTerm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormSelectTerm))
-        Me._btnNewTerm = New DevExpress.XtraEditors.SimpleButton()
-        Me._btnEditTerm = New DevExpress.XtraEditors.SimpleButton()
-        Me._btnChangeTerm = New DevExpress.XtraEditors.SimpleButton()
-        Me._btnCancel = New DevExpress.XtraEditors.SimpleButton()
-        Me.GroupControl1 = New DevExpress.XtraEditors.GroupControl()
+        Me.NewTermButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.EditTermButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.ChangeTermButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.CancelTermButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.SelectTermGroup = New DevExpress.XtraEditors.GroupControl()
         Me.ComboBoxTerms = New DevExpress.XtraEditors.ComboBoxEdit()
         Me.LabelControl4 = New DevExpress.XtraEditors.LabelControl()
         Me.LabelControl3 = New DevExpress.XtraEditors.LabelControl()
         Me.LabelControl1 = New DevExpress.XtraEditors.LabelControl()
         Me.LabelControl2 = New DevExpress.XtraEditors.LabelControl()
-        CType(Me.GroupControl1, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.GroupControl1.SuspendLayout()
+        CType(Me.SelectTermGroup, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SelectTermGroup.SuspendLayout()
         CType(Me.ComboBoxTerms.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        '_btnNewTerm
+        'NewTermButton
         '
-        Me._btnNewTerm.Location = New System.Drawing.Point(52, 49)
-        Me._btnNewTerm.Name = "btnNewTerm"
-        Me._btnNewTerm.Size = New System.Drawing.Size(200, 23)
-        Me._btnNewTerm.TabIndex = 0
-        Me._btnNewTerm.Text = "New Term"
+        Me.NewTermButton.Location = New System.Drawing.Point(52, 49)
+        Me.NewTermButton.Name = "btnNewTerm"
+        Me.NewTermButton.Size = New System.Drawing.Size(200, 23)
+        Me.NewTermButton.TabIndex = 0
+        Me.NewTermButton.Text = "New Term"
         '
-        '_btnEditTerm
+        'EditTermButton
         '
-        Me._btnEditTerm.Location = New System.Drawing.Point(52, 123)
-        Me._btnEditTerm.Name = "btnEditTerm"
-        Me._btnEditTerm.Size = New System.Drawing.Size(200, 23)
-        Me._btnEditTerm.TabIndex = 1
-        Me._btnEditTerm.Text = "Edit Term Dates"
+        Me.EditTermButton.Location = New System.Drawing.Point(52, 123)
+        Me.EditTermButton.Name = "btnEditTerm"
+        Me.EditTermButton.Size = New System.Drawing.Size(200, 23)
+        Me.EditTermButton.TabIndex = 1
+        Me.EditTermButton.Text = "Edit Term Dates"
         '
-        '_btnChangeTerm
+        'ChangeTermButton
         '
-        Me._btnChangeTerm.Location = New System.Drawing.Point(88, 67)
-        Me._btnChangeTerm.Name = "btnChangeTerm"
-        Me._btnChangeTerm.Size = New System.Drawing.Size(104, 23)
-        Me._btnChangeTerm.TabIndex = 3
-        Me._btnChangeTerm.Text = "Change Term"
+        Me.ChangeTermButton.Location = New System.Drawing.Point(88, 67)
+        Me.ChangeTermButton.Name = "btnChangeTerm"
+        Me.ChangeTermButton.Size = New System.Drawing.Size(104, 23)
+        Me.ChangeTermButton.TabIndex = 3
+        Me.ChangeTermButton.Text = "Change Term"
         '
-        '_btnCancel
+        'CancelTermButton
         '
-        Me._btnCancel.Location = New System.Drawing.Point(115, 345)
-        Me._btnCancel.Name = "btnCancel"
-        Me._btnCancel.Size = New System.Drawing.Size(75, 23)
-        Me._btnCancel.TabIndex = 4
-        Me._btnCancel.Text = "Cancel"
+        Me.CancelTermButton.Location = New System.Drawing.Point(115, 345)
+        Me.CancelTermButton.Name = "btnCancel"
+        Me.CancelTermButton.Size = New System.Drawing.Size(75, 23)
+        Me.CancelTermButton.TabIndex = 4
+        Me.CancelTermButton.Text = "Cancel"
         '
-        'GroupControl1
+        'SelectTermGroup
         '
-        Me.GroupControl1.Controls.Add(Me.ComboBoxTerms)
-        Me.GroupControl1.Controls.Add(Me.LabelControl4)
-        Me.GroupControl1.Controls.Add(Me.LabelControl3)
-        Me.GroupControl1.Controls.Add(Me._btnChangeTerm)
-        Me.GroupControl1.Location = New System.Drawing.Point(12, 164)
-        Me.GroupControl1.Name = "GroupControl1"
-        Me.GroupControl1.Size = New System.Drawing.Size(280, 168)
-        Me.GroupControl1.TabIndex = 4
-        Me.GroupControl1.Text = "Select existing Term"
+        Me.SelectTermGroup.Controls.Add(Me.ComboBoxTerms)
+        Me.SelectTermGroup.Controls.Add(Me.LabelControl4)
+        Me.SelectTermGroup.Controls.Add(Me.LabelControl3)
+        Me.SelectTermGroup.Controls.Add(Me.ChangeTermButton)
+        Me.SelectTermGroup.Location = New System.Drawing.Point(12, 164)
+        Me.SelectTermGroup.Name = "GroupControl1"
+        Me.SelectTermGroup.Size = New System.Drawing.Size(280, 168)
+        Me.SelectTermGroup.TabIndex = 4
+        Me.SelectTermGroup.Text = "Select existing Term"
         '
         'ComboBoxTerms
         '
@@ -146,12 +146,12 @@ Partial Class FormSelectTerm
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(304, 380)
-        Me.Controls.Add(Me._btnEditTerm)
+        Me.Controls.Add(Me.EditTermButton)
         Me.Controls.Add(Me.LabelControl2)
         Me.Controls.Add(Me.LabelControl1)
-        Me.Controls.Add(Me.GroupControl1)
-        Me.Controls.Add(Me._btnCancel)
-        Me.Controls.Add(Me._btnNewTerm)
+        Me.Controls.Add(Me.SelectTermGroup)
+        Me.Controls.Add(Me.CancelTermButton)
+        Me.Controls.Add(Me.NewTermButton)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
@@ -160,17 +160,17 @@ Partial Class FormSelectTerm
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Enter New Term"
-        CType(Me.GroupControl1, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.GroupControl1.ResumeLayout(False)
+        CType(Me.SelectTermGroup, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SelectTermGroup.ResumeLayout(False)
         CType(Me.ComboBoxTerms.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents _btnNewTerm As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents _btnEditTerm As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents _btnChangeTerm As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents _btnCancel As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents GroupControl1 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents NewTermButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents EditTermButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ChangeTermButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents CancelTermButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SelectTermGroup As DevExpress.XtraEditors.GroupControl
     Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents LabelControl1 As DevExpress.XtraEditors.LabelControl

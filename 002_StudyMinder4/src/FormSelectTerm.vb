@@ -20,13 +20,13 @@ Public Class FormSelectTerm
         _selectedTerm = ""
     End Sub
     'if the user clicks the new term button, set the return value and close the form
-    Private Sub btnNewTerm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnNewTerm.Click
+    Private Sub btnNewTerm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewTermButton.Click
         ' The combo box is ignored here, so _selectedTerm stays empty for "NewTerm".
         _resultCode = "NewTerm"
         Me.Close()
     End Sub
     'if the user clicks the edit term button, set the return value and close the form
-    Private Sub btnEditTerm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnEditTerm.Click
+    Private Sub btnEditTerm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditTermButton.Click
         _resultCode = "CurrentTerm"
         ' No selection is required on this path. If nothing is chosen, "CurrentTerm" comes back
         ' with an empty _selectedTerm, and the caller must handle that case.
@@ -37,7 +37,7 @@ Public Class FormSelectTerm
     End Sub
     'if the user clicks the change term button, set the return value and the name of the term, 
     '        then close the form
-    Private Sub btnChangeTerm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnChangeTerm.Click
+    Private Sub btnChangeTerm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeTermButton.Click
         ' With no item chosen, or an item whose text is empty, the form stays open and neither
         ' field changes.
         If ComboBoxTerms.SelectedItem <> Nothing Then
@@ -50,7 +50,7 @@ Public Class FormSelectTerm
         End If
     End Sub
     'if the user clicks the cancel button, set the return value and close the form
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelTermButton.Click
         _resultCode = "Cancel"
         Me.Close()
     End Sub
