@@ -42,7 +42,7 @@ Public Class GpaTests
                     End If
                 End Sub
             timer.Start()
-            start.Main.RibbonButtonSixth.PerformClick()
+            start.Main.GpaButton.PerformClick()
         End Using
         start.Close()
         Return summary

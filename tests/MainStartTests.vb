@@ -136,7 +136,7 @@ Public Class MainStartTests
             Assert.True(start.Main.Visible)
             Assert.False(start.Main.IsDirty2)
             Assert.Equal(0, start.Main.Database.Tables(App.ResourceStrings.GetString(23961)).Rows.Count)
-            Assert.True(start.Main.ToggleCheckItem.Checked)
+            Assert.True(start.Main.ListCheckItem.Checked)
             Dim school As New School()
             Assert.Equal(Today.ToShortDateString, school.FileDecrypt(File.ReadAllLines(MainStart.SharedFiles()(0))(0)))
             Assert.Equal(Today.ToShortDateString, school.DBDecrypt(CStr(Scalar(MainStart.Database, "SELECT TermName FROM Terms WHERE ID = 1 AND Deleted = 1"))))
@@ -171,10 +171,10 @@ Public Class MainStartTests
             start.Start()
             Assert.Equal({"Trial"}, start.Show())
 
-            Assert.Equal("Fall", start.Main.DataPath)
+            Assert.Equal("Fall", start.Main.CurrentTermName)
             Assert.Equal(New Rectangle(40, 30, 900, 650), start.Main.Bounds)
-            Assert.Equal("Fall", start.Main.DetailLabelFourth.Text)
-            Dim list = CType(start.Main.MainGridControl.DataSource, GridIBindingListTodayRecords)
+            Assert.Equal("Fall", start.Main.TermNameLabel.Text)
+            Dim list = CType(start.Main.ListGrid.DataSource, GridIBindingListTodayRecords)
             Assert.Equal({"Essay"}, list.Cast(Of GridIBindingListTodayRecord)().Select(Function(r) r.Description).Where(Function(d) d <> ""))
         End Using
     End Sub

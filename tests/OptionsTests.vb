@@ -117,7 +117,7 @@ Public Class OptionsTests
             Assert.Equal("New Zealand", Settings.HolidayLocations)
             Dim scheduler = start.Main.Scheduler
             Assert.Equal(zealand, scheduler.WorkDays.OfType(Of DevExpress.Schedule.Holiday)().Select(Function(h) h.DisplayName))
-            start.Main.RibbonCheckSecond.PerformClick()
+            start.Main.CalendarCheckItem.PerformClick()
             scheduler.Start = New Date(2027, 2, 6)
             scheduler.RefreshData()
             Dim header As ListViewItem = scheduler.Controls.OfType(Of ListView)().Single().Items.Cast(Of ListViewItem)().Single(Function(i) Equals(i.Tag, New Date(2027, 2, 6)))
@@ -198,7 +198,7 @@ Public Class OptionsTests
             Assert.True(start.Main.Enabled)
 
             Dim about As String() = Nothing
-            Work(Of FormAbout)(Sub() start.Main.NewButton.PerformClick(),
+            Work(Of FormAbout)(Sub() start.Main.AboutMenuButton.PerformClick(),
                 Sub(f)
                     about = {f.Text, f.VersionLabel.Text}
                     f.OkButton.PerformClick()
@@ -226,7 +226,7 @@ Public Class OptionsTests
             start.Start()
             start.Show()
 
-            Assert.Equal({"2", "500", "0100", "0140"}, {start.Main.NotesEdit.Text, start.Main.TitleEdit.Text, start.Main.DescriptionEdit.Text, start.Main.NameEdit.Text})
+            Assert.Equal({"2", "500", "0100", "0140"}, {start.Main.OpenAssignmentsEdit.Text, start.Main.TotalTimeLeftEdit.Text, start.Main.MinimumTimeEdit.Text, start.Main.SuggestedTimeEdit.Text})
         End Using
     End Sub
 
@@ -238,21 +238,21 @@ Public Class OptionsTests
         Using home As New TempHome(), start As New MainStart()
             StartProgram(start)
             Dim main As FormMain = start.Main
-            main.NavGroupFourth.Expanded = True
-            main.ActionButtonFourth.PerformClick()
-            Dim minutes As String = main.InfoLabelFourth.Text
-            main.ActionButtonFourth.PerformClick()
-            Dim seconds As String = main.InfoLabelFourth.Text
+            main.StopwatchNavGroup.Expanded = True
+            main.StopwatchSecondsButton.PerformClick()
+            Dim minutes As String = main.StopwatchTimeLabel.Text
+            main.StopwatchSecondsButton.PerformClick()
+            Dim seconds As String = main.StopwatchTimeLabel.Text
             Assert.StartsWith(minutes & App.ResourceStrings.GetString(35660), seconds)
 
-            main.ActionButtonSixth.PerformClick()
-            Assert.Equal({True, False}, {main.RefreshTimer2.Enabled, main.ActionButtonFifth.Enabled})
-            Assert.Equal(App.ResourceStrings.GetString(71440), main.ActionButtonSixth.Text)
-            main.RefreshTimer2.Enabled = False
+            main.StopwatchStartButton.PerformClick()
+            Assert.Equal({True, False}, {main.StopwatchTimer.Enabled, main.StopwatchResetButton.Enabled})
+            Assert.Equal(App.ResourceStrings.GetString(71440), main.StopwatchStartButton.Text)
+            main.StopwatchTimer.Enabled = False
 
-            main.ActionButtonFifth.Enabled = True
-            main.ActionButtonFifth.PerformClick()
-            Assert.Equal(seconds, main.InfoLabelFourth.Text)
+            main.StopwatchResetButton.Enabled = True
+            main.StopwatchResetButton.PerformClick()
+            Assert.Equal(seconds, main.StopwatchTimeLabel.Text)
         End Using
     End Sub
 
@@ -274,13 +274,13 @@ Public Class OptionsTests
             Settings.QuoteNumber = index
             start.Show(DialogResult.OK, DialogResult.OK, DialogResult.Cancel)
             Dim main As FormMain = start.Main
-            Assert.Equal(quotes(shown - 1), main.NotesMemo.Text)
+            Assert.Equal(quotes(shown - 1), main.QuoteMemo.Text)
 
-            Click(main.StatusLabel)
-            Assert.Equal(quotes((shown + 1) Mod 3), main.NotesMemo.Text)
-            Click(main.HoverLabelThird)
-            Click(main.HoverLabelThird)
-            Assert.Equal(quotes(shown Mod 3), main.NotesMemo.Text)
+            Click(main.PreviousQuoteLabel)
+            Assert.Equal(quotes((shown + 1) Mod 3), main.QuoteMemo.Text)
+            Click(main.NextQuoteLabel)
+            Click(main.NextQuoteLabel)
+            Assert.Equal(quotes(shown Mod 3), main.QuoteMemo.Text)
 
             start.Close(DialogResult.OK)
             Assert.Equal({(shown Mod 3) + 1, Today.Ticks}, {CLng(Settings.QuoteNumber), Settings.QuoteDate.Ticks})
@@ -295,26 +295,26 @@ Public Class OptionsTests
             StartProgram(start)
             Dim main As FormMain = start.Main
             Dim heights As New List(Of Integer)
-            For Each label As Control In {main.HoverLabelFirst, main.HoverLabelFirst, main.HoverLabelFirst, main.HoverLabelFirst, main.HoverLabelSecond}
+            For Each label As Control In {main.MoreMonthsLabel, main.MoreMonthsLabel, main.MoreMonthsLabel, main.MoreMonthsLabel, main.FewerMonthsLabel}
                 Click(label)
                 heights.Add(main.Navigator.Height)
             Next
             Assert.Equal({314, 446, 578, 578, 446}, heights)
-            Assert.Equal(main.Navigator.Bottom + 3, main.HoverLabelFirst.Top)
+            Assert.Equal(main.Navigator.Bottom + 3, main.MoreMonthsLabel.Top)
 
-            main.NavigationButton.PerformClick()
-            Assert.Equal({False, False, True, False, False}, {main.NavGroupFirst.Expanded, main.NavGroupSecond.Expanded, main.NavGroupThird.Expanded, main.NavGroupFourth.Expanded, main.HelpGroup.Expanded})
+            main.AlertsButton.PerformClick()
+            Assert.Equal({False, False, True, False, False}, {main.CalendarNavGroup.Expanded, main.StudyTimeNavGroup.Expanded, main.AlertsNavGroup.Expanded, main.StopwatchNavGroup.Expanded, main.QuoteNavGroup.Expanded})
 
-            Assert.Equal({True, 10000}, {main.RefreshTimer.Enabled, main.RefreshTimer.Interval})
-            Assert.Equal(Format(Now, App.ResourceStrings.GetString(25176)), main.UserItem.Caption)
+            Assert.Equal({True, 10000}, {main.ClockTimer.Enabled, main.ClockTimer.Interval})
+            Assert.Equal(Format(Now, App.ResourceStrings.GetString(25176)), main.CurrentTimeItem.Caption)
         End Using
     End Sub
 
     ' The Help menu's Help (the program folder's file) and Video Help (the website): where nothing can open them, the
     ' message of each says so.
     <Theory>
-    <InlineData("HelpButton", 74414)>
-    <InlineData("AddButton", 74624)>
+    <InlineData("HelpFileButton", 74414)>
+    <InlineData("VideoHelpButton", 74624)>
     Public Sub HelpLinksSayWhenNothingOpensThem(button As String, message As Integer)
         Dim path As String = Environment.GetEnvironmentVariable("PATH")
         Using home As New TempHome(), start As New MainStart()
@@ -339,11 +339,11 @@ Public Class OptionsTests
             main.SetBounds(30, 20, 1000, 700)
             DevExpress.LookAndFeel.UserLookAndFeel.Default.SkinName = "Blue"
 
-            Dialogs.Answer(Sub() main.EditButton2.PerformClick())
+            Dialogs.Answer(Sub() main.ExitMenuButton.PerformClick())
 
             Assert.True(main.IsDisposed)
             Assert.Equal({30, 20, 1000, 700}, {Settings.FormMainLeft, Settings.FormMainTop, Settings.FormMainWidth, Settings.FormMainHeight})
-            Assert.True(File.Exists(main.LabelText) AndAlso File.Exists(main.DateText))
+            Assert.True(File.Exists(main.AssignmentsLayoutPath) AndAlso File.Exists(main.TasksLayoutPath))
             Assert.Equal("Blue", Settings.DefaultSkin)
 
             DevExpress.LookAndFeel.UserLookAndFeel.Default.SkinName = ""

@@ -53,7 +53,7 @@ Public Class TermTests
                     Next
                 End Sub
             timer.Start()
-            main.AboutButton.PerformClick()
+            main.TermsButton.PerformClick()
         End Using
     End Sub
 
@@ -95,13 +95,13 @@ Public Class TermTests
             Assert.Equal(Today.AddDays(90), start.Main.EndDate)
             Assert.Equal({"2|Math|3|Red|False", "2|History|4|#80FF00|False", "2|Art|2|Blue|False"}, Query("SELECT TermID, ClassName, Credits, BackColor, Deleted FROM Classes ORDER BY ID"))
             Assert.Equal("Fall", Global.StudyMinder4.My.Settings.CurrentTerm)
-            Assert.Equal(2, start.Main.CurrentUserId)
+            Assert.Equal(2, start.Main.CurrentTermId)
             Assert.Equal({"Math|#FF0000", "History|#80FF00", "Art|#0000FF"}, ClassLabels(start.Main))
 
             start.Close()
             start.Start()
             Assert.Equal({"Trial"}, start.Show())
-            Assert.Equal("Fall", start.Main.DetailLabelFourth.Text)
+            Assert.Equal("Fall", start.Main.TermNameLabel.Text)
             Assert.Equal({"Math|#FF0000", "History|#80FF00", "Art|#0000FF"}, ClassLabels(start.Main))
         End Using
     End Sub
@@ -149,7 +149,7 @@ Public Class TermTests
                     End Sub, Nothing)
 
                 Assert.Equal(term, Global.StudyMinder4.My.Settings.CurrentTerm)
-                Assert.Equal(term, start.Main.DataPath)
+                Assert.Equal(term, start.Main.CurrentTermName)
                 Assert.Equal(If(term = "Fall", {"Math|#FF0000", "Art|#0000FF"}, {"Biology|#008000"}), ClassLabels(start.Main))
             Next
         End Using
@@ -168,7 +168,7 @@ Public Class TermTests
             start.Start()
             Assert.Equal({"Trial"}, start.Show())
 
-            Assert.Equal(current, start.Main.DataPath)
+            Assert.Equal(current, start.Main.CurrentTermName)
             Assert.Equal(current, Global.StudyMinder4.My.Settings.CurrentTerm)
         End Using
     End Sub

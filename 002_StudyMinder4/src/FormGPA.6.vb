@@ -72,9 +72,9 @@ Partial Public NotInheritable Class FormGPA
             ' reloads in turn and _selectedIndex2 ends on the last match.
             If CourseCodeComboBox.Text = ClassNames(i) Then
                 _selectedIndex2 = i
-                ' The course's stored text is parsed only when cm_string_is_In accepts it;
+                ' The course's stored text is parsed only when IsValidCourseGradeScale accepts it;
                 ' otherwise cm_default_grade_describe is parsed instead.
-                If App.MyShortcuts.AppSession.AppOptions.cm_string_is_In(CStr(GradeTexts(i))) Then
+                If App.MyShortcuts.AppSession.AppOptions.IsValidCourseGradeScale(CStr(GradeTexts(i))) Then
                     c_describe = CStr(GradeTexts(i))
                 Else
                     c_describe = App.MyShortcuts.AppSession.AppOptions.cm_default_grade_describe
@@ -135,7 +135,7 @@ Partial Public NotInheritable Class FormGPA
     Private Sub LoadCourseDetails()
 
         Dim c_describe As String
-        If App.MyShortcuts.AppSession.AppOptions.cm_string_is_In(CStr(GradeTexts(_selectedIndex2))) Then
+        If App.MyShortcuts.AppSession.AppOptions.IsValidCourseGradeScale(CStr(GradeTexts(_selectedIndex2))) Then
             c_describe = CStr(GradeTexts(_selectedIndex2))
         Else
             c_describe = App.MyShortcuts.AppSession.AppOptions.cm_default_grade_describe

@@ -71,10 +71,10 @@ Partial Public NotInheritable Class FormGPA
         Dim tmp_array() As String
 
         'Use the helper function to decide which Notes string to write into the database
-        If AppOptions.GPAclassfunctionsfetchNotes(GradeTexts(_selectedIndex2)) Then
+        If AppOptions.IsValidGradeScaleToSave(GradeTexts(_selectedIndex2)) Then
             NotesSTR = GradeTexts(_selectedIndex2)
         Else
-            NotesSTR = AppOptions.Grade_setting_user_defined
+            NotesSTR = AppOptions.DefaultGradeScaleToSave
 
         End If
 

@@ -27,23 +27,23 @@ Partial Public NotInheritable Class FormMain
         Dim myClasses As IQueryable(Of [Class])
 
         'assemble classes comboboxes
-        Select Case MainGrid.MainView.Equals(MainGridView2)
+        Select Case MainGrid.MainView.Equals(AssignmentsGridView)
             Case True
                 Dim myDC As New DataClassStudyMinderDataContext(AppConfig.Settings.studyminder_dataConnectionString)
                 myClasses = From items In myDC.Classes
-                            Where items.TermID = CurrentUserId AndAlso items.Deleted = False
+                            Where items.TermID = CurrentTermId AndAlso items.Deleted = False
                             Order By items.ID
                             Select items
 
                 myItem = 0
 
                 '-create classes color images
-                ImageCollection01.Clear()
+                ColorSwatchImages.Clear()
                 '-create classes keyvalues 
                 ClassList.Clear()
 
                 '-get classes image combo box for mainview
-                With ImageComboRepository01
+                With ClassComboRepository
                     '-clear classes imagecombobox
                     .Items.Clear()
                     For Each row In myClasses
@@ -59,25 +59,25 @@ Partial Public NotInheritable Class FormMain
                         .Items.Add(New ImageComboBoxItem(row.ClassName.ToString, row.ID, myItem))
                         ClassList.Add(row.ID)
                         '-add color box to classes image combo box values
-                        ImageCollection01.AddImage(myBitmap)
+                        ColorSwatchImages.AddImage(myBitmap)
                         '-iterate counter
                         myItem += 1
                         '-dispose objects coz my machine is slow
                         myBrush.Dispose()
                     Next
-                    .SmallImages = ImageCollection01
+                    .SmallImages = ColorSwatchImages
                 End With
                 '-dispose datacontext
                 myDC.Dispose()
 
             Case False
-                Select Case MainGrid.MainView.Equals(ClassGridView)
+                Select Case MainGrid.MainView.Equals(TasksGridView)
                     Case True
                         '-create classes color images
-                        ImageCollection01.Clear()
+                        ColorSwatchImages.Clear()
 
                         '-get labels image combo box for mainview
-                        With StatusImageComboBox
+                        With LabelComboRepository
                             '-clear labels imagecombobox
                             .Items.Clear()
                             '-draw first (empty) icon
@@ -226,7 +226,7 @@ Partial Public NotInheritable Class FormMain
                             '-add label to DB ID Keyvalue pair
                             .Items.Add(New ImageComboBoxItem(AppConfig.Settings.CustomLabel20, 20, 20))
                             '-set combo box images to globalclasses list so they get updated
-                            .SmallImages = ImageCollection01
+                            .SmallImages = ColorSwatchImages
                             '-dispose objects
                             myBrush.Dispose()
                         End With
@@ -235,8 +235,8 @@ Partial Public NotInheritable Class FormMain
 
         '-get statuses image combo box for mainview
         '-clear status imagecombobox
-        ImageCollection02.Clear()
-        With ImageComboRepository02
+        StatusSwatchImages.Clear()
+        With StatusComboRepository
             .Items.Clear()
             '-add default label status 1
             '-draw default color status
@@ -299,7 +299,7 @@ Partial Public NotInheritable Class FormMain
             AddStatusSwatch(myBrush)
             .Items.Add(New ImageComboBoxItem(AppConfig.Settings.CustomStatus10, 9, 9))
             '-Return statuses images to combo box sources individually so new values get updated
-            .SmallImages = ImageCollection02
+            .SmallImages = StatusSwatchImages
             '-dispose objects
             myBrush.Dispose()
         End With
@@ -315,26 +315,26 @@ Partial Public NotInheritable Class FormMain
             .SmallImages = ImageCollection03
         End With
         '-get resourceid image combo box for mainview
-        Select Case MainGrid.MainView.Equals(MainGridView2)
+        Select Case MainGrid.MainView.Equals(AssignmentsGridView)
             Case True
-                With ImageComboRepository04
+                With EditColumnComboRepository
                     '-clear resourceid imagecombobox
                     .Items.Clear()
                     .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(52923), 0, 0))
                     Dim myItemTasks As Integer = .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(70977), 1, 1))
                     Dim myItemEvents As Integer = .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(5483), 2, 2))
-                    .SmallImages = ImageCollection04
+                    .SmallImages = AssignmentEditImages
                 End With
             Case False
-                Select Case MainGrid.MainView.Equals(ClassGridView)
+                Select Case MainGrid.MainView.Equals(TasksGridView)
                     Case True
-                        With ImageComboRepository04
+                        With EditColumnComboRepository
                             '-clear resourceid imagecombobox
                             .Items.Clear()
                             .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(52923), 0, 0))
                             Dim myItemTasks As Integer = .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(70977), 1, 1))
                             Dim myItemEvents As Integer = .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(5483), 2, 2))
-                            .SmallImages = IconCollection
+                            .SmallImages = TaskEditImages
                         End With
                 End Select
         End Select
@@ -354,7 +354,7 @@ Partial Public NotInheritable Class FormMain
         myGraphic.FillRectangle(brush, myRectangle)
         myGraphic.Dispose()
         brush.Dispose()
-        ImageCollection02.AddImage(myBitmap)
+        StatusSwatchImages.AddImage(myBitmap)
     End Sub
 #End Region
 
@@ -371,37 +371,37 @@ Partial Public NotInheritable Class FormMain
         myGraphic.FillRectangle(brush, myRectangle)
         myGraphic.Dispose()
         brush.Dispose()
-        ImageCollection01.AddImage(myBitmap)
+        ColorSwatchImages.AddImage(myBitmap)
     End Sub
 #End Region
 
-#Region "Private Sub ShowClassView"
-    Private Sub ShowClassView(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles RibbonCheckFirst.ItemClick
-        MainCategory.Visible = False
+#Region "Private Sub SwitchToAssignmentsView"
+    Private Sub SwitchToAssignmentsView(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles AssignmentsCheckItem.ItemClick
+        CalendarCategory.Visible = False
         StatusItem.Caption = ResourceStrings.GetString(70996)
         _pendingCommand = ResourceStrings.GetString(57245)
-        RibbonCheckSecond.Checked = False
-        RibbonCheckThird.Checked = False
-        ToggleCheckItem.Checked = False
-        RibbonCheckFirst.Checked = True
-        TertiaryButton.Enabled = False
-        SecondaryButton.Enabled = False
-        EditButton.Enabled = False
-        DeleteButton.Enabled = False
-        NewAppointmentButton.Enabled = True
-        MainGrid.MainView = MainGridView2
+        CalendarCheckItem.Checked = False
+        TasksCheckItem.Checked = False
+        ListCheckItem.Checked = False
+        AssignmentsCheckItem.Checked = True
+        NewClassButton.Enabled = False
+        NewStudyTimeButton.Enabled = False
+        NewEventButton.Enabled = False
+        NewTaskButton.Enabled = False
+        NewAssignmentButton.Enabled = True
+        MainGrid.MainView = AssignmentsGridView
         PopulateComboItems()
-        DetailLabelSecond.Visible = False
-        DetailLabelSeventh.Visible = False
-        DetailLabelFourth.Visible = False
-        DetailLabelSixth.Visible = False
-        DetailLabelThird.Visible = False
-        DetailLabelFifth.Visible = False
-        SelectionComboBox.Visible = False
+        TodayDateLabel.Visible = False
+        TermCaptionLabel.Visible = False
+        TermNameLabel.Visible = False
+        DaysLeftCaptionLabel.Visible = False
+        DaysLeftLabel.Visible = False
+        PeriodCaptionLabel.Visible = False
+        PeriodComboBox.Visible = False
         Scheduler.Visible = False
         Scheduler.SendToBack()
-        MainGridControl.Visible = False
-        MainGridControl.SendToBack()
+        ListGrid.Visible = False
+        ListGrid.SendToBack()
         MainGrid.Visible = True
         MainGrid.RefreshDataSource()
     End Sub

@@ -14,47 +14,47 @@ Partial Public NotInheritable Class FormMain
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' Shows the class grid and hides the calendar, the list grid and the list's labels and
+    ''' Shows the tasks grid and hides the calendar, the list grid and the list's labels and
     ''' selector. The ribbon check items are cleared and set by hand so that only this one stays
     ''' checked. _pendingCommand is changed away from the list-view value, so later resizes no
     ''' longer move the list controls.
     ''' </summary>
-    Private Sub SwitchToGridView(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RibbonCheckThird.ItemClick
-        MainCategory.Visible = False
+    Private Sub SwitchToTasksView(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles TasksCheckItem.ItemClick
+        CalendarCategory.Visible = False
         StatusItem.Caption = ResourceStrings.GetString(71035)
         _pendingCommand = ResourceStrings.GetString(63957)
-        RibbonCheckFirst.Checked = False
-        RibbonCheckSecond.Checked = False
-        ToggleCheckItem.Checked = False
-        RibbonCheckThird.Checked = True
-        TertiaryButton.Enabled = False
-        SecondaryButton.Enabled = False
-        EditButton.Enabled = False
-        DeleteButton.Enabled = True
-        NewAppointmentButton.Enabled = False
-        MainGrid.MainView = ClassGridView
+        AssignmentsCheckItem.Checked = False
+        CalendarCheckItem.Checked = False
+        ListCheckItem.Checked = False
+        TasksCheckItem.Checked = True
+        NewClassButton.Enabled = False
+        NewStudyTimeButton.Enabled = False
+        NewEventButton.Enabled = False
+        NewTaskButton.Enabled = True
+        NewAssignmentButton.Enabled = False
+        MainGrid.MainView = TasksGridView
         PopulateComboItems()
-        DetailLabelSecond.Visible = False
-        DetailLabelSeventh.Visible = False
-        DetailLabelFourth.Visible = False
-        DetailLabelSixth.Visible = False
-        DetailLabelThird.Visible = False
-        DetailLabelFifth.Visible = False
-        SelectionComboBox.Visible = False
+        TodayDateLabel.Visible = False
+        TermCaptionLabel.Visible = False
+        TermNameLabel.Visible = False
+        DaysLeftCaptionLabel.Visible = False
+        DaysLeftLabel.Visible = False
+        PeriodCaptionLabel.Visible = False
+        PeriodComboBox.Visible = False
         Scheduler.Visible = False
         Scheduler.SendToBack()
-        MainGridControl.Visible = False
-        MainGridControl.SendToBack()
+        ListGrid.Visible = False
+        ListGrid.SendToBack()
 
         MainGrid.Visible = True
         MainGrid.RefreshDataSource()
     End Sub
 
-    Private Sub SwitchToSchedulerView(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RibbonCheckSecond.ItemClick
+    Private Sub SwitchToSchedulerView(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles CalendarCheckItem.ItemClick
 
-        ' Shows the calendar. This is the only view that makes MainCategory visible and disables
-        ' DeleteButton.
-        MainCategory.Visible = True
+        ' Shows the calendar. This is the only view that makes CalendarCategory visible and disables
+        ' NewTaskButton.
+        CalendarCategory.Visible = True
         StatusItem.Caption = ResourceStrings.GetString(71066)
 
         ' Commits any edit still pending in AppointmentsBindingSource before ResetGridData makes
@@ -62,27 +62,27 @@ Partial Public NotInheritable Class FormMain
         AppointmentsBindingSource.EndEdit()
 
         _pendingCommand = ResourceStrings.GetString(41827)
-        RibbonCheckFirst.Checked = False
-        RibbonCheckThird.Checked = False
-        ToggleCheckItem.Checked = False
-        RibbonCheckSecond.Checked = True
-        TertiaryButton.Enabled = True
-        SecondaryButton.Enabled = True
-        EditButton.Enabled = True
-        DeleteButton.Enabled = False
-        NewAppointmentButton.Enabled = True
+        AssignmentsCheckItem.Checked = False
+        TasksCheckItem.Checked = False
+        ListCheckItem.Checked = False
+        CalendarCheckItem.Checked = True
+        NewClassButton.Enabled = True
+        NewStudyTimeButton.Enabled = True
+        NewEventButton.Enabled = True
+        NewTaskButton.Enabled = False
+        NewAssignmentButton.Enabled = True
 
-        DetailLabelSecond.Visible = False
-        DetailLabelSeventh.Visible = False
-        DetailLabelFourth.Visible = False
-        DetailLabelSixth.Visible = False
-        DetailLabelThird.Visible = False
-        DetailLabelFifth.Visible = False
-        SelectionComboBox.Visible = False
+        TodayDateLabel.Visible = False
+        TermCaptionLabel.Visible = False
+        TermNameLabel.Visible = False
+        DaysLeftCaptionLabel.Visible = False
+        DaysLeftLabel.Visible = False
+        PeriodCaptionLabel.Visible = False
+        PeriodComboBox.Visible = False
         MainGrid.Visible = False
         MainGrid.SendToBack()
-        MainGridControl.Visible = False
-        MainGridControl.SendToBack()
+        ListGrid.Visible = False
+        ListGrid.SendToBack()
 
         Scheduler.Visible = True
 
@@ -90,7 +90,7 @@ Partial Public NotInheritable Class FormMain
         ResetGridData()
     End Sub
 
-    Private Sub OnListViewClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles ToggleCheckItem.ItemClick
+    Private Sub OnListViewClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles ListCheckItem.ItemClick
         Me.SwitchToListView()
     End Sub
     ''' <summary>
@@ -99,37 +99,37 @@ Partial Public NotInheritable Class FormMain
     ''' string.
     ''' </summary>
     Private Sub SwitchToListView()
-        MainCategory.Visible = False
+        CalendarCategory.Visible = False
         StatusItem.Caption = ResourceStrings.GetString(71097)
 
         _pendingCommand = ResourceStrings.GetString(70420)
-        RibbonCheckFirst.Checked = False
-        RibbonCheckSecond.Checked = False
-        RibbonCheckThird.Checked = False
-        ToggleCheckItem.Checked = True
-        TertiaryButton.Enabled = True
-        SecondaryButton.Enabled = True
-        EditButton.Enabled = True
-        DeleteButton.Enabled = True
-        NewAppointmentButton.Enabled = True
+        AssignmentsCheckItem.Checked = False
+        CalendarCheckItem.Checked = False
+        TasksCheckItem.Checked = False
+        ListCheckItem.Checked = True
+        NewClassButton.Enabled = True
+        NewStudyTimeButton.Enabled = True
+        NewEventButton.Enabled = True
+        NewTaskButton.Enabled = True
+        NewAssignmentButton.Enabled = True
 
-        ' Binds CustomDataGridView to MainGridControl before rows are loaded, so
+        ' Binds ListGridView to ListGrid before rows are loaded, so
         ' RefreshAppointmentRows fills this view.
-        MainGridControl.MainView = CustomDataGridView
+        ListGrid.MainView = ListGridView
         PopulateComboItems()
         LayoutListViewControls()
         Scheduler.Visible = False
         Scheduler.SendToBack()
         MainGrid.Visible = False
         MainGrid.SendToBack()
-        DetailLabelSecond.Visible = True
-        DetailLabelSeventh.Visible = True
-        DetailLabelFourth.Visible = True
-        DetailLabelSixth.Visible = True
-        DetailLabelThird.Visible = True
-        DetailLabelFifth.Visible = True
-        SelectionComboBox.Visible = True
-        MainGridControl.Visible = True
+        TodayDateLabel.Visible = True
+        TermCaptionLabel.Visible = True
+        TermNameLabel.Visible = True
+        DaysLeftCaptionLabel.Visible = True
+        DaysLeftLabel.Visible = True
+        PeriodCaptionLabel.Visible = True
+        PeriodComboBox.Visible = True
+        ListGrid.Visible = True
         ' Passing -1 loads the rows for the current period without moving the focused row.
         RefreshAppointmentRows(-1)
     End Sub
@@ -151,81 +151,81 @@ Partial Public NotInheritable Class FormMain
     ''' Runs on every ContentPanel size change. The layout only applies while the list view is
     ''' active.
     ''' </summary>
-    Private Sub OnMainFormResize(sender As System.Object, e As System.EventArgs) Handles ContentPanel.SizeChanged
+    Private Sub OnContentPanelResize(sender As System.Object, e As System.EventArgs) Handles ContentPanel.SizeChanged
         LayoutListViewControls()
 
     End Sub
-#Region "Code"
+#Region "List view"
     ''' <summary>
     ''' Lays out the list view against ContentPanel. For an 800x600 panel, the grid sits at (15,100)
     ''' and is 770 by 485, so its right edge is 785. The combo box is then right-aligned to 785 at
-    ''' top 78, with DetailLabelFifth placed 8 pixels to its left.
+    ''' top 78, with PeriodCaptionLabel placed 8 pixels to its left.
     ''' </summary>
     Private Sub LayoutListViewControls()
         If _pendingCommand = ResourceStrings.GetString(70420) Then
-            MainGridControl.Width = ContentPanel.Width - 30
-            MainGridControl.Left = 15
-            MainGridControl.Top = 100
-            MainGridControl.Height = ContentPanel.Height - 115
-            DetailLabelSecond.Left = 15
-            DetailLabelSecond.Top = 10
-            DetailLabelSecond.Width = ContentPanel.Width - 30
-            DetailLabelSeventh.Left = 15
-            DetailLabelSeventh.Top = DetailLabelSecond.Bottom + 5
-            DetailLabelSixth.Left = 15
-            DetailLabelSixth.Top = DetailLabelSeventh.Bottom + 4
-            DetailLabelFourth.Left = 118
-            DetailLabelFourth.Top = DetailLabelSecond.Bottom + 5
-            DetailLabelThird.Left = 118
-            DetailLabelThird.Top = DetailLabelFourth.Bottom + 4
-            SelectionComboBox.Left = MainGridControl.Right - SelectionComboBox.Width
-            SelectionComboBox.Top = MainGridControl.Top - 22
-            DetailLabelFifth.Left = SelectionComboBox.Left - DetailLabelFifth.Width - 8
-            DetailLabelFifth.Top = MainGridControl.Top - 19
+            ListGrid.Width = ContentPanel.Width - 30
+            ListGrid.Left = 15
+            ListGrid.Top = 100
+            ListGrid.Height = ContentPanel.Height - 115
+            TodayDateLabel.Left = 15
+            TodayDateLabel.Top = 10
+            TodayDateLabel.Width = ContentPanel.Width - 30
+            TermCaptionLabel.Left = 15
+            TermCaptionLabel.Top = TodayDateLabel.Bottom + 5
+            DaysLeftCaptionLabel.Left = 15
+            DaysLeftCaptionLabel.Top = TermCaptionLabel.Bottom + 4
+            TermNameLabel.Left = 118
+            TermNameLabel.Top = TodayDateLabel.Bottom + 5
+            DaysLeftLabel.Left = 118
+            DaysLeftLabel.Top = TermNameLabel.Bottom + 4
+            PeriodComboBox.Left = ListGrid.Right - PeriodComboBox.Width
+            PeriodComboBox.Top = ListGrid.Top - 22
+            PeriodCaptionLabel.Left = PeriodComboBox.Left - PeriodCaptionLabel.Width - 8
+            PeriodCaptionLabel.Top = ListGrid.Top - 19
         End If
     End Sub
     ''' <summary>
     ''' Reloads the list whenever a different period is picked, with no row focused.
     ''' </summary>
-    Private Sub OnRefreshRequested(sender As System.Object, e As System.EventArgs) Handles SelectionComboBox.SelectedIndexChanged
+    Private Sub OnPeriodChanged(sender As System.Object, e As System.EventArgs) Handles PeriodComboBox.SelectedIndexChanged
         RefreshAppointmentRows(-1)
     End Sub
 
 
     ''' <summary>
-    ''' Builds the list rows for the period chosen in SelectionComboBox. passrecno is a row handle
+    ''' Builds the list rows for the period chosen in PeriodComboBox. passrecno is a row handle
     ''' to refocus afterwards, or a negative value to leave focus alone.
     ''' </summary>
     Private Sub RefreshAppointmentRows(ByVal passrecno As Int32)
 
         Dim startdate As DateTime, enddate As DateTime
-        Dim vw2 As ColumnView = CustomDataGridView
+        Dim vw2 As ColumnView = ListGridView
         ' With no item selected (index -1), neither date is set, and both stay at the default
         ' DateTime value.
-        If SelectionComboBox.SelectedIndex = 0 Then
+        If PeriodComboBox.SelectedIndex = 0 Then
 
             startdate = DateTime.Now.Date
             enddate = Date.Now.Date.AddDays(2)
-        ElseIf SelectionComboBox.SelectedIndex = 1 Then
+        ElseIf PeriodComboBox.SelectedIndex = 1 Then
 
             startdate = DateTime.Now.Date
             ' DayOfWeek counts from Sunday as 0. On a Wednesday (3) this adds 7-3+1 = 5 days, so
             ' the range runs from today up to the next Monday.
             enddate = Date.Now.Date.AddDays(7 - Today.DayOfWeek + 1)
 
-        ElseIf SelectionComboBox.SelectedIndex = 2 Then
+        ElseIf PeriodComboBox.SelectedIndex = 2 Then
             ' This period runs from next Monday to the Monday after. On a Wednesday that means
             ' from today+5 to today+12.
             startdate = Date.Now.Date.AddDays(7 - Today.DayOfWeek + 1)
             enddate = Date.Now.Date.AddDays(7 - Today.DayOfWeek + 8)
 
 
-        ElseIf SelectionComboBox.SelectedIndex = 3 Then
+        ElseIf PeriodComboBox.SelectedIndex = 3 Then
             startdate = Date.Now.Date
             ' This range ends on the first day of next month. In a 30-day month on the 10th, it
             ' adds 30-10+1 = 21 days.
             enddate = Date.Today.AddDays(DateTime.DaysInMonth(Year(Today), Month(Today)) - Today.Day + 1)
-        ElseIf SelectionComboBox.SelectedIndex = 4 Then
+        ElseIf PeriodComboBox.SelectedIndex = 4 Then
             ' DateSerial rolls month 13 or 14 into the next year, so in December this covers the
             ' whole of January.
             startdate = DateSerial(Year(Today), Month(Today) + 1, 1)
@@ -233,27 +233,27 @@ Partial Public NotInheritable Class FormMain
 
         End If
 
-        _appointmentCache = Storage.GetAppointments(startdate, enddate)
+        _periodAppointments = Storage.GetAppointments(startdate, enddate)
 
         ' Drops appointments whose custom field 1502 equals 4 while field 1881 is False. All other
         ' appointments are kept.
-        _taskCache = _appointmentCache.FindAll(AddressOf IsVisibleAppointment)
+        _listAppointments = _periodAppointments.FindAll(AddressOf IsVisibleAppointment)
 
         Dim myIBindingListTodayRecords As New GridIBindingListTodayRecords ' this collection will contain grid records for display
-        For i As Int32 = 0 To _taskCache.Count - 1
+        For i As Int32 = 0 To _listAppointments.Count - 1
 
 
-            Dim myapp As Appointment = _taskCache(i)
+            Dim myapp As Appointment = _listAppointments(i)
             ' Each record takes the type from custom field 1502 as an Int32, the label text, the
             ' subject, the start time twice and the 1872 flag (False when unset, as the editor
             ' leaves it on appointments, classes and goals). The last argument is i, the
-            ' appointment's position in _taskCache. EditFocusedAppointment later converts a cell
-            ' back to an index into _taskCache, so that cell must keep this position.
+            ' appointment's position in _listAppointments. EditFocusedAppointment later converts a cell
+            ' back to an index into _listAppointments, so that cell must keep this position.
             myIBindingListTodayRecords.Add(New GridIBindingListTodayRecord(myIBindingListTodayRecords, CType(myapp.CustomFields(ResourceStrings.GetString(1502)), Int32), Storage.Appointments.Labels.Item(myapp.LabelId).ToString, myapp.Subject, myapp.Start, myapp.Start, Equals(myapp.CustomFields(ResourceStrings.GetString(1872)), True), i.ToString))
         Next
 
 
-        MainGridControl.DataSource = myIBindingListTodayRecords
+        ListGrid.DataSource = myIBindingListTodayRecords
 
         ' Clamps the requested handle to the last row. If there are no rows, aaz-1 gives -1, which
         ' is the handle that ends up focused.
@@ -262,17 +262,17 @@ Partial Public NotInheritable Class FormMain
             If passrecno > aaz - 1 Then
                 passrecno = aaz - 1
             End If
-            CustomDataGridView.FocusedRowHandle = passrecno
+            ListGridView.FocusedRowHandle = passrecno
         End If
 
-        DetailLabelSecond.Text = Format(Now.Date, ResourceStrings.GetString(26365))
-        DetailLabelFourth.Text = DataPath
+        TodayDateLabel.Text = Format(Now.Date, ResourceStrings.GetString(26365))
+        TermNameLabel.Text = CurrentTermName
 
         ' Visual Basic names are case-insensitive, so EndDate is the local enddate. The label
         ' shows the days from today to the end of the range, for example 5 for this week on a
         ' Wednesday.
-        DetailLabelThird.Text = CStr(DateDiff(DateInterval.Day, Now.Date, EndDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1))
-        ClockItem.Caption = Format(Now.Date, ResourceStrings.GetString(26365))
+        DaysLeftLabel.Text = CStr(DateDiff(DateInterval.Day, Now.Date, EndDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1))
+        CurrentDateItem.Caption = Format(Now.Date, ResourceStrings.GetString(26365))
 
     End Sub
     ''' <summary>
@@ -290,13 +290,13 @@ Partial Public NotInheritable Class FormMain
     ''' other than 0 or 4, the cell shows 1; for types 0 and 4 it shows the integer from column
     ''' 62146. For example, type 2 gives 1.
     ''' </summary>
-    Private Sub OnCustomColumnData(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomColumnDataEventArgs) Handles CustomDataGridView.CustomUnboundColumnData
+    Private Sub OnCustomColumnData(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomColumnDataEventArgs) Handles ListGridView.CustomUnboundColumnData
         If e.Column.FieldName = ResourceStrings.GetString(1872) And e.IsGetData Then
-            If CustomDataGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(61923)) <> 0 And CustomDataGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(61923)) <> 4 Then
+            If ListGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(61923)) <> 0 And ListGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(61923)) <> 4 Then
                 e.Value = 1
             Else
 
-                e.Value = CInt(CustomDataGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(62146)))
+                e.Value = CInt(ListGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(62146)))
             End If
 
         End If
@@ -312,7 +312,7 @@ Partial Public NotInheritable Class FormMain
     Private Sub ConfigureStatusImageColumn()
         ' The assignments below need an image combo box item in the list's repository.
         Dim rep As New RepositoryItemImageComboBox
-        MainGridControl.RepositoryItems.Add(rep)
+        ListGrid.RepositoryItems.Add(rep)
         ' Assign a collection of images to repository item.
         Dim statusImages As New ImageCollection With {.ImageSize = New System.Drawing.Size(16, 16)}
         With statusImages
@@ -338,7 +338,7 @@ Partial Public NotInheritable Class FormMain
         rep.GlyphAlignment = DevExpress.Utils.HorzAlignment.Default
         ' The column is found by the same field name that OnCustomColumnData reads as the type.
         ' The values added above must match the type numbers stored in that column.
-        Dim column As GridColumn = CustomDataGridView.Columns(ResourceStrings.GetString(61923))
+        Dim column As GridColumn = ListGridView.Columns(ResourceStrings.GetString(61923))
         ' Assign the repository to the column.
         column.ColumnEdit = rep
     End Sub
@@ -348,27 +348,27 @@ Partial Public NotInheritable Class FormMain
     ''' Opens the focused list row in the scheduler's appointment editor on double-click. It does
     ''' nothing when the list is empty or the focused handle is negative.
     ''' </summary>
-    Private Sub EditFocusedAppointment(sender As System.Object, e As System.EventArgs) Handles MainGridControl.DoubleClick
+    Private Sub EditFocusedAppointment(sender As System.Object, e As System.EventArgs) Handles ListGrid.DoubleClick
 
         Dim grvrecordnumber As Integer = 0
-        If _taskCache.Count > 0 Then
-            If CustomDataGridView.FocusedRowHandle >= 0 Then
-                Dim row1 As GridIBindingListTodayRecord = CType(CustomDataGridView.GetRow(CustomDataGridView.FocusedRowHandle), GridIBindingListTodayRecord)
-                Dim ibind As GridIBindingListTodayRecords = CType(Me.MainGridControl.DataSource, GridIBindingListTodayRecords)
+        If _listAppointments.Count > 0 Then
+            If ListGridView.FocusedRowHandle >= 0 Then
+                Dim row1 As GridIBindingListTodayRecord = CType(ListGridView.GetRow(ListGridView.FocusedRowHandle), GridIBindingListTodayRecord)
+                Dim ibind As GridIBindingListTodayRecords = CType(Me.ListGrid.DataSource, GridIBindingListTodayRecords)
                 Dim grlistindex As Integer = ibind.IndexOf(row1)
 
                 ' The index comes from the row's cell (column 1272), not from the row handle, so
-                ' it still points at the right _taskCache item after the grid is sorted or
+                ' it still points at the right _listAppointments item after the grid is sorted or
                 ' filtered.
-                grvrecordnumber = CType(CustomDataGridView.GetRowCellValue(CustomDataGridView.FocusedRowHandle, CustomDataGridView.Columns(ResourceStrings.GetString(1272))), Int32)
+                grvrecordnumber = CType(ListGridView.GetRowCellValue(ListGridView.FocusedRowHandle, ListGridView.Columns(ResourceStrings.GetString(1272))), Int32)
 
-                Dim appt As Appointment = _taskCache.Item(grvrecordnumber)
+                Dim appt As Appointment = _listAppointments.Item(grvrecordnumber)
 
-                Dim result As DialogResult = Me.Scheduler.ShowEditAppointmentForm(appt)
+                Me.Scheduler.ShowEditAppointmentForm(appt)
 
                 ' Reloads the list after editing and tries to keep focus on the same handle.
                 ' RefreshAppointmentRows clamps that handle if rows disappear.
-                RefreshAppointmentRows(CustomDataGridView.FocusedRowHandle)
+                RefreshAppointmentRows(ListGridView.FocusedRowHandle)
             End If
         End If
     End Sub

@@ -4,14 +4,14 @@ Imports App
 Partial Public NotInheritable Class FormMain
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private Sub OnTaskCellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles ClassGridView.CellValueChanged
+    Private Sub OnTaskCellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles TasksGridView.CellValueChanged
 
         ' Ignore changes that this handler makes to the row itself.
         If _isRefreshing Then Exit Sub
 
         If e.Column.Caption = ResourceStrings.GetString(65154) Then
 
-            Dim CurrentRow As DataRow = ClassGridView.GetDataRow(ClassGridView.FocusedRowHandle)
+            Dim CurrentRow As DataRow = TasksGridView.GetDataRow(TasksGridView.FocusedRowHandle)
 
             ' When field 1881 is False, the row's fields 1706, 1731 and 1756 are reset to an empty
             ' string, the resource string 18364 and 0.
@@ -22,7 +22,7 @@ Partial Public NotInheritable Class FormMain
             End If
 
         ElseIf e.Column.Caption = ResourceStrings.GetString(26572) Or e.Column.Caption = ResourceStrings.GetString(35194) Then
-            Dim CurrentRow As DataRow = ClassGridView.GetDataRow(ClassGridView.FocusedRowHandle)
+            Dim CurrentRow As DataRow = TasksGridView.GetDataRow(TasksGridView.FocusedRowHandle)
 
             ' Field 1539 is always derived from field 1520, so editing either column recomputes
             ' it. For example, 09:00 in 1520 gives 09:10 in 1539.
@@ -33,27 +33,27 @@ Partial Public NotInheritable Class FormMain
 
         ElseIf e.Column.Caption = ResourceStrings.GetString(25508) Then
             _isRefreshing = True
-            Dim CurrentRow As DataRow = ClassGridView.GetDataRow(ClassGridView.FocusedRowHandle)
-            Dim TN As Boolean, TC As String
+            Dim CurrentRow As DataRow = TasksGridView.GetDataRow(TasksGridView.FocusedRowHandle)
+            Dim isDone As Boolean, percentComplete As String
 
             ' Fields 1841 and 1872 are kept in step. This branch normalizes the text in 1841 and
             ' then sets the flag in 1872 from it. The next branch does the reverse.
-            TC = CStr(CurrentRow(ResourceStrings.GetString(1841)))
-            TN = CBool(CurrentRow(ResourceStrings.GetString(1872)))
+            percentComplete = CStr(CurrentRow(ResourceStrings.GetString(1841)))
+            isDone = CBool(CurrentRow(ResourceStrings.GetString(1872)))
 
-            TC = CStr(NormalizePercent(TC))
+            percentComplete = CStr(NormalizePercent(percentComplete))
 
-            CurrentRow(ResourceStrings.GetString(1841)) = TC
+            CurrentRow(ResourceStrings.GetString(1841)) = percentComplete
 
 
             ' The flag becomes True only when the normalized text equals the resource string 25499
             ' exactly. Any other value, including a normalized fallback value, clears it.
-            If TC = ResourceStrings.GetString(25499) Then
+            If percentComplete = ResourceStrings.GetString(25499) Then
                 CurrentRow(ResourceStrings.GetString(1872)) = True
-                TN = True
+                isDone = True
             Else
                 CurrentRow(ResourceStrings.GetString(1872)) = False
-                TN = False
+                isDone = False
             End If
 
 
@@ -62,21 +62,21 @@ Partial Public NotInheritable Class FormMain
 
         ElseIf e.Column.Caption = ResourceStrings.GetString(1872) Then
             _isRefreshing = True
-            Dim CurrentRow As DataRow = ClassGridView.GetDataRow(ClassGridView.FocusedRowHandle)
-            Dim TN As Boolean, TC As String
+            Dim CurrentRow As DataRow = TasksGridView.GetDataRow(TasksGridView.FocusedRowHandle)
+            Dim isDone As Boolean, percentComplete As String
 
 
-            TC = CStr(CurrentRow(ResourceStrings.GetString(1841)))
-            TN = CBool(CurrentRow(ResourceStrings.GetString(1872)))
+            percentComplete = CStr(CurrentRow(ResourceStrings.GetString(1841)))
+            isDone = CBool(CurrentRow(ResourceStrings.GetString(1872)))
 
             ' Ticking the flag forces field 1841 to the resource string 25499. Clearing it forces
             ' 25417, so the two columns never disagree after an edit.
-            If TN = True Then
+            If isDone = True Then
                 CurrentRow(ResourceStrings.GetString(1841)) = ResourceStrings.GetString(25499)
-                TC = ResourceStrings.GetString(25499)
+                percentComplete = ResourceStrings.GetString(25499)
             Else
                 CurrentRow(ResourceStrings.GetString(1841)) = ResourceStrings.GetString(25417)
-                TC = ResourceStrings.GetString(25417)
+                percentComplete = ResourceStrings.GetString(25417)
             End If
 
             _isRefreshing = False
@@ -85,38 +85,38 @@ Partial Public NotInheritable Class FormMain
 
     End Sub
 
-    Private Sub OnCustomColumnDisplayText(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomColumnDisplayTextEventArgs) Handles ClassGridView.CustomColumnDisplayText
+    Private Sub OnCustomColumnDisplayText(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomColumnDisplayTextEventArgs) Handles TasksGridView.CustomColumnDisplayText
         If e.Column.FieldName = ResourceStrings.GetString(1520) Then
             ' Only the displayed text is blanked. The underlying value in field 1520 is left
             ' unchanged and still takes part in sorting.
-            If ClassGridView.GetRowCellValue(e.RowHandle, ClassGridView.Columns(ResourceStrings.GetString(1881))) = False Then
+            If TasksGridView.GetRowCellValue(e.RowHandle, TasksGridView.Columns(ResourceStrings.GetString(1881))) = False Then
                 e.DisplayText = ""
             End If
 
         End If
     End Sub
 
-    Private Sub OnCustomColumnSort(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomColumnSortEventArgs) Handles ClassGridView.CustomColumnSort
+    Private Sub OnCustomColumnSort(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomColumnSortEventArgs) Handles TasksGridView.CustomColumnSort
 
         If e.Column.FieldName = ResourceStrings.GetString(1520) Then
             ' If either row's field 1881 is DBNull, the grid's default comparison is used for this
             ' pair.
-            If IsDBNull(ClassGridView.GetListSourceRowCellValue(e.ListSourceRowIndex1, ResourceStrings.GetString(1881))) Then
+            If IsDBNull(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex1, ResourceStrings.GetString(1881))) Then
                 e.Handled = False
                 Exit Sub
             End If
-            If IsDBNull(ClassGridView.GetListSourceRowCellValue(e.ListSourceRowIndex2, ResourceStrings.GetString(1881))) Then
+            If IsDBNull(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex2, ResourceStrings.GetString(1881))) Then
                 e.Handled = False
                 Exit Sub
             End If
-            Dim IsNull1 As Boolean = CBool(ClassGridView.GetListSourceRowCellValue(e.ListSourceRowIndex1, ResourceStrings.GetString(1881)))
-            Dim IsNull2 As Boolean = CBool(ClassGridView.GetListSourceRowCellValue(e.ListSourceRowIndex2, ResourceStrings.GetString(1881)))
+            Dim isDateSet1 As Boolean = CBool(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex1, ResourceStrings.GetString(1881)))
+            Dim isDateSet2 As Boolean = CBool(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex2, ResourceStrings.GetString(1881)))
             ' Two rows whose field 1881 is False compare equal, so their hidden values in 1520 do
             ' not order them among themselves.
-            If (Not IsNull1) And (Not IsNull2) Then
+            If (Not isDateSet1) And (Not isDateSet2) Then
                 e.Result = 0
                 e.Handled = True
-            ElseIf (Not IsNull1) Then
+            ElseIf (Not isDateSet1) Then
                 ' The sign is flipped with SortOrder, so rows whose flag is False stay at the same
                 ' end whether the column is sorted ascending or descending.
                 If e.SortOrder = DevExpress.Data.ColumnSortOrder.Ascending Then
@@ -125,7 +125,7 @@ Partial Public NotInheritable Class FormMain
                     e.Result = -1
                 End If
                 e.Handled = True
-            ElseIf (Not IsNull2) Then
+            ElseIf (Not isDateSet2) Then
                 If e.SortOrder = DevExpress.Data.ColumnSortOrder.Ascending Then
                     e.Result = -1
                 Else
@@ -142,14 +142,14 @@ Partial Public NotInheritable Class FormMain
 
     End Sub
 
-    Private Sub OnAppointmentCellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles MainGridView2.CellValueChanging
+    Private Sub OnAssignmentCommandChanging(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles AssignmentsGridView.CellValueChanging
         If e.Column.Caption = ResourceStrings.GetString(24242) Then
 
             ' Commits any pending edit in the binding source before the focused row is read and
             ' matched to an appointment.
             AppointmentsBindingSource.EndEdit()
-            Dim rowNumber As Integer = MainGridView2.FocusedRowHandle
-            Dim currentRow As DataRow = MainGridView2.GetDataRow(rowNumber)
+            Dim rowNumber As Integer = AssignmentsGridView.FocusedRowHandle
+            Dim currentRow As DataRow = AssignmentsGridView.GetDataRow(rowNumber)
 
             Dim ThisAppt As Appointment = FindAppointmentForRow(Storage, currentRow)
 
@@ -163,12 +163,12 @@ Partial Public NotInheritable Class FormMain
             If e.Value = 0 Then
                 Scheduler.SelectedAppointments.Clear()
                 Scheduler.SelectedAppointments.Add(ThisAppt)
-                Dim NewForm As DialogResult = Scheduler.ShowEditAppointmentForm(ThisAppt)
+                Scheduler.ShowEditAppointmentForm(ThisAppt)
 
             ElseIf e.Value = 1 Then
                 'Need to create a new appt and store it.
                 Dim newAppt As Appointment = ThisAppt.Copy
-                Dim NewSEssion As Integer = Scheduler.Storage.Appointments.Add(newAppt)
+                Scheduler.Storage.Appointments.Add(newAppt)
                 _appointmentsChanged = True
 
             ElseIf e.Value = 2 Then
@@ -188,14 +188,14 @@ Partial Public NotInheritable Class FormMain
         End If
     End Sub
 
-    Private Sub OnAppointmentCellValueChangedAlt(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles ClassGridView.CellValueChanging
-        ' Same command handling as OnAppointmentCellValueChanged, but it works on the focused row
-        ' of ClassGridView and uses confirmation text 71274.
+    Private Sub OnTaskCommandChanging(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles TasksGridView.CellValueChanging
+        ' Same command handling as OnAssignmentCommandChanging, but it works on the focused row
+        ' of TasksGridView and uses confirmation text 71274.
         If e.Column.Caption = ResourceStrings.GetString(24242) Then
 
             AppointmentsBindingSource.EndEdit()
-            Dim rowNumber As Integer = ClassGridView.FocusedRowHandle
-            Dim currentRow As DataRow = ClassGridView.GetDataRow(rowNumber)
+            Dim rowNumber As Integer = TasksGridView.FocusedRowHandle
+            Dim currentRow As DataRow = TasksGridView.GetDataRow(rowNumber)
 
             Dim ThisAppt As Appointment = FindAppointmentForRow(Storage, currentRow)
 
@@ -206,12 +206,12 @@ Partial Public NotInheritable Class FormMain
             If e.Value = 0 Then
                 Scheduler.SelectedAppointments.Clear()
                 Scheduler.SelectedAppointments.Add(ThisAppt)
-                Dim NewForm As DialogResult = Scheduler.ShowEditAppointmentForm(ThisAppt)
+                Scheduler.ShowEditAppointmentForm(ThisAppt)
 
             ElseIf e.Value = 1 Then
                 'Need to create a new appt and store it.
                 Dim newAppt As Appointment = ThisAppt.Copy
-                Dim NewSEssion As Integer = Scheduler.Storage.Appointments.Add(newAppt)
+                Scheduler.Storage.Appointments.Add(newAppt)
 
 
             ElseIf e.Value = 2 Then

@@ -18,36 +18,30 @@ Imports System.Text
 Partial Public Class FormMain
     Inherits DevExpress.XtraEditors.XtraForm
 
-#Region "Auto Scheduling Sessions for Assessments"
+#Region "Grades from the class grade scale"
     ''' <summary>
     ''' Returns one of the resource strings below, picked by the first threshold in the class's
-    ''' stored notes that the trimmed date text reaches. The comparisons are between the numbers
-    ''' that the texts begin with. Example: notes "7,5,3,2,1|1,1,1,1,1" and date text "4d" give 4;
+    ''' stored notes that the trimmed percent text reaches. The comparisons are between the numbers
+    ''' that the texts begin with. Example: notes "7,5,3,2,1|1,1,1,1,1" and percent text "4%" give 4;
     ''' 4 is below 7 and 5 but reaches 3, so index 2 of the five-entry list is returned.
     ''' </summary>
-    Private Function ResolveScheduleLabel(ByVal strDateText As String, ByVal intClassID As Integer) As Object
-
-        ' 1. Strip out last letter
-        ' 2. Strip out only those lines in class' notes field that refer to assessment
-        ' 3. Check for highest most appropriate entry. So work back from >7 days, find the first one where they are > number of days away.
-        ' 4. if none were found then return the day in which the user last said generate sessions
-        ' 5. Any errors then return the day in which the user last said generate sessions
+    Private Function ResolveGrade(ByVal percentText As String, ByVal intClassID As Integer) As Object
 
         Dim objClass As [Class] 'this is the class we are working with for which we want to get the notes out of
 
-        Dim strAssessNotes As String
-        Dim strAssessNotesArr() As String
-        Dim strDailyAssessNotesArr() As String
+        Dim gradeScaleText As String
+        Dim gradeScaleParts() As String
+        Dim gradeThresholds() As String
 
         ' Each threshold is paired by position with one of these labels, and the extra final entry
         ' is the fallback when no threshold is reached. The shorter list's strings appear again in
         ' the longer one, at positions 0, 3, 6, 9 and 12.
-        Dim constAssessmentFiveTimesRed() As String = {App.ResourceStrings.GetString(24167), App.ResourceStrings.GetString(35910), App.ResourceStrings.GetString(35913), App.ResourceStrings.GetString(26365), App.ResourceStrings.GetString(35916)}
-        Dim constAssessmentFourteenTimesRed() As String = {App.ResourceStrings.GetString(35919), App.ResourceStrings.GetString(24167), App.ResourceStrings.GetString(35924), App.ResourceStrings.GetString(35929), App.ResourceStrings.GetString(35910), App.ResourceStrings.GetString(35934), App.ResourceStrings.GetString(35939), App.ResourceStrings.GetString(35913), App.ResourceStrings.GetString(35944), App.ResourceStrings.GetString(35949), App.ResourceStrings.GetString(26365), App.ResourceStrings.GetString(35954), App.ResourceStrings.GetString(35916)}
+        Dim fiveGradeLabels() As String = {App.ResourceStrings.GetString(24167), App.ResourceStrings.GetString(35910), App.ResourceStrings.GetString(35913), App.ResourceStrings.GetString(26365), App.ResourceStrings.GetString(35916)}
+        Dim thirteenGradeLabels() As String = {App.ResourceStrings.GetString(35919), App.ResourceStrings.GetString(24167), App.ResourceStrings.GetString(35924), App.ResourceStrings.GetString(35929), App.ResourceStrings.GetString(35910), App.ResourceStrings.GetString(35934), App.ResourceStrings.GetString(35939), App.ResourceStrings.GetString(35913), App.ResourceStrings.GetString(35944), App.ResourceStrings.GetString(35949), App.ResourceStrings.GetString(26365), App.ResourceStrings.GetString(35954), App.ResourceStrings.GetString(35916)}
 
         ' The text must hold at least one character, because Left is given a length one less than
         ' the input's.
-        strDateText = Strings.Left(strDateText, Len(strDateText) - 1)
+        percentText = Strings.Left(percentText, Len(percentText) - 1)
 
         ' The context is opened only to read one class's notes and is disposed straight
         ' afterwards, so only the notes string is kept.
@@ -57,70 +51,70 @@ Partial Public Class FormMain
                     Select tblClass).FirstOrDefault
         ' FirstOrDefault yields Nothing when no class has this ID; such a class has no notes, and
         ' the fallback below is used.
-        If objClass IsNot Nothing Then strAssessNotes = objClass.Notes
+        If objClass IsNot Nothing Then gradeScaleText = objClass.Notes
         db.Dispose()
 
-        If IsValidNotes(strAssessNotes) = False Then
+        If IsValidNotes(gradeScaleText) = False Then
             ' The fallback notes are used as they are, without going through IsValidNotes again.
-            strAssessNotes = LastSelectedClass
+            gradeScaleText = LastSelectedClass
 
         End If
 
         ' Only the part before the "|" is read here; the second group is never used in this
         ' function.
-        strAssessNotesArr = Split(strAssessNotes, "|")
+        gradeScaleParts = Split(gradeScaleText, "|")
 
-        ' Now extract out the assessment date
-        strDailyAssessNotesArr = Split(strAssessNotesArr(0), ",")
+        ' Now split out the thresholds: the percentage each grade starts at
+        gradeThresholds = Split(gradeScaleParts(0), ",")
 
         ' Now decide which string to send back
-        If UBound(strDailyAssessNotesArr) > 5 Then
-            ' There are AM and PM sessions - so send back a string from the longer list
-            If Val(strDateText) >= Val(strDailyAssessNotesArr(0)) Then
-                ' This date label is for the same day or later than the assessment therefore return the red text
-                Return constAssessmentFourteenTimesRed(0)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(1)) Then
+        If UBound(gradeThresholds) > 5 Then
+            ' Thirteen thresholds - so send back a string from the longer list
+            If Val(percentText) >= Val(gradeThresholds(0)) Then
+                ' The percentage reaches the first threshold, so return the first grade
+                Return thirteenGradeLabels(0)
+            ElseIf Val(percentText) >= Val(gradeThresholds(1)) Then
                 ' Each branch is reached only when every earlier threshold was missed, so the
                 ' thresholds are expected to run from largest to smallest.
-                Return constAssessmentFourteenTimesRed(1)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(2)) Then
-                Return constAssessmentFourteenTimesRed(2)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(3)) Then
-                Return constAssessmentFourteenTimesRed(3)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(4)) Then
-                Return constAssessmentFourteenTimesRed(4)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(5)) Then
-                Return constAssessmentFourteenTimesRed(5)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(6)) Then
-                Return constAssessmentFourteenTimesRed(6)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(7)) Then
-                Return constAssessmentFourteenTimesRed(7)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(8)) Then
-                Return constAssessmentFourteenTimesRed(8)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(9)) Then
-                Return constAssessmentFourteenTimesRed(9)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(10)) Then
-                Return constAssessmentFourteenTimesRed(10)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(11)) Then
-                Return constAssessmentFourteenTimesRed(11)
+                Return thirteenGradeLabels(1)
+            ElseIf Val(percentText) >= Val(gradeThresholds(2)) Then
+                Return thirteenGradeLabels(2)
+            ElseIf Val(percentText) >= Val(gradeThresholds(3)) Then
+                Return thirteenGradeLabels(3)
+            ElseIf Val(percentText) >= Val(gradeThresholds(4)) Then
+                Return thirteenGradeLabels(4)
+            ElseIf Val(percentText) >= Val(gradeThresholds(5)) Then
+                Return thirteenGradeLabels(5)
+            ElseIf Val(percentText) >= Val(gradeThresholds(6)) Then
+                Return thirteenGradeLabels(6)
+            ElseIf Val(percentText) >= Val(gradeThresholds(7)) Then
+                Return thirteenGradeLabels(7)
+            ElseIf Val(percentText) >= Val(gradeThresholds(8)) Then
+                Return thirteenGradeLabels(8)
+            ElseIf Val(percentText) >= Val(gradeThresholds(9)) Then
+                Return thirteenGradeLabels(9)
+            ElseIf Val(percentText) >= Val(gradeThresholds(10)) Then
+                Return thirteenGradeLabels(10)
+            ElseIf Val(percentText) >= Val(gradeThresholds(11)) Then
+                Return thirteenGradeLabels(11)
             Else
                 ' None of the twelve thresholds at indices 0 to 11 was reached, so the last label
                 ' is returned. A thirteenth value in the notes is never compared.
-                Return constAssessmentFourteenTimesRed(12)
+                Return thirteenGradeLabels(12)
             End If
         Else
             ' A five-entry group uses indices 0 to 3 as thresholds, and index 4 of the label list
             ' covers every smaller date.
-            If Val(strDateText) >= Val(strDailyAssessNotesArr(0)) Then
-                Return constAssessmentFiveTimesRed(0)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(1)) Then
-                Return constAssessmentFiveTimesRed(1)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(2)) Then
-                Return constAssessmentFiveTimesRed(2)
-            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(3)) Then
-                Return constAssessmentFiveTimesRed(3)
+            If Val(percentText) >= Val(gradeThresholds(0)) Then
+                Return fiveGradeLabels(0)
+            ElseIf Val(percentText) >= Val(gradeThresholds(1)) Then
+                Return fiveGradeLabels(1)
+            ElseIf Val(percentText) >= Val(gradeThresholds(2)) Then
+                Return fiveGradeLabels(2)
+            ElseIf Val(percentText) >= Val(gradeThresholds(3)) Then
+                Return fiveGradeLabels(3)
             Else
-                Return constAssessmentFiveTimesRed(4)
+                Return fiveGradeLabels(4)
             End If
 
         End If
@@ -203,7 +197,7 @@ Partial Public Class FormMain
     ''' set, and the flag is then cleared. The alert timer is switched off first and is not switched
     ''' back on here.
     ''' </summary>
-    Private Sub OnRowObjectChanged(ByVal sender As Object, ByVal e As RowObjectEventArgs) Handles MainGridView2.RowUpdated
+    Private Sub OnRowObjectChanged(ByVal sender As Object, ByVal e As RowObjectEventArgs) Handles AssignmentsGridView.RowUpdated
         My.Forms.FormReminders.UpdateTimer.Enabled = False
         If _appointmentsChanged Then
             AlertedAppointments.Clear()
@@ -241,7 +235,7 @@ Partial Public Class FormMain
     ''' </summary>
     Public Sub DoUpdateTable(ByVal dataAdapter As SqlCeDataAdapter, ByVal dataTable As DataTable)
         Try
-            Dim intRows As Integer = dataAdapter.Update(dataTable)
+            dataAdapter.Update(dataTable)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -251,19 +245,19 @@ Partial Public Class FormMain
     ''' Pending binding-source edits are ended first so the grid row matches the storage's data
     ''' before the search. When no appointment is found for the focused row, nothing is opened.
     ''' </summary>
-    Private Sub OnEditAppointmentClicked(ByVal sender As Object, ByVal e As EventArgs) Handles MainGridView2.DoubleClick
+    Private Sub OnEditAppointmentClicked(ByVal sender As Object, ByVal e As EventArgs) Handles AssignmentsGridView.DoubleClick
         AppointmentsBindingSource.EndEdit()
         Dim apt As Appointment
         Dim row As DataRow
-        Dim intRowHandle As Integer = MainGridView2.FocusedRowHandle
-        row = MainGridView2.GetDataRow(intRowHandle)
+        Dim intRowHandle As Integer = AssignmentsGridView.FocusedRowHandle
+        row = AssignmentsGridView.GetDataRow(intRowHandle)
         apt = Me.FindAppointmentForRow(Storage, row)
         If apt IsNot Nothing Then
             Scheduler.SelectedAppointments.Clear()
             ' The appointment is made the only selection before the edit form opens, so the
             ' scheduler shows it as the selected one.
             Scheduler.SelectedAppointments.Add(apt)
-            Dim result As DialogResult = Scheduler.ShowEditAppointmentForm(apt)
+            Scheduler.ShowEditAppointmentForm(apt)
         End If
     End Sub
 
@@ -271,17 +265,17 @@ Partial Public Class FormMain
     ''' Does the same as the main grid handler, but for the class grid. Its rows are looked up in
     ''' the same storage.
     ''' </summary>
-    Private Sub OnSecondaryEditAppointmentClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ClassGridView.DoubleClick
+    Private Sub OnTaskEditAppointmentClicked(ByVal sender As Object, ByVal e As EventArgs) Handles TasksGridView.DoubleClick
         AppointmentsBindingSource.EndEdit()
         Dim apt As Appointment
         Dim row As DataRow
-        Dim intRowHandle As Integer = ClassGridView.FocusedRowHandle
-        row = ClassGridView.GetDataRow(intRowHandle)
+        Dim intRowHandle As Integer = TasksGridView.FocusedRowHandle
+        row = TasksGridView.GetDataRow(intRowHandle)
         apt = FindAppointmentForRow(Storage, row)
         If apt IsNot Nothing Then
             Scheduler.SelectedAppointments.Clear()
-            Dim intIndex As Integer = Scheduler.SelectedAppointments.Add(apt)
-            Dim result As DialogResult = Scheduler.ShowEditAppointmentForm(apt)
+            Scheduler.SelectedAppointments.Add(apt)
+            Scheduler.ShowEditAppointmentForm(apt)
         End If
     End Sub
 

@@ -192,85 +192,85 @@ Partial Public Class FormMain
     ''' 176 pixels. At step 1 nothing changes. Values outside 1 to 4 leave the height unchanged, but
     ''' the layout lines below still run.
     ''' </summary>
-    Private Sub OnShrinkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelSecond.Click
-        If _pageStep = 2 Then
-            _pageStep = 1
+    Private Sub OnShrinkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles FewerMonthsLabel.Click
+        If _monthRowCount = 2 Then
+            _monthRowCount = 1
             Navigator.Height = 176
-            HoverLabelSecond.Visible = False
-            HoverLabelFirst.Visible = True
+            FewerMonthsLabel.Visible = False
+            MoreMonthsLabel.Visible = True
         Else
-            If _pageStep = 3 Then
-                _pageStep = 2
+            If _monthRowCount = 3 Then
+                _monthRowCount = 2
                 Navigator.Height = 314
-                HoverLabelSecond.Visible = True
-                HoverLabelFirst.Visible = True
+                FewerMonthsLabel.Visible = True
+                MoreMonthsLabel.Visible = True
             Else
-                If _pageStep = 4 Then
-                    _pageStep = 3
+                If _monthRowCount = 4 Then
+                    _monthRowCount = 3
                     Navigator.Height = 446
-                    HoverLabelSecond.Visible = True
-                    HoverLabelFirst.Visible = True
+                    FewerMonthsLabel.Visible = True
+                    MoreMonthsLabel.Visible = True
                 End If
             End If
         End If
         'task timetable groupcontrol height size
-        NavGroupFirstContainer.Height = Navigator.Height + 24
+        CalendarNavContainer.Height = Navigator.Height + 24
         ' Both labels share one position 3 pixels below the navigator, and only their visibility
         ' shows which one appears; for example, at step 2 with Navigator.Top at 10 they sit at
         ' 327.
-        HoverLabelSecond.Top = Navigator.Top + Navigator.Height + 3
-        HoverLabelFirst.Top = Navigator.Top + Navigator.Height + 3
+        FewerMonthsLabel.Top = Navigator.Top + Navigator.Height + 3
+        MoreMonthsLabel.Top = Navigator.Top + Navigator.Height + 3
     End Sub
 
     ''' <summary>
     ''' Mirrors OnShrinkClicked: steps up from 1 to 4 and hides the expand label at step 4, where
     ''' further clicks change nothing.
     ''' </summary>
-    Private Sub OnExpandClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelFirst.Click
-        If _pageStep = 1 Then
-            _pageStep = 2
+    Private Sub OnExpandClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoreMonthsLabel.Click
+        If _monthRowCount = 1 Then
+            _monthRowCount = 2
             Navigator.Height = 314
-            HoverLabelSecond.Visible = True
-            HoverLabelFirst.Visible = True
+            FewerMonthsLabel.Visible = True
+            MoreMonthsLabel.Visible = True
         Else
-            If _pageStep = 2 Then
-                _pageStep = 3
+            If _monthRowCount = 2 Then
+                _monthRowCount = 3
                 Navigator.Height = 446
-                HoverLabelSecond.Visible = True
-                HoverLabelFirst.Visible = True
+                FewerMonthsLabel.Visible = True
+                MoreMonthsLabel.Visible = True
             Else
-                If _pageStep = 3 Then
-                    _pageStep = 4
+                If _monthRowCount = 3 Then
+                    _monthRowCount = 4
                     Navigator.Height = 578
-                    HoverLabelSecond.Visible = True
-                    HoverLabelFirst.Visible = False
+                    FewerMonthsLabel.Visible = True
+                    MoreMonthsLabel.Visible = False
                 End If
             End If
         End If
         'task timetable groupcontrol height size
-        NavGroupFirstContainer.Height = Navigator.Height + 24
-        HoverLabelSecond.Top = Navigator.Top + Navigator.Height + 3
-        HoverLabelFirst.Top = Navigator.Top + Navigator.Height + 3
+        CalendarNavContainer.Height = Navigator.Height + 24
+        FewerMonthsLabel.Top = Navigator.Top + Navigator.Height + 3
+        MoreMonthsLabel.Top = Navigator.Top + Navigator.Height + 3
 
     End Sub
 
     ''' <summary>
     ''' The four hover handlers only give a label a hot-flat border while the mouse is over it.
     ''' </summary>
-    Private Sub OnSummaryLabelMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelSecond.MouseEnter
-        HoverLabelSecond.BorderStyle = BorderStyles.HotFlat
+    Private Sub OnShrinkLabelMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles FewerMonthsLabel.MouseEnter
+        FewerMonthsLabel.BorderStyle = BorderStyles.HotFlat
     End Sub
 
-    Private Sub OnSummaryLabelMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelSecond.MouseLeave
-        HoverLabelSecond.BorderStyle = BorderStyles.NoBorder
+    Private Sub OnShrinkLabelMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles FewerMonthsLabel.MouseLeave
+        FewerMonthsLabel.BorderStyle = BorderStyles.NoBorder
     End Sub
 
-    Private Sub OnDetailLabelMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelFirst.MouseEnter
-        HoverLabelFirst.BorderStyle = BorderStyles.HotFlat
+    Private Sub OnExpandLabelMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoreMonthsLabel.MouseEnter
+        MoreMonthsLabel.BorderStyle = BorderStyles.HotFlat
     End Sub
 
-    Private Sub OnDetailLabelMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelFirst.MouseLeave
-        HoverLabelFirst.BorderStyle = BorderStyles.NoBorder
+    Private Sub OnExpandLabelMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoreMonthsLabel.MouseLeave
+        MoreMonthsLabel.BorderStyle = BorderStyles.NoBorder
 
     End Sub
 
@@ -278,22 +278,22 @@ Partial Public Class FormMain
     ''' The button's text decides the action. The caption that the stop branch sets marks the
     ''' stopped state, so clicking it starts a run; any other text stops the run.
     ''' </summary>
-    Private Sub OnToggleButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButtonSixth.Click
-        If ActionButtonSixth.Text = App.ResourceStrings.GetString(67773) Then
-            ActionButtonSixth.Text = App.ResourceStrings.GetString(71440)
+    Private Sub OnToggleButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopwatchStartButton.Click
+        If StopwatchStartButton.Text = App.ResourceStrings.GetString(67773) Then
+            StopwatchStartButton.Text = App.ResourceStrings.GetString(71440)
             ' Reset is disabled while the stopwatch runs, so the total can only be cleared when it
             ' is stopped.
-            ActionButtonFifth.Enabled = False
-            RefreshTimer2.Enabled = True
-            _termStartDate = Now
+            StopwatchResetButton.Enabled = False
+            StopwatchTimer.Enabled = True
+            _stopwatchStart = Now
         Else
-            ActionButtonSixth.Text = App.ResourceStrings.GetString(67773)
-            ActionButtonFifth.Enabled = True
-            RefreshTimer2.Enabled = False
+            StopwatchStartButton.Text = App.ResourceStrings.GetString(67773)
+            StopwatchResetButton.Enabled = True
+            StopwatchTimer.Enabled = False
             ' The finished run is measured with the same interval as the tick and added to the
             ' total, so the next run continues from it; for example, runs of 100 and 50 units
             ' leave 150.
-            _accumulatedSeconds += DateDiff(App.ResourceStrings.GetString(35617), _termStartDate, Now)
+            _accumulatedSeconds += DateDiff(App.ResourceStrings.GetString(35617), _stopwatchStart, Now)
         End If
         ' Redraws at once so the color changes without waiting for a tick; on stop the digits keep
         ' the values from the last tick.
@@ -307,28 +307,28 @@ Partial Public Class FormMain
     End Sub
 
     ''' <summary>
-    ''' Clears the displayed parts and the stored total; _termStartDate needs no clearing because
+    ''' Clears the displayed parts and the stored total; _stopwatchStart needs no clearing because
     ''' every start sets it again.
     ''' </summary>
-    Private Sub OnResetClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButtonFifth.Click
-        _gpaValue = 0
+    Private Sub OnResetClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopwatchResetButton.Click
+        _elapsedSeconds = 0
         _elapsedMinutes = 0
         _elapsedHours = 0
         _accumulatedSeconds = 0
         RefreshTimerText()
     End Sub
 
-    Private Sub OnElapsedTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshTimer2.Tick
+    Private Sub OnElapsedTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopwatchTimer.Tick
         ' Each tick works out the time from the start moment instead of counting ticks, so late or
         ' skipped ticks do not make the total drift.
-        _currentSeconds = DateDiff(App.ResourceStrings.GetString(35617), _termStartDate, Now)
-        _gpaValue = _currentSeconds + _accumulatedSeconds
+        _runSeconds = DateDiff(App.ResourceStrings.GetString(35617), _stopwatchStart, Now)
+        _elapsedSeconds = _runSeconds + _accumulatedSeconds
         ' Splits the total with integer division; for example, 3725 seconds gives 1 hour and
-        ' leaves 125, then 2 minutes, leaving 5 seconds in _gpaValue.
-        _elapsedHours = _gpaValue \ 3600
-        _gpaValue -= _elapsedHours * 3600
-        _elapsedMinutes = _gpaValue \ 60
-        _gpaValue -= _elapsedMinutes * 60
+        ' leaves 125, then 2 minutes, leaving 5 seconds in _elapsedSeconds.
+        _elapsedHours = _elapsedSeconds \ 3600
+        _elapsedSeconds -= _elapsedHours * 3600
+        _elapsedMinutes = _elapsedSeconds \ 60
+        _elapsedSeconds -= _elapsedMinutes * 60
         RefreshTimerText()
     End Sub
 
@@ -337,39 +337,39 @@ Partial Public Class FormMain
     ''' more show only their last two digits.
     ''' </summary>
     Private Sub RefreshTimerText()
-        Dim zerodisplaystring As String
-        If _blinkColon = True Then
-            zerodisplaystring = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _gpaValue, 2)
+        Dim clockText As String
+        If _showSeconds = True Then
+            clockText = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedSeconds, 2)
         Else
             ' In hours-and-minutes mode the separator string switches with whether the leftover
             ' seconds are even or odd.
-            If _gpaValue Mod 2 = 0 Then
-                zerodisplaystring = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2)
+            If _elapsedSeconds Mod 2 = 0 Then
+                clockText = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2)
             Else
-                zerodisplaystring = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35639) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2)
+                clockText = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35639) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2)
             End If
         End If
         ' The color follows the tick timer, so it always matches whether the stopwatch is running.
-        If RefreshTimer2.Enabled = True Then
-            InfoLabelFourth.ForeColor = System.Drawing.Color.Black
+        If StopwatchTimer.Enabled = True Then
+            StopwatchTimeLabel.ForeColor = System.Drawing.Color.Black
         Else
-            InfoLabelFourth.ForeColor = System.Drawing.Color.Gray
+            StopwatchTimeLabel.ForeColor = System.Drawing.Color.Gray
 
 
         End If
 
-        InfoLabelFourth.Text = zerodisplaystring
+        StopwatchTimeLabel.Text = clockText
     End Sub
 
     ''' <summary>
     ''' Runs on a button click, not a timer; it flips the display mode and redraws at once, even
     ''' while the stopwatch is stopped.
     ''' </summary>
-    Private Sub OnBlinkTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButtonFourth.Click
-        If _blinkColon = True Then
-            _blinkColon = False
+    Private Sub OnSecondsButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopwatchSecondsButton.Click
+        If _showSeconds = True Then
+            _showSeconds = False
         Else
-            _blinkColon = True
+            _showSeconds = True
         End If
         RefreshTimerText()
 
@@ -380,23 +380,23 @@ Partial Public Class FormMain
     ''' RefreshTimerText call.
     ''' </summary>
     Private Sub ShowStoppedState()
-        _blinkColon = True
-        InfoLabelFourth.Text = App.ResourceStrings.GetString(68077)
-        InfoLabelFourth.ForeColor = System.Drawing.Color.Gray
+        _showSeconds = True
+        StopwatchTimeLabel.Text = App.ResourceStrings.GetString(68077)
+        StopwatchTimeLabel.ForeColor = System.Drawing.Color.Gray
     End Sub
 
     Private Sub StartClock()
         ' With 10000 milliseconds between ticks the caption can trail the real time by up to 10
         ' seconds, so it is also set here to show before the first tick.
-        RefreshTimer.Interval = 10000
-        RefreshTimer.Enabled = True
-        UserItem.Caption = Format(Now, App.ResourceStrings.GetString(25176))
+        ClockTimer.Interval = 10000
+        ClockTimer.Enabled = True
+        CurrentTimeItem.Caption = Format(Now, App.ResourceStrings.GetString(25176))
     End Sub
 
-    Private Sub OnClockTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshTimer.Tick
+    Private Sub OnClockTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClockTimer.Tick
         ' Uses the same format as StartClock, so the caption looks the same before and after the
         ' first tick.
-        UserItem.Caption = Format(Now, App.ResourceStrings.GetString(25176))
+        CurrentTimeItem.Caption = Format(Now, App.ResourceStrings.GetString(25176))
 
     End Sub
 

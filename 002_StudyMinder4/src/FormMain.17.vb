@@ -29,8 +29,8 @@ Partial Public NotInheritable Class FormMain
 
 #Region " Startup Routines "
 
-    ' Completed Appointment check
-    Private Shared Function IsCompletedAppointment(ByVal apt As Appointment) As Boolean
+    ' Study time check
+    Private Shared Function IsStudyTimeAppointment(ByVal apt As Appointment) As Boolean
         ' True only when the appointment's custom field, looked up by a resource-string key,
         ' equals 1.
         If apt.CustomFields(ResourceStrings.GetString(1502)) = 1 Then
@@ -45,8 +45,8 @@ Partial Public NotInheritable Class FormMain
         Dim QuotationsFile As String = Me.QuotesFilePath
         ' Starting index and last-refresh date come from saved settings, so the rotation carries
         ' on from the previous run.
-        _currentIndex = AppConfig.Settings.QuoteNumber
-        _lastRefresh = AppConfig.Settings.QuoteDate
+        _quoteIndex = AppConfig.Settings.QuoteNumber
+        _quoteDate = AppConfig.Settings.QuoteDate
 
         ' plain text file with entries separated by a marker line
         Try
@@ -61,7 +61,7 @@ Partial Public NotInheritable Class FormMain
                     ' A trimmed line equal to the marker closes the current entry. Text after the
                     ' last marker is never added, because entries are only stored here.
                     If Trim(myLine) = ResourceStrings.GetString(74314) Then
-                        _assignmentList.Add(myString, Nothing, Nothing, Nothing)
+                        _quoteList.Add(myString, Nothing, Nothing, Nothing)
                         myString = ""
                     Else
                         ' Lines are joined with a separator string; for example, lines "A" and "B"
@@ -75,24 +75,24 @@ Partial Public NotInheritable Class FormMain
         Catch ex As Exception
             ' On any read error two fallback entries are appended. Entries read before the error
             ' stay in the list ahead of them.
-            _assignmentList.Add(ResourceStrings.GetString(69486), Nothing, Nothing, Nothing)
-            _assignmentList.Add(ResourceStrings.GetString(74322), Nothing, Nothing, Nothing)
+            _quoteList.Add(ResourceStrings.GetString(69486), Nothing, Nothing, Nothing)
+            _quoteList.Add(ResourceStrings.GetString(74322), Nothing, Nothing, Nothing)
         End Try
 
         ' advance quotation number on a new day
-        If DateDiff(DateInterval.Day, Now.Date, _lastRefresh) <> 0 Then
-            _currentIndex = _currentIndex + 1
+        If DateDiff(DateInterval.Day, Now.Date, _quoteDate) <> 0 Then
+            _quoteIndex = _quoteIndex + 1
         End If
 
         ' check current number against count
-        If _currentIndex > _assignmentList.Count Or _currentIndex < 1 Then
-            _currentIndex = 1
+        If _quoteIndex > _quoteList.Count Or _quoteIndex < 1 Then
+            _quoteIndex = 1
         End If
 
         ' apply daily quotation
-        NotesMemo.Text = _assignmentList.Item(_currentIndex).ToString()
+        QuoteMemo.Text = _quoteList.Item(_quoteIndex).ToString()
         ' Clears any selection so the newly set text is not shown highlighted.
-        NotesMemo.DeselectAll()
+        QuoteMemo.DeselectAll()
     End Sub
 
 #End Region
@@ -100,25 +100,25 @@ Partial Public NotInheritable Class FormMain
 #Region " Resource Routine "
 
     'Navigation sub routine
-    Private Sub OnNavigationItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles NavigationButton.ItemClick
+    Private Sub OnNavigationItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles AlertsButton.ItemClick
         ' When the hint equals the resource string, nothing changes. Otherwise only the third
         ' group is left expanded.
-        If NavigationButton.Hint <> ResourceStrings.GetString(71694) Then
-            NavGroupFirst.Expanded = False
-            NavGroupThird.Expanded = True
-            NavGroupSecond.Expanded = False
-            NavGroupFourth.Expanded = False
-            HelpGroup.Expanded = False
+        If AlertsButton.Hint <> ResourceStrings.GetString(71694) Then
+            CalendarNavGroup.Expanded = False
+            AlertsNavGroup.Expanded = True
+            StudyTimeNavGroup.Expanded = False
+            StopwatchNavGroup.Expanded = False
+            QuoteNavGroup.Expanded = False
         End If
     End Sub
     ''' <summary>
     ''' The hot-flat border on hover and the plain border on leave show the label can be clicked.
     ''' </summary>
-    Private Sub HighlightSubtitle(ByVal sender As Object, ByVal e As System.EventArgs) Handles StatusLabel.MouseEnter
-        Me.StatusLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.HotFlat
+    Private Sub HighlightPreviousQuoteLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreviousQuoteLabel.MouseEnter
+        Me.PreviousQuoteLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.HotFlat
     End Sub
-    Private Sub ClearSubtitleHighlight(ByVal sender As Object, ByVal e As System.EventArgs) Handles StatusLabel.MouseLeave
-        Me.StatusLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+    Private Sub ClearPreviousQuoteHighlight(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreviousQuoteLabel.MouseLeave
+        Me.PreviousQuoteLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
     End Sub
 
 #End Region
@@ -136,7 +136,7 @@ Partial Public NotInheritable Class FormMain
         ' The message is built by alternating resource fragments with the contact fields in name,
         ' phone, email order.
         MyShortcuts.Forms.FormAlert.MemoEditAlert.Text = ResourceStrings.GetString(71808) & _contactName & ResourceStrings.GetString(71938) & _contactPhone & ResourceStrings.GetString(72003) & _contactEmail & ResourceStrings.GetString(72038)
-        Dim result As DialogResult = MyShortcuts.Forms.FormAlert.ShowDialog()
+        MyShortcuts.Forms.FormAlert.ShowDialog()
     End Sub
 
     ' Registration dialog
@@ -169,20 +169,20 @@ Partial Public NotInheritable Class FormMain
     ' Settings dialog
     Private Sub ShowSettingsDialog(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles SettingsButton.ItemClick
         ' Shown modally; the handler waits until the dialog closes.
-        Dim result As DialogResult = MyShortcuts.Forms.FormColors.ShowDialog()
+        MyShortcuts.Forms.FormColors.ShowDialog()
     End Sub
 
     ' Options dialog
     Private Sub ShowOptionsAndReload(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles OptionsButton.ItemClick
-        Dim result As DialogResult = MyShortcuts.Forms.FormOptions.ShowDialog()
+        MyShortcuts.Forms.FormOptions.ShowDialog()
         ' Runs after the options dialog closes, whatever button closed it, so a changed first day
         ' of the week shows in the scheduler right away.
         ApplyFirstDayOfWeek()
     End Sub
 
     ' Credits dialog
-    Private Sub ShowCreditsDialog(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles NewButton.ItemClick
-        Dim result As DialogResult = MyShortcuts.Forms.FormAbout.ShowDialog()
+    Private Sub ShowCreditsDialog(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles AboutMenuButton.ItemClick
+        MyShortcuts.Forms.FormAbout.ShowDialog()
     End Sub
 
 #End Region
@@ -190,48 +190,48 @@ Partial Public NotInheritable Class FormMain
 #Region " Forms Events "
 
     ' Quotation navigation
-    Private Sub ShowPreviousQuote(ByVal sender As Object, ByVal e As System.EventArgs) Handles StatusLabel.Click
+    Private Sub ShowPreviousQuote(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreviousQuoteLabel.Click
         ' Stepping back from 1 wraps to the last entry. With 3 entries, 1 becomes 3.
-        _currentIndex = _currentIndex - 1
-        If _currentIndex < 1 Then
-            _currentIndex = _assignmentList.Count
+        _quoteIndex = _quoteIndex - 1
+        If _quoteIndex < 1 Then
+            _quoteIndex = _quoteList.Count
         End If
-        NotesMemo.Text = _assignmentList.Item(_currentIndex).ToString()
-        NotesMemo.DeselectAll()
+        QuoteMemo.Text = _quoteList.Item(_quoteIndex).ToString()
+        QuoteMemo.DeselectAll()
     End Sub
-    Private Sub ShowNextQuote(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelThird.Click
+    Private Sub ShowNextQuote(ByVal sender As Object, ByVal e As System.EventArgs) Handles NextQuoteLabel.Click
         ' Stepping past the last entry wraps to the first. With 3 entries, 3 becomes 1.
-        _currentIndex = _currentIndex + 1
-        If _currentIndex > _assignmentList.Count Then
-            _currentIndex = 1
+        _quoteIndex = _quoteIndex + 1
+        If _quoteIndex > _quoteList.Count Then
+            _quoteIndex = 1
         End If
-        NotesMemo.Text = _assignmentList.Item(_currentIndex).ToString()
-        NotesMemo.DeselectAll()
+        QuoteMemo.Text = _quoteList.Item(_quoteIndex).ToString()
+        QuoteMemo.DeselectAll()
     End Sub
 
-    ' Title label highlight
-    Private Sub HighlightTitle(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelThird.MouseEnter
-        Me.HoverLabelThird.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.HotFlat
+    ' Next-quote label highlight
+    Private Sub HighlightNextQuoteLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles NextQuoteLabel.MouseEnter
+        Me.NextQuoteLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.HotFlat
     End Sub
-    Private Sub ClearTitleHighlight(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelThird.MouseLeave
-        Me.HoverLabelThird.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+    Private Sub ClearNextQuoteHighlight(ByVal sender As Object, ByVal e As System.EventArgs) Handles NextQuoteLabel.MouseLeave
+        Me.NextQuoteLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
     End Sub
 
     ' Print preview of the current view
     Private Sub PrintSelectedGrid(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles PrintButton.ItemClick
-        ' Two command values preview MainGrid and a third previews MainGridControl. Any other
+        ' Two command values preview MainGrid and a third previews ListGrid. Any other
         ' value, including Nothing, falls through to the scheduler.
         If _pendingCommand = ResourceStrings.GetString(57245) Or _pendingCommand = ResourceStrings.GetString(63957) Then
             MainGrid.ShowPrintPreview()
         ElseIf _pendingCommand = ResourceStrings.GetString(70420) Then
-            MainGridControl.ShowPrintPreview()
+            ListGrid.ShowPrintPreview()
         Else
             Scheduler.ShowPrintPreview()
         End If
     End Sub
 
     ' Quit Application Routine
-    Private Sub ExitApplication(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles EditButton2.ItemClick
+    Private Sub ExitApplication(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ExitMenuButton.ItemClick
         ' Close raises the form's closing events rather than ending the process directly.
         Me.Close()
     End Sub
@@ -241,18 +241,18 @@ Partial Public NotInheritable Class FormMain
 #Region " Forms Elements "
 
     ' View Explorer Folder
-    Private Sub OpenAppDataFolder(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles DeleteButton2.ItemClick
+    Private Sub OpenAppDataFolder(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles DataFolderButton.ItemClick
         ' Passing the roaming application-data path to Process.Start lets the shell open the
         ' folder. No Try block surrounds it, so a failure propagates out of the handler.
         Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData))
     End Sub
-    Private Sub OpenAppDataFolderFromMenu(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RefreshButton.ItemClick
+    Private Sub OpenAppDataFolderFromMenu(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles DataFolderMenuButton.ItemClick
         ' Same action as the toolbar button, reached from the menu.
-        Dim proc As Process = Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData))
+        Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData))
     End Sub
 
     ' View Project Folder
-    Private Sub OpenProjectFolder(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles HelpButton.ItemClick
+    Private Sub OpenProjectFolder(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles HelpFileButton.ItemClick
         ' Caption for the message box shown if the folder cannot be opened.
         Dim caption As String = ResourceStrings.GetString(35784)
         Try
@@ -261,19 +261,19 @@ Partial Public NotInheritable Class FormMain
             ' thrown.
             Process.Start(MyShortcuts.Application.Info.DirectoryPath & ResourceStrings.GetString(74373))
         Catch ex As Exception
-            Dim result As DialogResult = MessageBox.Show(ResourceStrings.GetString(74414), caption, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+            MessageBox.Show(ResourceStrings.GetString(74414), caption, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End Try
     End Sub
 
     ' View Website
-    Private Sub OpenWebsite(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles AddButton.ItemClick
+    Private Sub OpenWebsite(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles VideoHelpButton.ItemClick
         Dim caption As String = ResourceStrings.GetString(35784)
         Try
             ' The shell opens this resource string with its default handler; failures are caught
             ' and reported with a message box, as in OpenProjectFolder.
             Process.Start(ResourceStrings.GetString(74519))
         Catch ex As Exception
-            Dim result As DialogResult = MessageBox.Show(ResourceStrings.GetString(74624), caption, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+            MessageBox.Show(ResourceStrings.GetString(74624), caption, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End Try
     End Sub
 

@@ -73,7 +73,7 @@ Partial Public NotInheritable Class FormMain
     ''' <summary>The current term's name.</summary>
     Friend ReadOnly Property NameTermAll As String
         Get
-            Return DataPath
+            Return CurrentTermName
         End Get
     End Property
 

@@ -6,8 +6,8 @@ Partial Class FormMain
     Friend WithEvents TopicColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DeadlineColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents PriorityColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents StatusColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents NotesColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents TaskDoneColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents TaskEditColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents ProgressColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DurationColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents StartTimeColumn As DevExpress.XtraGrid.Columns.GridColumn
@@ -30,16 +30,16 @@ Partial Class FormMain
     Friend WithEvents RoomColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents InstructorColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents LocationColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents IconCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents TaskEditImages As DevExpress.Utils.ImageCollection
     Friend WithEvents PriorityComboBox As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
-    Friend WithEvents StatusImageComboBox As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents LabelComboRepository As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
     Friend WithEvents ColorLabelColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DeadlineDateEditor As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
     Friend WithEvents ReviewCountColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents StartTimeEditor As DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit
     Friend WithEvents CompletedCheckEditor As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
     Friend WithEvents ReminderCheckEditor As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
-    Friend WithEvents ArchiveCheckEditor As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents TaskDoneCheckEditor As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
     Friend WithEvents MainAppMenu As DevExpress.XtraBars.Ribbon.ApplicationMenu
     Friend WithEvents MainGridView As DevExpress.XtraGrid.Views.Grid.GridView
     Friend WithEvents DescriptionColumn As DevExpress.XtraGrid.Columns.GridColumn
@@ -51,21 +51,21 @@ Partial Class FormMain
     Friend WithEvents RatingColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents StartDateEditor As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
     Friend WithEvents EndTimeEditor As DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit
-    Friend WithEvents MainGridControl As DevExpress.XtraGrid.GridControl
-    Friend WithEvents CustomDataGridView As DevExpress.XtraGrid.Views.Grid.GridView
-    Friend WithEvents SourceColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ListGrid As DevExpress.XtraGrid.GridControl
+    Friend WithEvents ListGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents ListIconColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents CategoryImageComboBox As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
-    Friend WithEvents UrlColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ListLabelColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents LevelImageComboBox As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
-    Friend WithEvents ExamTypeColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents WeightColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ListDescriptionColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ListDateColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents ExpiryDateEditor As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
-    Friend WithEvents ResultColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ListTimeColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents ReminderTimeEditor As DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit
-    Friend WithEvents ColorColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents SortOrderColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ListDoneDataColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ListIdColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents PinnedCheckEditor As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
-    Friend WithEvents KeyColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ListDoneColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents HighlightCheckEditor As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
     Friend WithEvents SaveButton As DevExpress.XtraEditors.SimpleButton
 

@@ -5,9 +5,9 @@ Partial Public NotInheritable Class FormMain
 
 #Region "Variables"
 
-    Friend DataPath As String = ""
+    Friend CurrentTermName As String = ""
 
-    Friend CurrentUserId As Integer = 0
+    Friend CurrentTermId As Integer = 0
 
     ''' <summary>
     ''' SelectedTermStart and EndDate both start at today, so the term range covers a single day
@@ -32,19 +32,19 @@ Partial Public NotInheritable Class FormMain
     ''' </summary>
     Friend AlertedAppointments As New Collection
 
-#Region "Search results"
+#Region "Alerts and quotes"
 
     Private _alertCount As Integer = 0
-    Private _assignmentList As New Collection
+    Private _quoteList As New Collection
 #End Region
 
-#Region "ToDos item filtering"
+#Region "List view appointments"
 
     ''' <summary>
-    ''' Both caches hold scheduler appointments, keeping appointments and tasks apart for filtering.
+    ''' The appointments of the chosen list period, and those of them shown as list rows.
     ''' </summary>
-    Private _appointmentCache As New DevExpress.XtraScheduler.AppointmentBaseCollection
-    Private _taskCache As New DevExpress.XtraScheduler.AppointmentBaseCollection
+    Private _periodAppointments As New DevExpress.XtraScheduler.AppointmentBaseCollection
+    Private _listAppointments As New DevExpress.XtraScheduler.AppointmentBaseCollection
 #End Region
 
 #Region "Extra members for the Setup Menu"
@@ -72,9 +72,9 @@ Partial Public NotInheritable Class FormMain
 
 #End Region
 
-#Region "Parameters used for Back and Paste button processing"
+#Region "Date navigator size"
 
-    Private _pageStep As Integer = 1
+    Private _monthRowCount As Integer = 1
 
 #End Region
 

@@ -25,7 +25,7 @@ Partial Public NotInheritable Class FormMain
             labels.Add(New AppointmentLabel(CType(My.Settings("CustomLabelColor" & n), Color), CStr(My.Settings("CustomLabel" & n))))
         Next
         Dim db As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
-        Dim classes = From c In db.Classes Where c.TermID = CurrentUserId AndAlso c.Deleted = False Order By c.ID Select c
+        Dim classes = From c In db.Classes Where c.TermID = CurrentTermId AndAlso c.Deleted = False Order By c.ID Select c
         For Each row In classes
             labels.Add(New AppointmentLabel(ColorTranslator.FromHtml(row.BackColor), row.ClassName))
         Next
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class FormMain
     ''' </summary>
     Private Sub RefreshMainView()
         If _pendingCommand = ResourceStrings.GetString(70420) Then
-            RefreshAppointmentRows(CustomDataGridView.FocusedRowHandle)
+            RefreshAppointmentRows(ListGridView.FocusedRowHandle)
         Else
             MainGrid.RefreshDataSource()
         End If
@@ -60,8 +60,8 @@ Partial Public NotInheritable Class FormMain
     ''' Puts the date and the time in the status bar, in the formats the clock and the list use.
     ''' </summary>
     Private Sub UpdateStatusBarInfo()
-        ClockItem.Caption = Format(Now.Date, ResourceStrings.GetString(26365))
-        UserItem.Caption = Format(Now, ResourceStrings.GetString(25176))
+        CurrentDateItem.Caption = Format(Now.Date, ResourceStrings.GetString(26365))
+        CurrentTimeItem.Caption = Format(Now, ResourceStrings.GetString(25176))
     End Sub
 
 End Class

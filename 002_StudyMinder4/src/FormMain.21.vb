@@ -6,23 +6,23 @@ Partial Public NotInheritable Class FormMain
     ' The new-item commands of the calendar menu (BuildSchedulerPopupMenu) and of the ribbon: each sets
     ' the kind the chooser would give, so InitNewAppointment skips the chooser while _isBusy is set, then
     ' opens the editor.
-    Private Sub MyNewAssignment(ByVal sender As Object, ByVal e As EventArgs) Handles NewAppointmentButton.ItemClick
+    Private Sub MyNewAssignment(ByVal sender As Object, ByVal e As EventArgs) Handles NewAssignmentButton.ItemClick
         NewAppointmentOfKind(0)
     End Sub
 
-    Private Sub MyNewStudyTime(ByVal sender As Object, ByVal e As EventArgs) Handles SecondaryButton.ItemClick
+    Private Sub MyNewStudyTime(ByVal sender As Object, ByVal e As EventArgs) Handles NewStudyTimeButton.ItemClick
         NewAppointmentOfKind(1)
     End Sub
 
-    Private Sub MyNewClass(ByVal sender As Object, ByVal e As EventArgs) Handles TertiaryButton.ItemClick
+    Private Sub MyNewClass(ByVal sender As Object, ByVal e As EventArgs) Handles NewClassButton.ItemClick
         NewAppointmentOfKind(2)
     End Sub
 
-    Private Sub MyNewEvent(ByVal sender As Object, ByVal e As EventArgs) Handles EditButton.ItemClick
+    Private Sub MyNewEvent(ByVal sender As Object, ByVal e As EventArgs) Handles NewEventButton.ItemClick
         NewAppointmentOfKind(3)
     End Sub
 
-    Private Sub MyNewTask(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteButton.ItemClick
+    Private Sub MyNewTask(ByVal sender As Object, ByVal e As EventArgs) Handles NewTaskButton.ItemClick
         NewAppointmentOfKind(4)
     End Sub
 

@@ -4,10 +4,10 @@ Partial Public NotInheritable Class FormMain
     Inherits DevExpress.XtraEditors.XtraForm
 
     ' GPA dialog
-    Private Sub ShowGPADialog(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RibbonButtonSixth.ItemClick
+    Private Sub ShowGPADialog(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles GpaButton.ItemClick
         ' The dialog reads the classes of the current term.
-        MyShortcuts.Forms.FormGPA.SelectedTermName = DataPath
-        Dim result As DialogResult = MyShortcuts.Forms.FormGPA.ShowDialog()
+        MyShortcuts.Forms.FormGPA.SelectedTermName = CurrentTermName
+        MyShortcuts.Forms.FormGPA.ShowDialog()
     End Sub
 
 #Region "AppOptions: grade scale"
@@ -23,7 +23,7 @@ Partial Public NotInheritable Class FormMain
         Return IsValidNotes(notes)
     End Function
 
-    Friend Function cm_string_is_In(ByVal notes As String) As Boolean
+    Friend Function IsValidCourseGradeScale(ByVal notes As String) As Boolean
         Return IsValidNotes(notes)
     End Function
 
@@ -31,7 +31,7 @@ Partial Public NotInheritable Class FormMain
         Return IsValidNotes(notes)
     End Function
 
-    Friend Function GPAclassfunctionsfetchNotes(ByVal notes As Object) As Boolean
+    Friend Function IsValidGradeScaleToSave(ByVal notes As Object) As Boolean
         Return IsValidNotes(notes)
     End Function
 
@@ -59,7 +59,7 @@ Partial Public NotInheritable Class FormMain
         End Get
     End Property
 
-    Friend ReadOnly Property Grade_setting_user_defined As String
+    Friend ReadOnly Property DefaultGradeScaleToSave As String
         Get
             Return LastSelectedClass
         End Get

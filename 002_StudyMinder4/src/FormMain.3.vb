@@ -47,9 +47,9 @@ Partial Public NotInheritable Class FormMain
     Friend WithEvents UserStatusItem As DevExpress.XtraBars.BarStaticItem
     Friend WithEvents InfoStatusItem As DevExpress.XtraBars.BarStaticItem
     Friend WithEvents SettingsMenuItem As DevExpress.XtraBars.BarSubItem
-    Friend WithEvents NewAppointmentButton As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents EditButton As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents DeleteButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents NewAssignmentButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents NewEventButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents NewTaskButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents ColorRepository As DevExpress.XtraEditors.Repository.RepositoryItemColorEdit
     Friend WithEvents MainRibbon As DevExpress.XtraBars.Ribbon.RibbonControl
     Friend WithEvents HomePage As DevExpress.XtraBars.Ribbon.RibbonPage
@@ -61,7 +61,7 @@ Partial Public NotInheritable Class FormMain
     Friend WithEvents StatusStrip As DevExpress.XtraBars.Ribbon.RibbonStatusBar
     Friend WithEvents DockingController As DevExpress.XtraBars.BarAndDockingController
     Friend WithEvents OptionsButton As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents AboutButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents TermsButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents PrintGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents LogoutButton As DevExpress.XtraBars.BarButtonItem
     ''' <summary>
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class FormMain
     ''' </summary>
     Friend WithEvents Database As StudyMinder4.studyminderdataDataSet
     Friend WithEvents AppointmentsBindingSource As System.Windows.Forms.BindingSource
-    Friend WithEvents SubjectsBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents SchedulerResourcesBindingSource As System.Windows.Forms.BindingSource
     ''' <summary>
     ''' Fill loads the resources table of Database from the database, and Update sends its added,
     ''' changed and deleted rows back.

@@ -16,43 +16,43 @@ Partial Public NotInheritable Class FormMain
     ''' navigation groups and reminders, and finally opens the list view, quotes and clock.
     ''' VerifyLicense ends the process when the decrypted stored licence differs from AccessKey.
     ''' </summary>
-    Friend WithEvents StatusLabel As LabelControl
-    Friend WithEvents ToggleCheckItem As DevExpress.XtraBars.BarCheckItem
-    Friend WithEvents HelpGroup As DevExpress.XtraNavBar.NavBarGroup
-    Friend WithEvents NavigationGroupContainer As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents PreviousQuoteLabel As LabelControl
+    Friend WithEvents ListCheckItem As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents QuoteNavGroup As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents QuoteNavContainer As DevExpress.XtraNavBar.NavBarGroupControlContainer
     Friend WithEvents ExportButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents SkinGalleryItem As DevExpress.XtraBars.RibbonGalleryBarItem
     Friend WithEvents ViewGroup2 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
-    Friend WithEvents NameEdit As DevExpress.XtraEditors.TextEdit
-    Friend WithEvents DescriptionEdit As DevExpress.XtraEditors.TextEdit
-    Friend WithEvents TitleEdit As DevExpress.XtraEditors.TextEdit
-    Friend WithEvents NotesEdit As DevExpress.XtraEditors.TextEdit
-    Private WithEvents MainCategory As DevExpress.XtraBars.Ribbon.RibbonPageCategory
-    Friend WithEvents HomePage2 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents SuggestedTimeEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents MinimumTimeEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TotalTimeLeftEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents OpenAssignmentsEdit As DevExpress.XtraEditors.TextEdit
+    Private WithEvents CalendarCategory As DevExpress.XtraBars.Ribbon.RibbonPageCategory
+    Friend WithEvents CalendarPage As DevExpress.XtraBars.Ribbon.RibbonPage
     Friend WithEvents ReportGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents ProgressRepository As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
     Friend WithEvents ZoomRepository As DevExpress.XtraEditors.Repository.RepositoryItemZoomTrackBar
     Friend WithEvents PrintButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents FileGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents PrintSystem As DevExpress.XtraPrinting.PrintingSystem
-    Friend WithEvents RefreshButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents DataFolderMenuButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents StatusItem As DevExpress.XtraBars.BarStaticItem
-    Friend WithEvents ClockItem As DevExpress.XtraBars.BarStaticItem
-    Friend WithEvents UserItem As DevExpress.XtraBars.BarStaticItem
-    Friend WithEvents RefreshTimer As Timer
-    Friend WithEvents NavigationButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents CurrentDateItem As DevExpress.XtraBars.BarStaticItem
+    Friend WithEvents CurrentTimeItem As DevExpress.XtraBars.BarStaticItem
+    Friend WithEvents ClockTimer As Timer
+    Friend WithEvents AlertsButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents ToolTips As DevExpress.Utils.ToolTipController
-    Friend WithEvents AutoSaveTimer As Timer
-    Friend WithEvents NewButton As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents DeleteButton2 As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents EditButton2 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents TermPromptTimer As Timer
+    Friend WithEvents AboutMenuButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents DataFolderButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ExitMenuButton As DevExpress.XtraBars.BarButtonItem
     ''' <summary>
     ''' Its underlying adapter's RowUpdated event is hooked in HandleFormLoad after the initial
     ''' fill.
     ''' </summary>
     Friend WithEvents ScheduleAdapter As StudyMinder4.studyminderdataDataSetTableAdapters.ScheduleTableAdapter
-    Friend WithEvents AddButton As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents HelpButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents VideoHelpButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents HelpFileButton As DevExpress.XtraBars.BarButtonItem
 #End Region
 
 #Region "Form Window State"
@@ -63,15 +63,14 @@ Partial Public NotInheritable Class FormMain
     Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ShowCompleted = My.Application.ShowCompleted
-        ' Each path is the roaming AppData folder with a resource string appended; LabelText and
-        ' DateText are used below as grid layout XML files.
+        ' Each path is the roaming AppData folder with a resource string appended; AssignmentsLayoutPath and
+        ' TasksLayoutPath are used below as grid layout XML files.
         QuotesFilePath = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & ResourceStrings.GetString(167)
         StatusMessage = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & ResourceStrings.GetString(251)
-        LabelText = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & ResourceStrings.GetString(327)
-        DateText = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & ResourceStrings.GetString(475)
+        AssignmentsLayoutPath = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & ResourceStrings.GetString(327)
+        TasksLayoutPath = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & ResourceStrings.GetString(475)
         ' The connection is only kept in _sqlConnection here; it is not opened.
-        Dim connection As New SqlCeConnection(My.Settings.studyminder_dataConnectionString)
-        _sqlConnection = connection
+        _sqlConnection = New SqlCeConnection(My.Settings.studyminder_dataConnectionString)
         Dim resourceRows As Integer = ResourcesAdapter.Fill(Database.Resources)
         Dim scheduleRows As Integer = ScheduleAdapter.Fill(Database.Schedule)
 
@@ -92,12 +91,12 @@ Partial Public NotInheritable Class FormMain
         MainGrid.Dock = DockStyle.Fill
 
         ' RestoreLayoutFromXml applies to the current MainView, so each view is made main before
-        ' its file is read; ClassGridView stays main afterwards.
+        ' its file is read; TasksGridView stays main afterwards.
         Try
-            MainGrid.MainView = MainGridView2
-            MainGrid.MainView.RestoreLayoutFromXml(LabelText)
-            MainGrid.MainView = ClassGridView
-            MainGrid.MainView.RestoreLayoutFromXml(DateText)
+            MainGrid.MainView = AssignmentsGridView
+            MainGrid.MainView.RestoreLayoutFromXml(AssignmentsLayoutPath)
+            MainGrid.MainView = TasksGridView
+            MainGrid.MainView.RestoreLayoutFromXml(TasksLayoutPath)
         Catch
         End Try
 
@@ -107,7 +106,7 @@ Partial Public NotInheritable Class FormMain
 
 
         DevExpress.XtraBars.Helpers.SkinHelper.InitSkinGallery(Me.SkinGalleryItem, True)
-        DevExpress.XtraBars.Helpers.SkinHelper.InitSkinPopupMenu(Me.ContextMenu)
+        DevExpress.XtraBars.Helpers.SkinHelper.InitSkinPopupMenu(Me.SkinPopupMenu)
         DevExpress.LookAndFeel.UserLookAndFeel.Default.SkinName = My.Settings.DefaultSkin.ToString
 
 
@@ -142,10 +141,10 @@ Partial Public NotInheritable Class FormMain
         ' reset before the user acts.
         IsDirty = False
 
-        NavGroupFirst.Expanded = True
-        NavGroupThird.Expanded = False
-        NavGroupSecond.Expanded = False
-        NavGroupFourth.Expanded = False
+        CalendarNavGroup.Expanded = True
+        AlertsNavGroup.Expanded = False
+        StudyTimeNavGroup.Expanded = False
+        StopwatchNavGroup.Expanded = False
 
         ShowStoppedState()
 

@@ -287,10 +287,10 @@ Partial Public NotInheritable Class FormMain
             Me.WindowState = FormWindowState.Minimized
         Else
             Me.WindowState = FormWindowState.Normal
-            Me.Left = CInt(My.Settings.FormMainLeft)
-            Me.Top = CInt(My.Settings.FormMainTop)
-            Me.Width = CInt(My.Settings.FormMainWidth)
-            Me.Height = CInt(My.Settings.FormMainHeight)
+            Me.Left = My.Settings.FormMainLeft
+            Me.Top = My.Settings.FormMainTop
+            Me.Width = My.Settings.FormMainWidth
+            Me.Height = My.Settings.FormMainHeight
         End If
 
         ' IsLoaded carries the ShowTips setting and is written back on closing.
@@ -321,13 +321,13 @@ Partial Public NotInheritable Class FormMain
         ' Runs before the layouts and settings are saved.
         CheckAppointmentStorage()
         ' SaveLayoutToXml saves whichever view is currently MainView, so each view is switched in
-        ' before its layout is written to its own path. The form closes with ClassGridView left as
+        ' before its layout is written to its own path. The form closes with TasksGridView left as
         ' MainView.
-        MainGrid.MainView = MainGridView2
-        MainGrid.MainView.SaveLayoutToXml(LabelText)
+        MainGrid.MainView = AssignmentsGridView
+        MainGrid.MainView.SaveLayoutToXml(AssignmentsLayoutPath)
 
-        MainGrid.MainView = ClassGridView
-        MainGrid.MainView.SaveLayoutToXml(DateText)
+        MainGrid.MainView = TasksGridView
+        MainGrid.MainView.SaveLayoutToXml(TasksLayoutPath)
 
         If Me.WindowState = FormWindowState.Maximized Then
             My.Settings.FormMainWindowState = FormWindowState.Maximized
@@ -345,7 +345,7 @@ Partial Public NotInheritable Class FormMain
         My.Settings.DefaultSkin = DevExpress.LookAndFeel.UserLookAndFeel.Default.SkinName
         My.Settings.ShowTips = IsLoaded
         My.Settings.QuoteDate = Now.Date
-        My.Settings.QuoteNumber = _currentIndex
+        My.Settings.QuoteNumber = _quoteIndex
     End Sub
 
     ''' <summary>
@@ -369,13 +369,13 @@ Partial Public NotInheritable Class FormMain
 
         '-------------------------
 
-        If DataPath = "" Or CurrentUserId = 0 Then
+        If CurrentTermName = "" Or CurrentTermId = 0 Then
             ' With no data path or user yet, everything is rebuilt. Otherwise only the grid,
             ' statistics and status bar are refreshed.
             RefreshAll()
         Else
             'refresh grid
-            MainGrid.MainView = MainGridView2
+            MainGrid.MainView = AssignmentsGridView
             MainGrid.RefreshDataSource()
 
             LoadScheduleStatistics()
@@ -428,7 +428,7 @@ Partial Public NotInheritable Class FormMain
             Dim updatedRows As Integer = ScheduleAdapter.Update(Database)
             Database.AcceptChanges()
         Catch ex As Exception
-            Dim result As DialogResult = MessageBox.Show(ex.Message, App.ResourceStrings.GetString(70353), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, App.ResourceStrings.GetString(70353), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -467,7 +467,7 @@ Partial Public NotInheritable Class FormMain
                 Catch ex As Exception
                     ' Any failure is shown to the user in a message box, and the row keeps its
                     ' previous ID.
-                    Dim result As DialogResult = MessageBox.Show(ex.Message, App.ResourceStrings.GetString(70353), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show(ex.Message, App.ResourceStrings.GetString(70353), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Finally
                     conn.Close()
                 End Try

@@ -17,7 +17,7 @@ Partial Public NotInheritable Class FormMain
     Private Sub LoadCurrentTerm()
 
         If My.Settings.CurrentTerm <> "" Then
-            DataPath = My.Settings.CurrentTerm
+            CurrentTermName = My.Settings.CurrentTerm
             LoadSelectedTerm()
         Else
             'Changed on 11/27 to be able to account for later terms which existed before first term
@@ -37,16 +37,16 @@ Partial Public NotInheritable Class FormMain
             TermToSet = qryTerms.FirstOrDefault
 
             If Not IsNothing(TermToSet) Then
-                DataPath = TermToSet.TermName
-                CurrentUserId = TermToSet.ID
+                CurrentTermName = TermToSet.TermName
+                CurrentTermId = TermToSet.ID
                 SelectedTermStart = CType(TermToSet.StartDate, Date)
                 EndDate = CType(TermToSet.EndDate, Date)
-                My.Settings.CurrentTerm = DataPath
+                My.Settings.CurrentTerm = CurrentTermName
             Else
-                ' With CurrentUserId 0, only appointments whose AppointmentType is 0 pass the term
+                ' With CurrentTermId 0, only appointments whose AppointmentType is 0 pass the term
                 ' filters used elsewhere.
-                DataPath = ""
-                CurrentUserId = 0
+                CurrentTermName = ""
+                CurrentTermId = 0
             End If
 
             ctx.Dispose()
@@ -99,7 +99,7 @@ Partial Public NotInheritable Class FormMain
                             ' silently skips the remaining checks for this appointment only.
                             Try
                                 If (qryapps(i).CustomFields.Item("AppointmentType") = 0 _
-                                Or qryapps(i).CustomFields.Item("AppointmentType") = CurrentUserId) Then
+                                Or qryapps(i).CustomFields.Item("AppointmentType") = CurrentTermId) Then
 
                                     ' An occurrence is added when it sits just before the
                                     ' reminder's next alert occurrence and the pattern's stored
@@ -166,7 +166,7 @@ Partial Public NotInheritable Class FormMain
         For i = 0 To e.AlertNotifications.Count - 1
             'Make sure only if this appointment's term type is set to current term, add it
             If (e.AlertNotifications.Item(i).ActualAppointment.CustomFields.Item("AppointmentType") = 0 _
-                Or e.AlertNotifications.Item(i).ActualAppointment.CustomFields.Item("AppointmentType") = CurrentUserId) Then
+                Or e.AlertNotifications.Item(i).ActualAppointment.CustomFields.Item("AppointmentType") = CurrentTermId) Then
                 ' Writing RecurrenceIndex into iAlertOccurrenceIndex stops CollectRecurringAlerts
                 ' from adding this occurrence again.
                 If e.AlertNotifications.Item(i).ActualAppointment.IsRecurring Then 'recurring

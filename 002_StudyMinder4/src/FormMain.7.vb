@@ -47,12 +47,12 @@ Partial Public NotInheritable Class FormMain
         intTermCount = curDateTerm.Count
 
 
-        ' With no live terms, DataPath and CurrentUserId are both cleared, so new appointments are
+        ' With no live terms, CurrentTermName and CurrentTermId are both cleared, so new appointments are
         ' refused until a term exists.
         If intTermCount = 0 Then
 
-            DataPath = ""
-            CurrentUserId = 0
+            CurrentTermName = ""
+            CurrentTermId = 0
 
 
         Else
@@ -61,12 +61,12 @@ Partial Public NotInheritable Class FormMain
             For Each telement In curDateTerm
 
 
-                ' The single Case makes this an equality test against DataPath. If several terms
+                ' The single Case makes this an equality test against CurrentTermName. If several terms
                 ' share that name, the last one in query order wins. If none matches, the earlier
                 ' ID and dates stay unchanged.
                 Select Case telement.TermName.ToString
-                Case DataPath
-                    CurrentUserId = telement.ID
+                Case CurrentTermName
+                    CurrentTermId = telement.ID
                     SelectedTermStart = CType(telement.StartDate, DateTime)
                     EndDate = CType(telement.EndDate, DateTime)
 
@@ -106,13 +106,13 @@ Partial Public NotInheritable Class FormMain
 
     End Sub
 
-    Private Sub OnRefreshTimerTick2(ByVal sender As Object, ByVal c As System.EventArgs) Handles AutoSaveTimer.Tick
+    Private Sub OnRefreshTimerTick2(ByVal sender As Object, ByVal c As System.EventArgs) Handles TermPromptTimer.Tick
 
 
         ' The timer is turned off first, so no second tick fires while the modal message pumps
         ' events. In this file it is turned back on only in InitNewAppointment's early-return
         ' path.
-        AutoSaveTimer.Enabled = False
+        TermPromptTimer.Enabled = False
 
         RefreshAll()
 
@@ -220,8 +220,8 @@ Partial Public NotInheritable Class FormMain
 
         ' Without a loaded term, the timer is turned back on and the FormKind choice is set to -1. A
         ' later call made while _isBusy is True then cannot reuse a stale choice.
-        If DataPath = "" Or CurrentUserId = 0 Then
-            AutoSaveTimer.Enabled = True
+        If CurrentTermName = "" Or CurrentTermId = 0 Then
+            TermPromptTimer.Enabled = True
             My.Forms.FormKind._selectedIndex = -1
             Return
         End If

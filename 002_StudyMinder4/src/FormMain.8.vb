@@ -50,13 +50,13 @@ Partial Public NotInheritable Class FormMain
         End If
 
 
-        e.Cancel = CType(e.Object, Appointment).CustomFields.Item("AppointmentType") = 0 AndAlso CType(e.Object, Appointment).CustomFields.Item("ClassNumber") <> Me.CurrentUserId _
-            Or (CType(e.Object, Appointment).CustomFields.Item("AppointmentType") = 2 AndAlso CType(e.Object, Appointment).CustomFields.Item("ClassNumber") <> Me.CurrentUserId) _
+        e.Cancel = CType(e.Object, Appointment).CustomFields.Item("AppointmentType") = 0 AndAlso CType(e.Object, Appointment).CustomFields.Item("ClassNumber") <> Me.CurrentTermId _
+            Or (CType(e.Object, Appointment).CustomFields.Item("AppointmentType") = 2 AndAlso CType(e.Object, Appointment).CustomFields.Item("ClassNumber") <> Me.CurrentTermId) _
             Or HasNoClassTagForCheckin
 
     End Sub
 
-    Private Sub OnRefreshTermsClick(sender As Object, e As ItemClickEventArgs) Handles AboutButton.ItemClick
+    Private Sub OnRefreshTermsClick(sender As Object, e As ItemClickEventArgs) Handles TermsButton.ItemClick
         RefreshTerms()
     End Sub
 
@@ -91,7 +91,7 @@ Partial Public NotInheritable Class FormMain
                 Dim x As Object
 
                 For Each x In FormSelectTerm.ComboBoxTerms.Properties.Items
-                    If x.ToString = DataPath Then
+                    If x.ToString = CurrentTermName Then
                         FormSelectTerm.ComboBoxTerms.SelectedItem = x.ToString
                     End If
                 Next
@@ -108,13 +108,13 @@ Partial Public NotInheritable Class FormMain
             ElseIf FormSelectTerm._resultCode = "CurrentTerm" Then
                 FormTermNew.DBAction = "Edit"
                 FormTermNew.TermBeingEdited = FormSelectTerm._selectedTerm
-                DataPath = FormSelectTerm._selectedTerm
-                My.Settings.CurrentTerm = DataPath
+                CurrentTermName = FormSelectTerm._selectedTerm
+                My.Settings.CurrentTerm = CurrentTermName
                 LoadSelectedTerm()
                 r = FormTermNew.ShowDialog()
             ElseIf FormSelectTerm._resultCode = App.ResourceStrings.GetString(70629) Then
-                DataPath = FormSelectTerm._selectedTerm
-                My.Settings.CurrentTerm = DataPath
+                CurrentTermName = FormSelectTerm._selectedTerm
+                My.Settings.CurrentTerm = CurrentTermName
                 LoadSelectedTerm()
             End If
 

@@ -417,8 +417,8 @@ Partial Public NotInheritable Class FormMain
     ''' Integer fields start at 0. Because Collection items begin at 1, passing 0 to a Collection's
     ''' Item throws.
     ''' </summary>
-    Private _currentIndex As Integer
-    Private _lastRefresh As Date
+    Private _quoteIndex As Integer
+    Private _quoteDate As Date
     ''' <summary>
     ''' This field shadows the form's WindowState property. Inside FormMain, or through a reference
     ''' typed as FormMain, WindowState means this field, so assigning it does not minimize, maximize
@@ -432,20 +432,20 @@ Partial Public NotInheritable Class FormMain
     ''' for Integer operands. Storing 1.5 in an Integer rounds it to 2, and 2.5 also rounds to 2,
     ''' since halves round to the nearest even number.
     ''' </summary>
-    Private _gpaValue As Double
+    Private _elapsedSeconds As Double
     Private _elapsedMinutes As Double
     Private _elapsedHours As Double
-    Private _termStartDate As Date
-    Private _currentSeconds As Double
+    Private _stopwatchStart As Date
+    Private _runSeconds As Double
     Private _accumulatedSeconds As Double
-    Private _blinkColon As Boolean
+    Private _showSeconds As Boolean
     Friend AccessKey As String
     Friend EncryptedLicense As String
     Private _contactName As String
     Private _contactPhone As String
     Private _contactEmail As String
-    Friend LabelText As String
-    Friend DateText As String
+    Friend AssignmentsLayoutPath As String
+    Friend TasksLayoutPath As String
     Friend QuotesFilePath As String
     Friend StatusMessage As String
     ''' <summary>

@@ -94,7 +94,7 @@ Public NotInheritable Class FormTermNew
         db.SubmitChanges()
         db.Dispose()
 
-        My.Forms.FormMain.DataPath = t.TermName
+        My.Forms.FormMain.CurrentTermName = t.TermName
         My.Settings.CurrentTerm = t.TermName
         Me.DialogResult = DialogResult.OK
         Me.Close()
