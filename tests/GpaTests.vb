@@ -37,7 +37,7 @@ Public Class GpaTests
                 Sub()
                     Dim gpa As FormGPA = Application.OpenForms.OfType(Of FormGPA)().FirstOrDefault()
                     If gpa IsNot Nothing AndAlso gpa.AverageBox.Text <> "" Then
-                        summary = {gpa.RemarksTextEdit.Text, gpa.ClassCountBox.Text, gpa.NameTextEdit.Text, gpa.AverageBox.Text}
+                        summary = {gpa.TotalCreditsBox.Text, gpa.ItemCountBox.Text, gpa.StudyTimeBox.Text, gpa.AverageBox.Text}
                         gpa.Close()
                     End If
                 End Sub

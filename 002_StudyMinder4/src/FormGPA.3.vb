@@ -13,51 +13,51 @@ Partial Public NotInheritable Class FormGPA
     Private Sub CalculateSummary()
 
         Dim thiscourse As Integer
-        Dim hoursmin As Double
-        Dim thisgrade As String
-        Dim totalcredit As Double = 0
-        Dim totalhours As Double = 0
+        Dim itemMinutes As Double
+        Dim gradeScale As String
+        Dim itemCount As Double = 0
+        Dim totalMinutes As Double = 0
 
-        'calc total credit
+        'count items, minutes and scores per class
         For thiscourse = 1 To ClassNames.Count
             ' A new data context is opened for each class and is disposed once that class's rows
             ' have been read.
             Dim dc As New DataClassStudyMinderDataContext(AppConfig.Settings.studyminder_dataConnectionString)
             ' Only Schedules rows with Kind 0 for this class's ID are read.
-            Dim IQCouse = From di In dc.Schedules Where
+            Dim classItems = From di In dc.Schedules Where
                         di.Kind = 0 And
                         di.ClassID = CInt(ClassIds(thiscourse))
                         Select di
 
             ' Every matching row counts as one item and adds its time, whether or not it has a
             ' numeric score.
-            For Each event4 In IQCouse
+            For Each item In classItems
                 ' Adding the new value after position thiscourse and then removing position
                 ' thiscourse replaces that entry in place. For example, if position 3 holds 2,
                 ' adding 3 after it and removing position 3 leaves 3 at position 3.
                 Counts.Add(CDbl(Counts(thiscourse)) + 1, , , thiscourse)
                 Counts.Remove(thiscourse)
-                totalcredit = totalcredit + 1
+                itemCount = itemCount + 1
 
                 'hours worked
-                hoursmin = CInt(Microsoft.VisualBasic.Right(event4.EstTime, 2))
+                itemMinutes = CInt(Microsoft.VisualBasic.Right(item.EstTime, 2))
                 ' EstTime is read as two leading hour digits and two trailing minute digits. For
                 ' example, "02:15" gives 15 + 2*60 = 135 minutes.
-                hoursmin = hoursmin + (CInt(Microsoft.VisualBasic.Left(event4.EstTime, 2)) * 60)
-                Durations.Add(CDbl(Durations(thiscourse)) + hoursmin, , , thiscourse)
+                itemMinutes = itemMinutes + (CInt(Microsoft.VisualBasic.Left(item.EstTime, 2)) * 60)
+                Durations.Add(CDbl(Durations(thiscourse)) + itemMinutes, , , thiscourse)
                 Durations.Remove(thiscourse)
-                totalhours = totalhours + hoursmin
+                totalMinutes = totalMinutes + itemMinutes
 
                 'actual score
-                If IsNumeric(Trim(event4.Score)) And IsNumeric(Trim(event4.Total)) Then
-                    ' Grades sums the Score values and QualityPoints sums the Total values, which
+                If IsNumeric(Trim(item.Score)) And IsNumeric(Trim(item.Total)) Then
+                    ' ScoreSums sums the Score values and MaxScoreSums sums the Total values, which
                     ' is the maximum possible. A row adds to these only when both fields are
                     ' numeric.
-                    Grades.Add(CDbl(Grades(thiscourse)) + CDbl(event4.Score), , , thiscourse)
-                    Grades.Remove(thiscourse)
+                    ScoreSums.Add(CDbl(ScoreSums(thiscourse)) + CDbl(item.Score), , , thiscourse)
+                    ScoreSums.Remove(thiscourse)
 
-                    QualityPoints.Add(CDbl(QualityPoints(thiscourse)) + CDbl(event4.Total), , , thiscourse)
-                    QualityPoints.Remove(thiscourse)
+                    MaxScoreSums.Add(CDbl(MaxScoreSums(thiscourse)) + CDbl(item.Total), , , thiscourse)
+                    MaxScoreSums.Remove(thiscourse)
 
                 End If
 
@@ -68,187 +68,187 @@ Partial Public NotInheritable Class FormGPA
 
         Next
 
-        ' totalcourse sums the credits of every class. totalcrediteval counts the classes that
-        ' have a graded total, and totalhoursworkedeval sums the credits of those classes only,
+        ' totalCredits sums the credits of every class. gradedClassCount counts the classes that
+        ' have a graded total, and gradedCredits sums the credits of those classes only,
         ' which makes it the divisor of the average.
-        Dim totalcourse, totalcrediteval, totalhoursworkedeval As Double
-        totalcourse = 0
-        totalhoursworkedeval = 0
-        totalcrediteval = 0
+        Dim totalCredits, gradedClassCount, gradedCredits As Double
+        totalCredits = 0
+        gradedCredits = 0
+        gradedClassCount = 0
 
-        Dim totalcagr As Double = 0
-        Dim totalcahours As Double = 0
+        Dim totalScore As Double = 0
+        Dim totalMaxScore As Double = 0
         Dim totaleval As Double = 0
 
-        Dim cagreind, accumepa As Double
+        Dim classPoints, weightedPoints As Double
         Dim cagradestring As String = ""
-        cagreind = 0
-        accumepa = 0
+        classPoints = 0
+        weightedPoints = 0
 
 
         ' This loop runs up to Rows.Count, so Rows must have the same length as the per-class
         ' collections.
         For thiscourse = 1 To Rows.Count
 
-            totalcourse = totalcourse + Credits(thiscourse)
+            totalCredits = totalCredits + Credits(thiscourse)
 
             ' A class whose total is zero, for example one with no numeric scores, skips the
             ' grading step. This avoids dividing by zero and leaves that class out of the average
-            ' while its credits still count in totalcourse.
-            If QualityPoints(thiscourse) > 0 Then
-                totalcrediteval = totalcrediteval + 1
-                totalhoursworkedeval = totalhoursworkedeval + Credits(thiscourse)
-                totalcagr = totalcagr + Grades(thiscourse)
+            ' while its credits still count in totalCredits.
+            If MaxScoreSums(thiscourse) > 0 Then
+                gradedClassCount = gradedClassCount + 1
+                gradedCredits = gradedCredits + Credits(thiscourse)
+                totalScore = totalScore + ScoreSums(thiscourse)
 
-                totalcahours = totalcahours + QualityPoints(thiscourse)
+                totalMaxScore = totalMaxScore + MaxScoreSums(thiscourse)
 
                 'percentage (string)
-                GradeSymbols.Add(Format(CDbl(Grades(thiscourse)) / CDbl(QualityPoints(thiscourse)) * 100, "0.00"), , , thiscourse)
+                ClassPercentages.Add(Format(CDbl(ScoreSums(thiscourse)) / CDbl(MaxScoreSums(thiscourse)) * 100, "0.00"), , , thiscourse)
                 ' Replaces the entry with the percentage as a string. For example, a score of 45
                 ' out of 50 becomes "90.00", which is turned back into a number with CDbl for the
                 ' comparisons below.
-                GradeSymbols.Remove(thiscourse)
+                ClassPercentages.Remove(thiscourse)
 
                 'use the class grade scale if it is valid
                 If MyShortcuts.AppSession.AppOptions.IsValidGradeScale(CStr(GradeTexts(thiscourse))) Then
-                    thisgrade = CStr(GradeTexts(thiscourse))
+                    gradeScale = CStr(GradeTexts(thiscourse))
                 Else
-                    thisgrade = MyShortcuts.AppSession.AppOptions.DefaultGradeScale
+                    gradeScale = MyShortcuts.AppSession.AppOptions.DefaultGradeScale
 
                 End If
 
                 'split low boundaries
-                Dim subcourse1 As String() = Split(thisgrade, "|")
+                Dim scaleParts As String() = Split(gradeScale, "|")
                 ' A scale string is made of lower bounds joined by ",", then "|", then grade
                 ' points joined by ",". For example, "90,80,70,60,0|4,3,2,1,0" gives bounds 90, 80,
                 ' 70, 60 and points 4, 3, 2, 1, 0.
-                Dim subcourse As String() = Split(subcourse1(0), ",")
+                Dim cutoffs As String() = Split(scaleParts(0), ",")
 
-                Dim subgpa As String() = Split(thisgrade, "|")
+                Dim pointScaleParts As String() = Split(gradeScale, "|")
                 ' Taking index 1 requires the scale to contain "|".
-                Dim subparts As String() = Split(subgpa(1), ",")
+                Dim points As String() = Split(pointScaleParts(1), ",")
 
                 ' A scale with more than six bounds uses the thirteen long letters, where bounds 0
                 ' to 11 are tested from the top and anything below gets letter 12. A shorter scale
                 ' uses four bounds and the five short letters.
-                If UBound(subcourse) > 5 Then
-                    If CDbl(GradeSymbols(thiscourse)) >= subcourse(0) Then
-                        GradePoints.Add(LongGradeLetters(0), , , thiscourse)
+                If UBound(cutoffs) > 5 Then
+                    If CDbl(ClassPercentages(thiscourse)) >= cutoffs(0) Then
+                        ClassLetters.Add(LongGradeLetters(0), , , thiscourse)
                         ' If there are more than six point values, the letter index picks the
                         ' point value directly. Otherwise each group of three long letters shares
                         ' one of five point values: letters 0 to 2 take point 0, 3 to 5 take point
                         ' 1, 6 to 8 take point 2, 9 to 11 take point 3, and letter 12 takes point
                         ' 4.
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(0)
+                        If UBound(points) > 5 Then
+                            classPoints = points(0)
                         Else
-                            cagreind = subparts(0)
+                            classPoints = points(0)
                         End If
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(1) Then
-                        GradePoints.Add(LongGradeLetters(1), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(1)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(1) Then
+                        ClassLetters.Add(LongGradeLetters(1), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(1)
                         Else
-                            cagreind = subparts(0)
-                        End If
-
-
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(2) Then
-                        GradePoints.Add(LongGradeLetters(2), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(2)
-                        Else
-                            cagreind = subparts(0)
+                            classPoints = points(0)
                         End If
 
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(3) Then
-                        GradePoints.Add(LongGradeLetters(3), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(3)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(2) Then
+                        ClassLetters.Add(LongGradeLetters(2), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(2)
                         Else
-                            cagreind = subparts(1)
+                            classPoints = points(0)
                         End If
 
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(4) Then
-                        GradePoints.Add(LongGradeLetters(4), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(4)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(3) Then
+                        ClassLetters.Add(LongGradeLetters(3), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(3)
                         Else
-                            cagreind = subparts(1)
+                            classPoints = points(1)
                         End If
 
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(5) Then
-                        GradePoints.Add(LongGradeLetters(5), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(5)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(4) Then
+                        ClassLetters.Add(LongGradeLetters(4), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(4)
                         Else
-                            cagreind = subparts(1)
+                            classPoints = points(1)
                         End If
 
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(6) Then
-                        GradePoints.Add(LongGradeLetters(6), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(6)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(5) Then
+                        ClassLetters.Add(LongGradeLetters(5), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(5)
                         Else
-                            cagreind = subparts(2)
-                        End If
-
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(7) Then
-                        GradePoints.Add(LongGradeLetters(7), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(7)
-                        Else
-                            cagreind = subparts(2)
+                            classPoints = points(1)
                         End If
 
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(8) Then
-                        GradePoints.Add(LongGradeLetters(8), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(8)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(6) Then
+                        ClassLetters.Add(LongGradeLetters(6), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(6)
                         Else
-                            cagreind = subparts(2)
+                            classPoints = points(2)
+                        End If
+
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(7) Then
+                        ClassLetters.Add(LongGradeLetters(7), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(7)
+                        Else
+                            classPoints = points(2)
                         End If
 
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(9) Then
-                        GradePoints.Add(LongGradeLetters(9), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(9)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(8) Then
+                        ClassLetters.Add(LongGradeLetters(8), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(8)
                         Else
-                            cagreind = subparts(3)
+                            classPoints = points(2)
                         End If
 
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(10) Then
-                        GradePoints.Add(LongGradeLetters(10), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(10)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(9) Then
+                        ClassLetters.Add(LongGradeLetters(9), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(9)
                         Else
-                            cagreind = subparts(3)
+                            classPoints = points(3)
                         End If
 
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(11) Then
-                        GradePoints.Add(LongGradeLetters(11), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(11)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(10) Then
+                        ClassLetters.Add(LongGradeLetters(10), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(10)
                         Else
-                            cagreind = subparts(3)
+                            classPoints = points(3)
+                        End If
+
+
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(11) Then
+                        ClassLetters.Add(LongGradeLetters(11), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(11)
+                        Else
+                            classPoints = points(3)
                         End If
 
 
                     Else
-                        GradePoints.Add(LongGradeLetters(12), , , thiscourse)
-                        If UBound(subparts) > 5 Then
-                            cagreind = subparts(12)
+                        ClassLetters.Add(LongGradeLetters(12), , , thiscourse)
+                        If UBound(points) > 5 Then
+                            classPoints = points(12)
                         Else
-                            cagreind = subparts(4)
+                            classPoints = points(4)
                         End If
 
                     End If
@@ -256,51 +256,51 @@ Partial Public NotInheritable Class FormGPA
 
                 Else
                     ' Using the example scale, 86 percent fails the test against 90 but passes the
-                    ' test against 80. That gives short letter 1 and point value subparts(1) = 3.
-                    If CDbl(GradeSymbols(thiscourse)) >= subcourse(0) Then
-                        GradePoints.Add(ShortGradeLetters(0), , , thiscourse)
+                    ' test against 80. That gives short letter 1 and point value points(1) = 3.
+                    If CDbl(ClassPercentages(thiscourse)) >= cutoffs(0) Then
+                        ClassLetters.Add(ShortGradeLetters(0), , , thiscourse)
                         ' Six or fewer point values are picked by the letter index. With more
                         ' point values, short letters 0 to 4 take points 1, 4, 7, 10 and 12.
-                        If UBound(subparts) < 6 Then
-                            cagreind = subparts(0)
+                        If UBound(points) < 6 Then
+                            classPoints = points(0)
                         Else
-                            cagreind = subparts(1)
+                            classPoints = points(1)
                         End If
 
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(1) Then
-                        GradePoints.Add(ShortGradeLetters(1), , , thiscourse)
-                        If UBound(subparts) < 6 Then
-                            cagreind = subparts(1)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(1) Then
+                        ClassLetters.Add(ShortGradeLetters(1), , , thiscourse)
+                        If UBound(points) < 6 Then
+                            classPoints = points(1)
                         Else
-                            cagreind = subparts(4)
+                            classPoints = points(4)
                         End If
 
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(2) Then
-                        GradePoints.Add(ShortGradeLetters(2), , , thiscourse)
-                        If UBound(subparts) < 6 Then
-                            cagreind = subparts(2)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(2) Then
+                        ClassLetters.Add(ShortGradeLetters(2), , , thiscourse)
+                        If UBound(points) < 6 Then
+                            classPoints = points(2)
                         Else
-                            cagreind = subparts(7)
+                            classPoints = points(7)
                         End If
 
 
-                    ElseIf CDbl(GradeSymbols(thiscourse)) >= subcourse(3) Then
-                        GradePoints.Add(ShortGradeLetters(3), , , thiscourse)
-                        If UBound(subparts) < 6 Then
-                            cagreind = subparts(3)
+                    ElseIf CDbl(ClassPercentages(thiscourse)) >= cutoffs(3) Then
+                        ClassLetters.Add(ShortGradeLetters(3), , , thiscourse)
+                        If UBound(points) < 6 Then
+                            classPoints = points(3)
                         Else
-                            cagreind = subparts(10)
+                            classPoints = points(10)
                         End If
 
 
                     Else
-                        GradePoints.Add(ShortGradeLetters(4), , , thiscourse)
-                        If UBound(subparts) < 6 Then
-                            cagreind = subparts(4)
+                        ClassLetters.Add(ShortGradeLetters(4), , , thiscourse)
+                        If UBound(points) < 6 Then
+                            classPoints = points(4)
                         Else
-                            cagreind = subparts(12)
+                            classPoints = points(12)
                         End If
 
 
@@ -309,39 +309,39 @@ Partial Public NotInheritable Class FormGPA
 
                 End If
 
-                ' This completes the in-place replacement, so GradePoints ends up holding the
-                ' class's letter. The point value in cagreind is then multiplied by the class's
-                ' credits and added to accumepa.
-                GradePoints.Remove(thiscourse)
+                ' This completes the in-place replacement, so ClassLetters ends up holding the
+                ' class's letter. The point value in classPoints is then multiplied by the class's
+                ' credits and added to weightedPoints.
+                ClassLetters.Remove(thiscourse)
 
 
                 'total grade product
-                accumepa = accumepa + cagreind * Credits(thiscourse)
+                weightedPoints = weightedPoints + classPoints * Credits(thiscourse)
 
 
             End If
         Next
 
-        ' totalcourse holds the credit sum.
-        RemarksTextEdit.Text = CStr(totalcourse)
-        ' totalcredit holds the number of items, not credits.
-        ClassCountBox.Text = totalcredit
+        ' totalCredits holds the credit sum.
+        TotalCreditsBox.Text = CStr(totalCredits)
+        ' itemCount holds the number of items, not credits.
+        ItemCountBox.Text = itemCount
 
         ' The minutes are split into hours padded to three digits and minutes padded to two. For
         ' example, 135 minutes gives "002:15".
-        Dim timespent As String = Microsoft.VisualBasic.Right("000" & CStr(totalhours \ 60), 3) & ":" & Microsoft.VisualBasic.Right("0" & totalhours Mod 60, 2)
+        Dim timespent As String = Microsoft.VisualBasic.Right("000" & CStr(totalMinutes \ 60), 3) & ":" & Microsoft.VisualBasic.Right("0" & totalMinutes Mod 60, 2)
         ' Only one leading zero is stripped, so "002:15" becomes "02:15" and "025:00" becomes
         ' "25:00".
         If Microsoft.VisualBasic.Left(timespent, 1) = "0" Then
             timespent = Microsoft.VisualBasic.Right(timespent, Len(timespent) - 1)
         End If
-        NameTextEdit.Text = timespent
+        StudyTimeBox.Text = timespent
 
         ' The average divides the summed points-times-credits by the credits of graded classes.
         ' For example, 3 points on 3 credits plus 4 points on 4 credits gives 25 / 7, shown as
         ' "3.5714". With no graded classes the box shows "0".
-        If Not totalcrediteval = 0 And Not (totalhoursworkedeval = 0) Then
-            AverageBox.Text = Format((accumepa / totalhoursworkedeval), "0.####")
+        If Not gradedClassCount = 0 And Not (gradedCredits = 0) Then
+            AverageBox.Text = Format((weightedPoints / gradedCredits), "0.####")
         Else
             AverageBox.Text = "0"
         End If

@@ -4,11 +4,11 @@ Partial Public NotInheritable Class FormGPA
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' Flips the shared CGPA option held in the session's AppOptions. HintLabel and InfoLabel do
+    ''' Flips the shared CGPA option held in the session's AppOptions. ConversionsHelpLabel and WeightsHelpLabel do
     ''' the same, so a click on any of the three labels inverts it, and two clicks in total restore
     ''' the starting value.
     ''' </summary>
-    Private Sub ToggleOptionOne(ByVal sender As System.Object, ByVal e As EventArgs) Handles HelpLabel.Click
+    Private Sub ToggleCgpaOnHelpLabelClick(ByVal sender As System.Object, ByVal e As EventArgs) Handles HelpLabel.Click
         If App.MyShortcuts.AppSession.AppOptions.CGPA Then
             App.MyShortcuts.AppSession.AppOptions.CGPA = False
         Else
@@ -16,7 +16,7 @@ Partial Public NotInheritable Class FormGPA
         End If
     End Sub
 
-    Private Sub ToggleOptionTwo(ByVal sender As System.Object, ByVal e As EventArgs) Handles HintLabel.Click
+    Private Sub ToggleCgpaOnConversionsHelpClick(ByVal sender As System.Object, ByVal e As EventArgs) Handles ConversionsHelpLabel.Click
         If App.MyShortcuts.AppSession.AppOptions.CGPA Then
             App.MyShortcuts.AppSession.AppOptions.CGPA = False
         Else
@@ -24,7 +24,7 @@ Partial Public NotInheritable Class FormGPA
         End If
     End Sub
 
-    Private Sub ToggleOptionThree(ByVal sender As System.Object, ByVal e As EventArgs) Handles InfoLabel.Click
+    Private Sub ToggleCgpaOnWeightsHelpClick(ByVal sender As System.Object, ByVal e As EventArgs) Handles WeightsHelpLabel.Click
         If App.MyShortcuts.AppSession.AppOptions.CGPA Then
             App.MyShortcuts.AppSession.AppOptions.CGPA = False
         Else
@@ -36,31 +36,31 @@ Partial Public NotInheritable Class FormGPA
     ''' Hover feedback: each of the three clickable labels gains a HotFlat border on MouseEnter and
     ''' drops back to NoBorder on MouseLeave.
     ''' </summary>
-    Private Sub ShowThreeDBorderOnEditorOne(ByVal sender As System.Object, ByVal e As EventArgs) Handles HelpLabel.MouseEnter
+    Private Sub HighlightHelpLabel(ByVal sender As System.Object, ByVal e As EventArgs) Handles HelpLabel.MouseEnter
         HelpLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.HotFlat
     End Sub
 
-    Private Sub RemoveBorderFromEditorOne(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpLabel.MouseLeave
+    Private Sub UnhighlightHelpLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpLabel.MouseLeave
         HelpLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
     End Sub
 
-    Private Sub ShowThreeDBorderOnEditorTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles HintLabel.MouseEnter
-        HintLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.HotFlat
+    Private Sub HighlightConversionsHelpLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConversionsHelpLabel.MouseEnter
+        ConversionsHelpLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.HotFlat
     End Sub
 
-    Private Sub RemoveBorderFromEditorTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles HintLabel.MouseLeave
-        HintLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+    Private Sub UnhighlightConversionsHelpLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConversionsHelpLabel.MouseLeave
+        ConversionsHelpLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
     End Sub
 
-    Private Sub ShowThreeDBorderOnEditorThree(ByVal sender As Object, ByVal e As System.EventArgs) Handles InfoLabel.MouseEnter
-        InfoLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.HotFlat
+    Private Sub HighlightWeightsHelpLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles WeightsHelpLabel.MouseEnter
+        WeightsHelpLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.HotFlat
     End Sub
 
-    Private Sub RemoveBorderFromEditorThree(ByVal sender As Object, ByVal e As System.EventArgs) Handles InfoLabel.MouseLeave
-        InfoLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+    Private Sub UnhighlightWeightsHelpLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles WeightsHelpLabel.MouseLeave
+        WeightsHelpLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
     End Sub
 
-    Private Sub HandleSelectionChanged(ByVal sender As System.Object, ByVal e As EventArgs) Handles CourseComboBox.SelectedIndexChanged
+    Private Sub OnConversionsClassChanged(ByVal sender As System.Object, ByVal e As EventArgs) Handles ConversionsClassComboBox.SelectedIndexChanged
         ConfirmSelectionChange()
     End Sub
     ''' <summary>
@@ -68,121 +68,119 @@ Partial Public NotInheritable Class FormGPA
     ''' whether to load the newly picked course or restore the previous one.
     ''' </summary>
     Private Sub ConfirmSelectionChange()
-        ' _isDirty marks a change this form made in code. The handler raised by that change clears
+        ' _conversionsUpdating marks a change this form made in code. The handler raised by that change clears
         ' the flag and returns, so it does not prompt or reload a second time.
-        If _isDirty Then
-            _isDirty = False
+        If _conversionsUpdating Then
+            _conversionsUpdating = False
             Exit Sub
         End If
-        Dim fVar As String
-        ' Any spin editor edit sets GradesChanged, so unsaved values trigger a Yes/No/Cancel
+        ' Any spin editor edit sets ConversionsChanged, so unsaved values trigger a Yes/No/Cancel
         ' prompt before they are replaced.
-        If GradesChanged Then
-            fVar = App.ResourceStrings.GetString(50647)
-            Dim msgresult = MessageBox.Show(fVar, App.ResourceStrings.GetString(50824), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
-            ' No and Cancel are treated alike: the combo goes back to _studyHours, the last index
+        If ConversionsChanged Then
+            Dim msgresult = MessageBox.Show(App.ResourceStrings.GetString(50647), App.ResourceStrings.GetString(50824), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
+            ' No and Cancel are treated alike: the combo goes back to _conversionsComboIndex, the last index
             ' accepted here. Setting SelectedIndex re-enters this method, and the raised flag
             ' turns that call into a no-op.
             If msgresult <> Windows.Forms.DialogResult.Yes Then
-                _isDirty = True
-                CourseComboBox.SelectedIndex = _studyHours
+                _conversionsUpdating = True
+                ConversionsClassComboBox.SelectedIndex = _conversionsComboIndex
                 ' Clears the flag here as well, whether or not the revert raised the event.
-                _isDirty = False
+                _conversionsUpdating = False
                 Exit Sub
             End If
         End If
         ' Remembers the accepted index so a later refusal can return to it.
-        _studyHours = CourseComboBox.SelectedIndex
-        SelectMatchingItem()
-        ' Loading assigns the spin editors, whose EditValueChanged handlers set GradesChanged and
-        ' enable PreviousButton. Both are reset after the load, so a freshly loaded course counts
+        _conversionsComboIndex = ConversionsClassComboBox.SelectedIndex
+        LoadConversionsClass()
+        ' Loading assigns the spin editors, whose EditValueChanged handlers set ConversionsChanged and
+        ' enable SaveConversionsButton. Both are reset after the load, so a freshly loaded course counts
         ' as unchanged.
-        GradesChanged = False
-        PreviousButton.Enabled = False
+        ConversionsChanged = False
+        SaveConversionsButton.Enabled = False
     End Sub
     ''' <summary>
     ''' Fires when the scale checkbox changes, whether the user clicked it or code set it. Changes
-    ''' made in code are skipped through _isDirty.
+    ''' made in code are skipped through _conversionsUpdating.
     ''' </summary>
-    Private Sub HandleEditorDropdownClosed(ByVal sender As Object, ByVal e As EventArgs) Handles IncludeWeightedCheck.CheckedChanged
-        If _isDirty Then
-            _isDirty = False
+    Private Sub OnConversionsPlusMinusChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ConversionsPlusMinusCheck.CheckedChanged
+        If _conversionsUpdating Then
+            _conversionsUpdating = False
             Exit Sub
         End If
-        ValidateAndSelectItem()
+        ApplyConversionsPlusMinus()
         ' Marks the form changed even when the prompt was refused and the checkbox restored, so
         ' the edited values stay flagged as unsaved.
-        GradesChanged = True
-        PreviousButton.Enabled = True
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
     ''' <summary>
     ''' All thirteen spin editors share this behavior: any value change, typed or assigned in code,
-    ''' marks grades as changed and enables PreviousButton.
+    ''' marks grades as changed and enables SaveConversionsButton.
     ''' </summary>
-    Private Sub EnableEditorOnLoad(sender As Object, e As EventArgs) Handles MaximumSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged01(sender As Object, e As EventArgs) Handles CutoffSpin1.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnRefresh(sender As Object, e As EventArgs) Handles MinimumSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged02(sender As Object, e As EventArgs) Handles CutoffSpin2.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnReset(sender As Object, e As EventArgs) Handles ExtraSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged03(sender As Object, e As EventArgs) Handles CutoffSpin3.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnClear(sender As Object, e As EventArgs) Handles BonusSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged04(sender As Object, e As EventArgs) Handles CutoffSpin4.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnFocus(sender As Object, e As EventArgs) Handles TotalSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged05(sender As Object, e As EventArgs) Handles CutoffSpin5.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnActivate(sender As Object, e As EventArgs) Handles AverageSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged06(sender As Object, e As EventArgs) Handles CutoffSpin6.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnShown(sender As Object, e As EventArgs) Handles TargetSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged07(sender As Object, e As EventArgs) Handles CutoffSpin7.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnValidated(sender As Object, e As EventArgs) Handles ScoreSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged08(sender As Object, e As EventArgs) Handles CutoffSpin8.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnEnter(sender As Object, e As EventArgs) Handles GradeTotalSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged09(sender As Object, e As EventArgs) Handles CutoffSpin9.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnLeave(sender As Object, e As EventArgs) Handles WeightSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged10(sender As Object, e As EventArgs) Handles CutoffSpin10.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnPaint(sender As Object, e As EventArgs) Handles PointsSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged11(sender As Object, e As EventArgs) Handles CutoffSpin11.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnResize(sender As Object, e As EventArgs) Handles HoursSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged12(sender As Object, e As EventArgs) Handles CutoffSpin12.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
-    Private Sub EnableEditorOnMove(sender As Object, e As EventArgs) Handles CourseCountSpinEdit.EditValueChanged
-        GradesChanged = True
-        PreviousButton.Enabled = True
+    Private Sub OnCutoffFieldChanged13(sender As Object, e As EventArgs) Handles CutoffSpin13.EditValueChanged
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
     End Sub
 
     ''' <summary>
@@ -190,56 +188,54 @@ Partial Public NotInheritable Class FormGPA
     ''' the values in its stored grade string. It then either reloads those values or hands over to
     ''' ShowFullGradeSet or ShowShortGradeSet when the stored scale differs from the one now ticked.
     ''' </summary>
-    Private Sub ValidateAndSelectItem()
-        If GradesChanged Then
-            Dim fVar = App.ResourceStrings.GetString(50647)
-            Dim fProgram = App.ResourceStrings.GetString(50867)
-            Dim msgresult = MessageBox.Show(fVar, fProgram, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
-            ' On refusal the checkbox is flipped back to its previous state under the _isDirty
+    Private Sub ApplyConversionsPlusMinus()
+        If ConversionsChanged Then
+            Dim msgresult = MessageBox.Show(App.ResourceStrings.GetString(50647), App.ResourceStrings.GetString(50867), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
+            ' On refusal the checkbox is flipped back to its previous state under the _conversionsUpdating
             ' guard, so the nested CheckedChanged returns at once and nothing is reloaded.
             If msgresult <> Windows.Forms.DialogResult.Yes Then
-                _isDirty = True
-                If IncludeWeightedCheck.Checked Then
-                    IncludeWeightedCheck.Checked = False
+                _conversionsUpdating = True
+                If ConversionsPlusMinusCheck.Checked Then
+                    ConversionsPlusMinusCheck.Checked = False
                 Else
-                    IncludeWeightedCheck.Checked = True
+                    ConversionsPlusMinusCheck.Checked = True
                 End If
-                _isDirty = False
+                _conversionsUpdating = False
                 Exit Sub
             End If
         End If
         ' ClassNames is indexed from 1 and lines up with GradeTexts by position, and the matching
-        ' index becomes _classCount for ShowGradeDetails. The loop has no early exit; if no name
-        ' matches, nothing is loaded and _classCount keeps its old value.
+        ' index becomes _conversionsClassIndex for ShowClassCutoffs. The loop has no early exit; if no name
+        ' matches, nothing is loaded and _conversionsClassIndex keeps its old value.
         For i = 1 To ClassNames.Count
-            If CourseComboBox.Text = ClassNames(i) Then
-                Dim fVar, fContent() As String
-                _classCount = i
+            If ConversionsClassComboBox.Text = ClassNames(i) Then
+                Dim scaleText, scaleParts() As String
+                _conversionsClassIndex = i
                 ' Courses without stored grade data fall back to strNoGPAvalue from the session
                 ' options.
-                If App.MyShortcuts.AppSession.AppOptions.HasGradeData(CStr(GradeTexts(_classCount))) Then
-                    fVar = CStr(GradeTexts(_classCount))
+                If App.MyShortcuts.AppSession.AppOptions.HasGradeData(CStr(GradeTexts(_conversionsClassIndex))) Then
+                    scaleText = CStr(GradeTexts(_conversionsClassIndex))
                 Else
-                    fVar = App.MyShortcuts.AppSession.AppOptions.strNoGPAvalue
+                    scaleText = App.MyShortcuts.AppSession.AppOptions.strNoGPAvalue
                 End If
                 ' Only the segment before the first 35969 separator is used. It is split again on
                 ' the 35972 separator into one entry per grade value.
-                fContent = Split(fVar, App.ResourceStrings.GetString(35969))
-                Dim fStudent() As String = Split(fContent(0), App.ResourceStrings.GetString(35972))
+                scaleParts = Split(scaleText, App.ResourceStrings.GetString(35969))
+                Dim cutoffs() As String = Split(scaleParts(0), App.ResourceStrings.GetString(35972))
                 ' Worked example with the box ticked: thirteen stored values give UBound 12, so
                 ' the stored extended set is reloaded. Five values give UBound 4, so
                 ' ShowFullGradeSet is called instead.
-                If IncludeWeightedCheck.Checked Then
-                    If UBound(fStudent, 1) > 5 Then
-                        ShowGradeDetails()
+                If ConversionsPlusMinusCheck.Checked Then
+                    If UBound(cutoffs, 1) > 5 Then
+                        ShowClassCutoffs()
                     Else
                         ShowFullGradeSet()
                     End If
                 Else
                     ' With the box unticked, a stored set of at most six values (UBound below 6)
                     ' is reloaded as it is, while a longer one goes to ShowShortGradeSet.
-                    If UBound(fStudent, 1) < 6 Then
-                        ShowGradeDetails()
+                    If UBound(cutoffs, 1) < 6 Then
+                        ShowClassCutoffs()
                     Else
                         ShowShortGradeSet()
                     End If
@@ -249,126 +245,126 @@ Partial Public NotInheritable Class FormGPA
     End Sub
     ''' <summary>
     ''' Loads the course whose name equals the combo text, using the same one-based lookup as
-    ''' ValidateAndSelectItem but without the scale check.
+    ''' ApplyConversionsPlusMinus but without the scale check.
     ''' </summary>
-    Private Sub SelectMatchingItem()
+    Private Sub LoadConversionsClass()
         For i = 1 To ClassNames.Count
-            If CourseComboBox.Text = ClassNames(i) Then
-                _classCount = i
-                ShowGradeDetails()
+            If ConversionsClassComboBox.Text = ClassNames(i) Then
+                _conversionsClassIndex = i
+                ShowClassCutoffs()
             End If
         Next i
     End Sub
     ''' <summary>
-    ''' Fills the editors from the stored grade string of course _classCount. It sets the scale
+    ''' Fills the editors from the stored grade string of course _conversionsClassIndex. It sets the scale
     ''' checkbox to match the number of values found and shows or hides the extra editors to suit.
     ''' </summary>
-    Private Sub ShowGradeDetails()
+    Private Sub ShowClassCutoffs()
         'Figure out what kind of format
-        Dim fVar, fContent() As String
-        If App.MyShortcuts.AppSession.AppOptions.HasGradeData(CStr(GradeTexts(_classCount))) Then
-            fVar = CStr(GradeTexts(_classCount))
+        Dim scaleText, scaleParts() As String
+        If App.MyShortcuts.AppSession.AppOptions.HasGradeData(CStr(GradeTexts(_conversionsClassIndex))) Then
+            scaleText = CStr(GradeTexts(_conversionsClassIndex))
         Else
-            fVar = App.MyShortcuts.AppSession.AppOptions.strNoGPAvalue
+            scaleText = App.MyShortcuts.AppSession.AppOptions.strNoGPAvalue
         End If
-        fContent = Split(fVar, App.ResourceStrings.GetString(35969))
-        Dim fStudent() As String = Split(fContent(0), App.ResourceStrings.GetString(35972))
+        scaleParts = Split(scaleText, App.ResourceStrings.GetString(35969))
+        Dim cutoffs() As String = Split(scaleParts(0), App.ResourceStrings.GetString(35972))
         ' An upper bound above 5 means seven or more values and selects the extended layout; this
-        ' branch reads fStudent(0) through fStudent(12).
-        If UBound(fStudent, 1) > 5 Then
-            ' The checkbox is set under the _isDirty guard, so HandleEditorDropdownClosed neither
+        ' branch reads cutoffs(0) through cutoffs(12).
+        If UBound(cutoffs, 1) > 5 Then
+            ' The checkbox is set under the _conversionsUpdating guard, so OnConversionsPlusMinusChanged neither
             ' prompts nor calls back into this method.
-            _isDirty = True
-            IncludeWeightedCheck.Checked = True
-            _isDirty = False
+            _conversionsUpdating = True
+            ConversionsPlusMinusCheck.Checked = True
+            _conversionsUpdating = False
             ' Each label is a resource prefix plus the letter from LongGradeLetters at the same
             ' position as the value placed in the editor beside it. Each string field is assigned
             ' straight to Value, relying on VB's conversion to a number.
-            MinimumLabel.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(0)
-            MaximumSpinEdit.Value = fStudent(0)
-            ExtraLabel.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(1)
-            MinimumSpinEdit.Value = fStudent(1)
-            BonusLabel2.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(2)
-            ExtraSpinEdit.Value = fStudent(2)
-            TotalLabel.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(3)
-            BonusSpinEdit.Value = fStudent(3)
-            AverageLabel2.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(4)
-            TotalSpinEdit.Value = fStudent(4)
+            CutoffLabel1.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(0)
+            CutoffSpin1.Value = cutoffs(0)
+            CutoffLabel2.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(1)
+            CutoffSpin2.Value = cutoffs(1)
+            CutoffLabel3.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(2)
+            CutoffSpin3.Value = cutoffs(2)
+            CutoffLabel4.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(3)
+            CutoffSpin4.Value = cutoffs(3)
+            CutoffLabel5.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(4)
+            CutoffSpin5.Value = cutoffs(4)
 
-            TargetLabel.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(5)
-            AverageSpinEdit.Value = fStudent(5)
-            ScoreLabel.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(6)
-            TargetSpinEdit.Value = fStudent(6)
-            GradeTotalLabel.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(7)
-            ScoreSpinEdit.Value = fStudent(7)
-            WeightLabel.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(8)
-            GradeTotalSpinEdit.Value = fStudent(8)
-            PointsLabel.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(9)
-            WeightSpinEdit.Value = fStudent(9)
-            HoursLabel.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(10)
-            PointsSpinEdit.Value = fStudent(10)
-            CourseCountLabel.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(11)
-            HoursSpinEdit.Value = fStudent(11)
-            TitleLabel3.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(12)
-            CourseCountSpinEdit.Value = fStudent(12)
+            CutoffLabel6.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(5)
+            CutoffSpin6.Value = cutoffs(5)
+            CutoffLabel7.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(6)
+            CutoffSpin7.Value = cutoffs(6)
+            CutoffLabel8.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(7)
+            CutoffSpin8.Value = cutoffs(7)
+            CutoffLabel9.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(8)
+            CutoffSpin9.Value = cutoffs(8)
+            CutoffLabel10.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(9)
+            CutoffSpin10.Value = cutoffs(9)
+            CutoffLabel11.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(10)
+            CutoffSpin11.Value = cutoffs(10)
+            CutoffLabel12.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(11)
+            CutoffSpin12.Value = cutoffs(11)
+            CutoffLabel13.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(12)
+            CutoffSpin13.Value = cutoffs(12)
 
             ' The eight extended-scale label and editor pairs are shown only in this branch.
-            TargetLabel.Visible = True
-            AverageSpinEdit.Visible = True
-            ScoreLabel.Visible = True
-            TargetSpinEdit.Visible = True
-            GradeTotalLabel.Visible = True
-            ScoreSpinEdit.Visible = True
-            WeightLabel.Visible = True
-            GradeTotalSpinEdit.Visible = True
-            PointsLabel.Visible = True
-            WeightSpinEdit.Visible = True
-            HoursLabel.Visible = True
-            PointsSpinEdit.Visible = True
-            CourseCountLabel.Visible = True
-            HoursSpinEdit.Visible = True
-            TitleLabel3.Visible = True
-            CourseCountSpinEdit.Visible = True
+            CutoffLabel6.Visible = True
+            CutoffSpin6.Visible = True
+            CutoffLabel7.Visible = True
+            CutoffSpin7.Visible = True
+            CutoffLabel8.Visible = True
+            CutoffSpin8.Visible = True
+            CutoffLabel9.Visible = True
+            CutoffSpin9.Visible = True
+            CutoffLabel10.Visible = True
+            CutoffSpin10.Visible = True
+            CutoffLabel11.Visible = True
+            CutoffSpin11.Visible = True
+            CutoffLabel12.Visible = True
+            CutoffSpin12.Visible = True
+            CutoffLabel13.Visible = True
+            CutoffSpin13.Visible = True
 
         Else
-            ' Short layout: only fStudent(0) to fStudent(4) are read, with labels taken from
+            ' Short layout: only cutoffs(0) to cutoffs(4) are read, with labels taken from
             ' ShortGradeLetters.
-            _isDirty = True
-            IncludeWeightedCheck.Checked = False
-            _isDirty = False
-            MinimumLabel.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(0)
-            MaximumSpinEdit.Value = fStudent(0)
-            ExtraLabel.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(1)
-            MinimumSpinEdit.Value = fStudent(1)
-            BonusLabel2.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(2)
-            ExtraSpinEdit.Value = fStudent(2)
-            TotalLabel.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(3)
-            BonusSpinEdit.Value = fStudent(3)
-            AverageLabel2.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(4)
-            TotalSpinEdit.Value = fStudent(4)
+            _conversionsUpdating = True
+            ConversionsPlusMinusCheck.Checked = False
+            _conversionsUpdating = False
+            CutoffLabel1.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(0)
+            CutoffSpin1.Value = cutoffs(0)
+            CutoffLabel2.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(1)
+            CutoffSpin2.Value = cutoffs(1)
+            CutoffLabel3.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(2)
+            CutoffSpin3.Value = cutoffs(2)
+            CutoffLabel4.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(3)
+            CutoffSpin4.Value = cutoffs(3)
+            CutoffLabel5.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(4)
+            CutoffSpin5.Value = cutoffs(4)
 
             ' Hides the extended pairs; their editors keep whatever values they last held.
-            TargetLabel.Visible = False
-            AverageSpinEdit.Visible = False
-            ScoreLabel.Visible = False
-            TargetSpinEdit.Visible = False
-            GradeTotalLabel.Visible = False
-            ScoreSpinEdit.Visible = False
-            WeightLabel.Visible = False
-            GradeTotalSpinEdit.Visible = False
-            PointsLabel.Visible = False
-            WeightSpinEdit.Visible = False
-            HoursLabel.Visible = False
-            PointsSpinEdit.Visible = False
-            CourseCountLabel.Visible = False
-            HoursSpinEdit.Visible = False
-            TitleLabel3.Visible = False
-            CourseCountSpinEdit.Visible = False
+            CutoffLabel6.Visible = False
+            CutoffSpin6.Visible = False
+            CutoffLabel7.Visible = False
+            CutoffSpin7.Visible = False
+            CutoffLabel8.Visible = False
+            CutoffSpin8.Visible = False
+            CutoffLabel9.Visible = False
+            CutoffSpin9.Visible = False
+            CutoffLabel10.Visible = False
+            CutoffSpin10.Visible = False
+            CutoffLabel11.Visible = False
+            CutoffSpin11.Visible = False
+            CutoffLabel12.Visible = False
+            CutoffSpin12.Visible = False
+            CutoffLabel13.Visible = False
+            CutoffSpin13.Visible = False
         End If
 
         ' Leaves the form marked changed. ConfirmSelectionChange resets this right after loading,
         ' while the scale-switch path keeps it.
-        GradesChanged = True
+        ConversionsChanged = True
     End Sub
 
 End Class

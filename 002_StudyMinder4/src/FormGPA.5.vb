@@ -5,12 +5,12 @@ Partial Public NotInheritable Class FormGPA
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' Prompts only when GradesChanged is set; any answer other than Yes (No or Cancel) leaves the
+    ''' Prompts only when ConversionsChanged is set; any answer other than Yes (No or Cancel) leaves the
     ''' form as it is, and Yes saves the course shown, then lets the load go ahead.
     ''' </summary>
-    Private Sub OnLoadRecordClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadRecordButton.Click
+    Private Sub OnConversionsDefaultsClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConversionsDefaultsButton.Click
 
-        If GradesChanged = True Then
+        If ConversionsChanged = True Then
             Dim message, caption As String
             Dim buttons As MessageBoxButtons
             Dim result As DialogResult
@@ -25,32 +25,32 @@ Partial Public NotInheritable Class FormGPA
             If result <> Windows.Forms.DialogResult.Yes Then 'not wanting to save - exit without saving
                 Exit Sub
             End If
-            If _classCount > 0 Then OnSaveGradesClick(PreviousButton, EventArgs.Empty)
+            If _conversionsClassIndex > 0 Then OnSaveConversionsClick(SaveConversionsButton, EventArgs.Empty)
 
         End If
 
         ' ClassNames is walked from 1, so it is indexed from one; the index of the name matching
-        ' the combo text goes into _classCount, which the save handler later uses to index
-        ' GradeTexts and ClassIds. If no name matches, _classCount keeps its old value and nothing
+        ' the combo text goes into _conversionsClassIndex, which the save handler later uses to index
+        ' GradeTexts and ClassIds. If no name matches, _conversionsClassIndex keeps its old value and nothing
         ' is redrawn.
         For i = 1 To ClassNames.Count
-            If CourseComboBox.Text = ClassNames(i) Then
-                _classCount = i
+            If ConversionsClassComboBox.Text = ClassNames(i) Then
+                _conversionsClassIndex = i
                 ' The checkbox chooses the layout: thirteen values when checked, five when not.
                 ' The save handler reads the same checkbox, so it writes as many values as are
                 ' shown.
-                If IncludeWeightedCheck.Checked Then 'use theoretical marks
+                If ConversionsPlusMinusCheck.Checked Then 'thirteen values (plus and minus grades)
                     ShowFullGradeSet()
                 Else
-                    ShowShortGradeSet() 'use true marks
+                    ShowShortGradeSet() 'five values
                 End If
             End If
         Next
 
-        ' Marking the grades changed and enabling PreviousButton, whose click runs the save
+        ' Marking the grades changed and enabling SaveConversionsButton, whose click runs the save
         ' handler, makes a later load prompt before replacing what is shown.
-        GradesChanged = True
-        PreviousButton.Enabled = True
+        ConversionsChanged = True
+        SaveConversionsButton.Enabled = True
 
     End Sub
 
@@ -61,180 +61,180 @@ Partial Public NotInheritable Class FormGPA
     Private Sub ShowShortGradeSet()
 
         'displays the marks for a truegrades
-        Dim str4(), str6() As String
-        Dim strX As String = "studiesmark"
+        Dim recordParts(), marks() As String
+        Dim record As String = "studiesmark"
         ' Keeps only the part before the first "||". For example, "80##75##90##60##85||notes.txt"
-        ' gives "80##75##90##60##85", and the split on "##" then gives str6(0) = "80" through
-        ' str6(4) = "85".
-        str4 = Split(strX, "||")
-        str6 = Split(str4(0), "##")
+        ' gives "80##75##90##60##85", and the split on "##" then gives marks(0) = "80" through
+        ' marks(4) = "85".
+        recordParts = Split(record, "||")
+        marks = Split(recordParts(0), "##")
 
         'first set
-        MinimumLabel.Text = "groupname0" & ShortGradeLetters(0)
-        MaximumSpinEdit.Value = CDec(str6(0))
-        ExtraLabel.Text = "groupname0" & ShortGradeLetters(1)
-        MinimumSpinEdit.Value = CDec(str6(1))
-        BonusLabel2.Text = "groupname0" & ShortGradeLetters(2)
-        ExtraSpinEdit.Value = CDec(str6(2))
-        TotalLabel.Text = "groupname0" & ShortGradeLetters(3)
-        BonusSpinEdit.Value = CDec(str6(3))
-        AverageLabel2.Text = "groupname0" & ShortGradeLetters(4)
-        TotalSpinEdit.Value = CDec(str6(4))
+        CutoffLabel1.Text = "groupname0" & ShortGradeLetters(0)
+        CutoffSpin1.Value = CDec(marks(0))
+        CutoffLabel2.Text = "groupname0" & ShortGradeLetters(1)
+        CutoffSpin2.Value = CDec(marks(1))
+        CutoffLabel3.Text = "groupname0" & ShortGradeLetters(2)
+        CutoffSpin3.Value = CDec(marks(2))
+        CutoffLabel4.Text = "groupname0" & ShortGradeLetters(3)
+        CutoffSpin4.Value = CDec(marks(3))
+        CutoffLabel5.Text = "groupname0" & ShortGradeLetters(4)
+        CutoffSpin5.Value = CDec(marks(4))
 
         'second set - not used
-        TargetLabel.Visible = False
-        AverageSpinEdit.Visible = False
-        ScoreLabel.Visible = False
-        TargetSpinEdit.Visible = False
-        GradeTotalLabel.Visible = False
-        ScoreSpinEdit.Visible = False
-        WeightLabel.Visible = False
-        GradeTotalSpinEdit.Visible = False
-        PointsLabel.Visible = False
-        WeightSpinEdit.Visible = False
-        HoursLabel.Visible = False
-        PointsSpinEdit.Visible = False
-        CourseCountLabel.Visible = False
-        HoursSpinEdit.Visible = False
-        TitleLabel3.Visible = False
-        CourseCountSpinEdit.Visible = False
+        CutoffLabel6.Visible = False
+        CutoffSpin6.Visible = False
+        CutoffLabel7.Visible = False
+        CutoffSpin7.Visible = False
+        CutoffLabel8.Visible = False
+        CutoffSpin8.Visible = False
+        CutoffLabel9.Visible = False
+        CutoffSpin9.Visible = False
+        CutoffLabel10.Visible = False
+        CutoffSpin10.Visible = False
+        CutoffLabel11.Visible = False
+        CutoffSpin11.Visible = False
+        CutoffLabel12.Visible = False
+        CutoffSpin12.Visible = False
+        CutoffLabel13.Visible = False
+        CutoffSpin13.Visible = False
 
     End Sub
 
     ''' <summary>
     ''' Same layout as the short set but with thirteen "##" values and LongGradeLetters 0 to 12. The
-    ''' record needs at least thirteen values, or the later indexes fall outside str6.
+    ''' record needs at least thirteen values, or the later indexes fall outside marks.
     ''' </summary>
     Private Sub ShowFullGradeSet()
 
         'displays the marks for a subject's theoretical grades
-        Dim str4(), str6() As String
-        Dim strX As String = "theoryproposedmark"
-        str4 = Split(strX, "||")
-        str6 = Split(str4(0), "##")
+        Dim recordParts(), marks() As String
+        Dim record As String = "theoryproposedmark"
+        recordParts = Split(record, "||")
+        marks = Split(recordParts(0), "##")
 
         'first set
-        MinimumLabel.Text = "groupname0" & LongGradeLetters(0)
-        MaximumSpinEdit.Value = CDec(str6(0))
-        ExtraLabel.Text = "groupname0" & LongGradeLetters(1)
-        MinimumSpinEdit.Value = CDec(str6(1))
-        BonusLabel2.Text = "groupname0" & LongGradeLetters(2)
-        ExtraSpinEdit.Value = CDec(str6(2))
-        TotalLabel.Text = "groupname0" & LongGradeLetters(3)
-        BonusSpinEdit.Value = CDec(str6(3))
-        AverageLabel2.Text = "groupname0" & LongGradeLetters(4)
-        TotalSpinEdit.Value = CDec(str6(4))
+        CutoffLabel1.Text = "groupname0" & LongGradeLetters(0)
+        CutoffSpin1.Value = CDec(marks(0))
+        CutoffLabel2.Text = "groupname0" & LongGradeLetters(1)
+        CutoffSpin2.Value = CDec(marks(1))
+        CutoffLabel3.Text = "groupname0" & LongGradeLetters(2)
+        CutoffSpin3.Value = CDec(marks(2))
+        CutoffLabel4.Text = "groupname0" & LongGradeLetters(3)
+        CutoffSpin4.Value = CDec(marks(3))
+        CutoffLabel5.Text = "groupname0" & LongGradeLetters(4)
+        CutoffSpin5.Value = CDec(marks(4))
 
         'second set
-        TargetLabel.Text = "groupname0" & LongGradeLetters(5)
-        AverageSpinEdit.Value = CDec(str6(5))
-        ScoreLabel.Text = "groupname0" & LongGradeLetters(6)
-        TargetSpinEdit.Value = CDec(str6(6))
-        GradeTotalLabel.Text = "groupname0" & LongGradeLetters(7)
-        ScoreSpinEdit.Value = CDec(str6(7))
-        WeightLabel.Text = "groupname0" & LongGradeLetters(8)
-        GradeTotalSpinEdit.Value = CDec(str6(8))
-        PointsLabel.Text = "groupname0" & LongGradeLetters(9)
-        WeightSpinEdit.Value = CDec(str6(9))
-        HoursLabel.Text = "groupname0" & LongGradeLetters(10)
-        PointsSpinEdit.Value = CDec(str6(10))
-        CourseCountLabel.Text = "groupname0" & LongGradeLetters(11)
-        HoursSpinEdit.Value = CDec(str6(11))
-        TitleLabel3.Text = "groupname0" & LongGradeLetters(12)
-        CourseCountSpinEdit.Value = CDec(str6(12))
+        CutoffLabel6.Text = "groupname0" & LongGradeLetters(5)
+        CutoffSpin6.Value = CDec(marks(5))
+        CutoffLabel7.Text = "groupname0" & LongGradeLetters(6)
+        CutoffSpin7.Value = CDec(marks(6))
+        CutoffLabel8.Text = "groupname0" & LongGradeLetters(7)
+        CutoffSpin8.Value = CDec(marks(7))
+        CutoffLabel9.Text = "groupname0" & LongGradeLetters(8)
+        CutoffSpin9.Value = CDec(marks(8))
+        CutoffLabel10.Text = "groupname0" & LongGradeLetters(9)
+        CutoffSpin10.Value = CDec(marks(9))
+        CutoffLabel11.Text = "groupname0" & LongGradeLetters(10)
+        CutoffSpin11.Value = CDec(marks(10))
+        CutoffLabel12.Text = "groupname0" & LongGradeLetters(11)
+        CutoffSpin12.Value = CDec(marks(11))
+        CutoffLabel13.Text = "groupname0" & LongGradeLetters(12)
+        CutoffSpin13.Value = CDec(marks(12))
         ' Makes visible the second set that ShowShortGradeSet hides, so switching between the
         ' layouts always leaves the right editors showing.
-        TargetLabel.Visible = True
-        AverageSpinEdit.Visible = True
-        ScoreLabel.Visible = True
-        TargetSpinEdit.Visible = True
-        GradeTotalLabel.Visible = True
-        ScoreSpinEdit.Visible = True
-        WeightLabel.Visible = True
-        GradeTotalSpinEdit.Visible = True
-        PointsLabel.Visible = True
-        WeightSpinEdit.Visible = True
-        HoursLabel.Visible = True
-        PointsSpinEdit.Visible = True
-        CourseCountLabel.Visible = True
-        HoursSpinEdit.Visible = True
-        TitleLabel3.Visible = True
-        CourseCountSpinEdit.Visible = True
+        CutoffLabel6.Visible = True
+        CutoffSpin6.Visible = True
+        CutoffLabel7.Visible = True
+        CutoffSpin7.Visible = True
+        CutoffLabel8.Visible = True
+        CutoffSpin8.Visible = True
+        CutoffLabel9.Visible = True
+        CutoffSpin9.Visible = True
+        CutoffLabel10.Visible = True
+        CutoffSpin10.Visible = True
+        CutoffLabel11.Visible = True
+        CutoffSpin11.Visible = True
+        CutoffLabel12.Visible = True
+        CutoffSpin12.Visible = True
+        CutoffLabel13.Visible = True
+        CutoffSpin13.Visible = True
 
     End Sub
 
     ''' <summary>
-    ''' Rebuilds the record for the course at _classCount from the editors and stores it both in
+    ''' Rebuilds the record for the course at _conversionsClassIndex from the editors and stores it both in
     ''' GradeTexts and in the Notes column of that course's database row.
     ''' </summary>
-    Private Sub OnSaveGradesClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviousButton.Click
+    Private Sub OnSaveConversionsClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveConversionsButton.Click
 
-        'code to open up and save current values of all the achievements to the file name documented in the column notes
+        'rebuild the cutoff part of the class's Notes from the editors and save it
         Dim gradeClass As [Class]
-        Dim achievestring, filename As String
-        Dim subelements(), strY As String
-        achievestring = ""
-        filename = ""
+        Dim newScale, pointsPart As String
+        Dim oldScaleParts(), oldScale As String
+        newScale = ""
+        pointsPart = ""
         ' Falls back to AppOptions.DefaultGradeText when the course has no stored text. Either way
-        ' the text must contain "|", because element 1 after the split is taken as the file name.
-        If AppOptions.HasValue(GradeTexts(_classCount)) Then strY = GradeTexts(_classCount) Else strY = AppOptions.DefaultGradeText
-        subelements = Split(strY, "|")
-        filename = subelements(1)
+        ' the text must contain "|", because element 1 after the split is kept as the grade-point part.
+        If AppOptions.HasValue(GradeTexts(_conversionsClassIndex)) Then oldScale = GradeTexts(_conversionsClassIndex) Else oldScale = AppOptions.DefaultGradeText
+        oldScaleParts = Split(oldScale, "|")
+        pointsPart = oldScaleParts(1)
         'Now save the achievements
-        achievestring = achievestring & MaximumSpinEdit.Value & "," 'will contain each of the chievements for this one
-        achievestring = achievestring & MinimumSpinEdit.Value & ","
-        achievestring = achievestring & ExtraSpinEdit.Value & ","
-        achievestring = achievestring & BonusSpinEdit.Value & ","
-        achievestring = achievestring & TotalSpinEdit.Value & ","
-        If IncludeWeightedCheck.Checked = True Then 'using theoretical marks
-            achievestring = achievestring & AverageSpinEdit.Value & ","
-            achievestring = achievestring & TargetSpinEdit.Value & ","
-            achievestring = achievestring & ScoreSpinEdit.Value & ","
-            achievestring = achievestring & GradeTotalSpinEdit.Value & ","
-            achievestring = achievestring & WeightSpinEdit.Value & ","
-            achievestring = achievestring & PointsSpinEdit.Value & ","
-            achievestring = achievestring & HoursSpinEdit.Value & ","
-            achievestring = achievestring & CourseCountSpinEdit.Value & ","
+        newScale = newScale & CutoffSpin1.Value & "," 'will contain each of the chievements for this one
+        newScale = newScale & CutoffSpin2.Value & ","
+        newScale = newScale & CutoffSpin3.Value & ","
+        newScale = newScale & CutoffSpin4.Value & ","
+        newScale = newScale & CutoffSpin5.Value & ","
+        If ConversionsPlusMinusCheck.Checked = True Then 'thirteen values (plus and minus grades)
+            newScale = newScale & CutoffSpin6.Value & ","
+            newScale = newScale & CutoffSpin7.Value & ","
+            newScale = newScale & CutoffSpin8.Value & ","
+            newScale = newScale & CutoffSpin9.Value & ","
+            newScale = newScale & CutoffSpin10.Value & ","
+            newScale = newScale & CutoffSpin11.Value & ","
+            newScale = newScale & CutoffSpin12.Value & ","
+            newScale = newScale & CutoffSpin13.Value & ","
         End If
-        achievestring = Microsoft.VisualBasic.Left(achievestring, Len(achievestring) - 1) 'removes the last character
-        achievestring = achievestring & "|" & filename
+        newScale = Microsoft.VisualBasic.Left(newScale, Len(newScale) - 1) 'removes the last character
+        newScale = newScale & "|" & pointsPart
         'and save the collection of achievements first
-        GradeTexts.Add(achievestring, , , _classCount) 'and replaces the updated achievement collection into the correct spot in the collection
-        GradeTexts.Remove(_classCount) 'removes the un-updated item
+        GradeTexts.Add(newScale, , , _conversionsClassIndex) 'and replaces the updated achievement collection into the correct spot in the collection
+        GradeTexts.Remove(_conversionsClassIndex) 'removes the un-updated item
 
-        'Then save them in the table Achievement
+        'Then save them in the Notes column of the Classes table
         Dim db As New DataClassStudyMinderDataContext(App.AppConfig.Settings.studyminder_dataConnectionString)
         ' The row is found through ClassIds at the same index, so ClassIds, ClassNames and
         ' GradeTexts must stay aligned position for position.
-        gradeClass = (From cls In db.Classes Where cls.ID = CInt(ClassIds(_classCount)) Select cls).SingleOrDefault
+        gradeClass = (From cls In db.Classes Where cls.ID = CInt(ClassIds(_conversionsClassIndex)) Select cls).SingleOrDefault
         ' Notes is set from GradeTexts after the swap, so it receives the record just built.
-        gradeClass.Notes = GradeTexts(_classCount)
+        gradeClass.Notes = GradeTexts(_conversionsClassIndex)
         db.SubmitChanges()
         db.Dispose() 'disposes the database object as soon as it is finished with
 
         ' Clearing the flag and disabling the button means loading another course will not prompt
         ' until something changes again.
-        GradesChanged = False
-        PreviousButton.Enabled = False
+        ConversionsChanged = False
+        SaveConversionsButton.Enabled = False
 
         ' Setting this flag makes the closing handler recalculate letter grades, and it only does
         ' so after at least one save.
-        _isClosing = True 'a change has been made
+        _conversionsSaved = True 'a change has been made
 
     End Sub
 
-    Private Sub OnFormClosingPrompt(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub RegradeOnFormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' ApplyLetterGrades runs only when a save happened during this session; otherwise closing
         ' does no extra work.
-        If _isClosing = True Then
+        If _conversionsSaved = True Then
             'means a change has been made, need to update the class average
             ApplyLetterGrades()
         End If
 
     End Sub
 
-    Private Sub OnClassComboSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CourseCodeComboBox.SelectedIndexChanged
+    Private Sub OnWeightsClassChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WeightsClassComboBox.SelectedIndexChanged
 
         ApplyClassSelection()
 
@@ -242,18 +242,18 @@ Partial Public NotInheritable Class FormGPA
 
     ''' <summary>
     ''' Switches the form to the newly selected course code, first offering a prompt when edits
-    ''' tracked by ClassesChanged would be lost.
+    ''' tracked by WeightsChanged would be lost.
     ''' </summary>
     Private Sub ApplyClassSelection()
 
         ' code to change achievement information for each subject - to set the correct achievements for each year in each subject
         'the gpa for that subject follows
-        If _isUpdating = True Then 'in response to a programmatic change to the combo box index value
-            _isUpdating = False
+        If _weightsUpdating = True Then 'in response to a programmatic change to the combo box index value
+            _weightsUpdating = False
             Exit Sub
         End If
 
-        If ClassesChanged = True Then '-means the previous entry has been changed - check to save or not
+        If WeightsChanged = True Then '-means the previous entry has been changed - check to save or not
             Dim message, caption As String
             Dim buttons As MessageBoxButtons
             Dim result As DialogResult
@@ -266,143 +266,143 @@ Partial Public NotInheritable Class FormGPA
 
             'Act on the result
             If result = System.Windows.Forms.DialogResult.Yes Then 'saving the current state
-                ' _selectedIndex2 still names the course shown, so its edits are saved before going forward.
-                If _selectedIndex2 > 0 Then SaveButtonClick(CalculateButton, EventArgs.Empty)
+                ' _weightsClassIndex still names the course shown, so its edits are saved before going forward.
+                If _weightsClassIndex > 0 Then OnSaveWeightsClick(SaveWeightsButton, EventArgs.Empty)
             Else
                 'they've chosen to not save, so overwrite the current page back to where it was before clicking
-                _isUpdating = True
-                CourseCodeComboBox.SelectedIndex = _selectedIndex 'resets the referer back to its original value
-                _isUpdating = False
+                _weightsUpdating = True
+                WeightsClassComboBox.SelectedIndex = _weightsComboIndex 'resets the referer back to its original value
+                _weightsUpdating = False
                 Exit Sub
             End If
         End If
 
-        ' _selectedIndex keeps the last accepted index, and a declined switch restores it.
-        _selectedIndex = CourseCodeComboBox.SelectedIndex 'updates the calling variable so next time this point is reached, it calls the current index
+        ' _weightsComboIndex keeps the last accepted index, and a declined switch restores it.
+        _weightsComboIndex = WeightsClassComboBox.SelectedIndex 'updates the calling variable so next time this point is reached, it calls the current index
 
         ' now set up page for next page
-        SelectCourseIndex()
+        LoadWeightsClass()
         ' A freshly loaded course starts unchanged, so the Calculate button stays disabled until
         ' an edit is made.
-        ClassesChanged = False
-        CalculateButton.Enabled = False
+        WeightsChanged = False
+        SaveWeightsButton.Enabled = False
 
     End Sub
 
     ''' <summary>
     ''' Reloads the current course when the grade mode is toggled by the user, and marks it changed.
-    ''' A programmatic toggle made with _isUpdating set is skipped once.
+    ''' A programmatic toggle made with _weightsUpdating set is skipped once.
     ''' </summary>
-    Private Sub OnGradeEditStarted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailedCheck.CheckedChanged
+    Private Sub OnWeightsPlusMinusChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WeightsPlusMinusCheck.CheckedChanged
 
-        If _isUpdating = True Then 'in response to a programmatic change to the combo box index value
-            _isUpdating = False
+        If _weightsUpdating = True Then 'in response to a programmatic change to the combo box index value
+            _weightsUpdating = False
             Exit Sub
         End If
-        ApplyCurrentCourse()
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        ApplyWeightsPlusMinus()
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 
     ''' <summary>
-    ''' Each of the eleven GradeEdit handlers only marks the course as changed and enables
-    ''' Calculate. ClassesChanged is what makes ApplyClassSelection prompt before switching courses.
+    ''' Each of the eleven OnGradeFieldChanged handlers only marks the course as changed and enables
+    ''' SaveWeightsButton. WeightsChanged is what makes ApplyClassSelection prompt before switching courses.
     ''' </summary>
-    Private Sub OnGradeFieldChanged01(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreditsSpinEdit.EditValueChanged
+    Private Sub OnGradeFieldChanged01(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradePointSpin1.EditValueChanged
 
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 
     ''' <summary>
-    ''' Same as GradeEdit01: marks the course changed so a course switch prompts first.
+    ''' Same as OnGradeFieldChanged01: marks the course changed so a course switch prompts first.
     ''' </summary>
-    Private Sub OnGradeFieldChanged02(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin1.EditValueChanged
+    Private Sub OnGradeFieldChanged02(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradePointSpin2.EditValueChanged
 
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 
     ''' <summary>
-    ''' Same pattern for GradeEdit03.
+    ''' Same pattern for GradePointSpin3.
     ''' </summary>
-    Private Sub OnGradeFieldChanged03(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BonusSpin.EditValueChanged
+    Private Sub OnGradeFieldChanged03(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradePointSpin3.EditValueChanged
 
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 
     ''' <summary>
-    ''' Same pattern for GradeEdit04.
+    ''' Same pattern for GradePointSpin4.
     ''' </summary>
-    Private Sub OnGradeFieldChanged04(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin3.EditValueChanged
+    Private Sub OnGradeFieldChanged04(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradePointSpin4.EditValueChanged
 
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 
     ''' <summary>
-    ''' Same pattern for GradeEdit05.
+    ''' Same pattern for GradePointSpin5.
     ''' </summary>
-    Private Sub OnGradeFieldChanged05(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin4.EditValueChanged
+    Private Sub OnGradeFieldChanged05(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradePointSpin5.EditValueChanged
 
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 
     ''' <summary>
-    ''' Same pattern for GradeEdit06.
+    ''' Same pattern for GradePointSpin6.
     ''' </summary>
-    Private Sub OnGradeFieldChanged06(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin5.EditValueChanged
+    Private Sub OnGradeFieldChanged06(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradePointSpin6.EditValueChanged
 
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 
     ''' <summary>
-    ''' Same pattern for GradeEdit07.
+    ''' Same pattern for GradePointSpin7.
     ''' </summary>
-    Private Sub OnGradeFieldChanged07(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin6.EditValueChanged
+    Private Sub OnGradeFieldChanged07(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradePointSpin7.EditValueChanged
 
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 
     ''' <summary>
-    ''' Same pattern for GradeEdit08.
+    ''' Same pattern for GradePointSpin8.
     ''' </summary>
-    Private Sub OnGradeFieldChanged08(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExamWeightSpin.EditValueChanged
+    Private Sub OnGradeFieldChanged08(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradePointSpin8.EditValueChanged
 
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 
     ''' <summary>
-    ''' Same pattern for GradeEdit09.
+    ''' Same pattern for GradePointSpin9.
     ''' </summary>
-    Private Sub OnGradeFieldChanged09(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin8.EditValueChanged
+    Private Sub OnGradeFieldChanged09(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradePointSpin9.EditValueChanged
 
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 
     ''' <summary>
-    ''' Same pattern for GradeEdit10.
+    ''' Same pattern for GradePointSpin10.
     ''' </summary>
-    Private Sub OnGradeFieldChanged10(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin9.EditValueChanged
+    Private Sub OnGradeFieldChanged10(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradePointSpin10.EditValueChanged
 
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 
@@ -410,10 +410,10 @@ Partial Public NotInheritable Class FormGPA
     ''' Last of the eleven change handlers, the same as the others; a new grade editor needs its own
     ''' handler like these to trigger the unsaved-changes prompt.
     ''' </summary>
-    Private Sub OnGradeFieldChanged11(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradeSpin10.EditValueChanged
+    Private Sub OnGradeFieldChanged11(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradePointSpin11.EditValueChanged
 
-        ClassesChanged = True
-        CalculateButton.Enabled = True
+        WeightsChanged = True
+        SaveWeightsButton.Enabled = True
 
     End Sub
 

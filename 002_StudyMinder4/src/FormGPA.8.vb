@@ -8,405 +8,405 @@ Partial Public NotInheritable Class FormGPA
     Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()
         Me.MainTabControl = New DevExpress.XtraTab.XtraTabControl()
-        Me.InfoTabPage = New DevExpress.XtraTab.XtraTabPage()
-        Me.CoursesTabPage = New DevExpress.XtraTab.XtraTabPage()
-        Me.CalculatorTabPage = New DevExpress.XtraTab.XtraTabPage()
+        Me.GpaTabPage = New DevExpress.XtraTab.XtraTabPage()
+        Me.ConversionsTabPage = New DevExpress.XtraTab.XtraTabPage()
+        Me.WeightsTabPage = New DevExpress.XtraTab.XtraTabPage()
         Me.HelpLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.MaximumLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.NameTextEdit = New DevExpress.XtraEditors.TextEdit()
-        Me.NameLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.ClassCountBox = New DevExpress.XtraEditors.TextEdit()
-        Me.StatusLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.RemarksTextEdit = New DevExpress.XtraEditors.TextEdit()
-        Me.SummaryLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.StudyTimeLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.StudyTimeBox = New DevExpress.XtraEditors.TextEdit()
+        Me.ItemCountLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.ItemCountBox = New DevExpress.XtraEditors.TextEdit()
+        Me.TotalCreditsLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.TotalCreditsBox = New DevExpress.XtraEditors.TextEdit()
+        Me.GpaLabel = New DevExpress.XtraEditors.LabelControl()
         Me.AverageBox = New DevExpress.XtraEditors.TextEdit()
-        Me.CourseComboBox = New DevExpress.XtraEditors.ComboBoxEdit()
-        Me.IncludeWeightedCheck = New DevExpress.XtraEditors.CheckEdit()
-        Me.HintLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.MinimumLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.MaximumSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.ExtraLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.MinimumSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.BonusLabel2 = New DevExpress.XtraEditors.LabelControl()
-        Me.ExtraSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.TotalLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.BonusSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.AverageLabel2 = New DevExpress.XtraEditors.LabelControl()
-        Me.TotalSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.TargetLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.AverageSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.ScoreLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.TargetSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.GradeTotalLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.ScoreSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.WeightLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.GradeTotalSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.PointsLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.WeightSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.HoursLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.PointsSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.CourseCountLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.HoursSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.TitleLabel3 = New DevExpress.XtraEditors.LabelControl()
-        Me.CourseCountSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.PreviousButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.LoadRecordButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.CourseCodeComboBox = New DevExpress.XtraEditors.ComboBoxEdit()
-        Me.DetailedCheck = New DevExpress.XtraEditors.CheckEdit()
-        Me.InfoLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.GradeLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.CreditsSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.BonusLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.GradeSpin1 = New DevExpress.XtraEditors.SpinEdit()
-        Me.GradeLabel2 = New DevExpress.XtraEditors.LabelControl()
-        Me.BonusSpin = New DevExpress.XtraEditors.SpinEdit()
-        Me.GradeLabel32 = New DevExpress.XtraEditors.LabelControl()
-        Me.GradeSpin3 = New DevExpress.XtraEditors.SpinEdit()
-        Me.GradeLabel4 = New DevExpress.XtraEditors.LabelControl()
-        Me.GradeSpin4 = New DevExpress.XtraEditors.SpinEdit()
-        Me.GradeLabel5 = New DevExpress.XtraEditors.LabelControl()
-        Me.GradeSpin5 = New DevExpress.XtraEditors.SpinEdit()
-        Me.ExamWeightLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.GradeSpin6 = New DevExpress.XtraEditors.SpinEdit()
-        Me.GradeLabel7 = New DevExpress.XtraEditors.LabelControl()
-        Me.ExamWeightSpin = New DevExpress.XtraEditors.SpinEdit()
-        Me.GradeLabel8 = New DevExpress.XtraEditors.LabelControl()
-        Me.GradeSpin8 = New DevExpress.XtraEditors.SpinEdit()
-        Me.GradeLabel9 = New DevExpress.XtraEditors.LabelControl()
-        Me.GradeSpin9 = New DevExpress.XtraEditors.SpinEdit()
-        Me.GradeLabel10 = New DevExpress.XtraEditors.LabelControl()
-        Me.GradeSpin10 = New DevExpress.XtraEditors.SpinEdit()
-        Me.CreditHoursLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.GradeSpin11 = New DevExpress.XtraEditors.SpinEdit()
-        Me.ClassLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.CreditHoursSpin = New DevExpress.XtraEditors.SpinEdit()
-        Me.CalculateButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.ResetButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.ConversionsClassComboBox = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.ConversionsPlusMinusCheck = New DevExpress.XtraEditors.CheckEdit()
+        Me.ConversionsHelpLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffLabel1 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin1 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel2 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin2 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel3 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin3 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel4 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin4 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel5 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin5 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel6 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin6 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel7 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin7 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel8 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin8 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel9 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin9 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel10 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin10 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel11 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin11 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel12 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin12 = New DevExpress.XtraEditors.SpinEdit()
+        Me.CutoffLabel13 = New DevExpress.XtraEditors.LabelControl()
+        Me.CutoffSpin13 = New DevExpress.XtraEditors.SpinEdit()
+        Me.SaveConversionsButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.ConversionsDefaultsButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.WeightsClassComboBox = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.WeightsPlusMinusCheck = New DevExpress.XtraEditors.CheckEdit()
+        Me.WeightsHelpLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointLabel1 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin1 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel2 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin2 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel3 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin3 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel4 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin4 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel5 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin5 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel6 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin6 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel7 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin7 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel8 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin8 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel9 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin9 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel10 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin10 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel11 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin11 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel12 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin12 = New DevExpress.XtraEditors.SpinEdit()
+        Me.GradePointLabel13 = New DevExpress.XtraEditors.LabelControl()
+        Me.GradePointSpin13 = New DevExpress.XtraEditors.SpinEdit()
+        Me.SaveWeightsButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.WeightsDefaultsButton = New DevExpress.XtraEditors.SimpleButton()
         Me.CloseButton = New DevExpress.XtraEditors.SimpleButton()
         Me.MainTabControl.SuspendLayout()
         Me.SuspendLayout()
         Me.MainTabControl.Location = New System.Drawing.Point(12, 12)
         Me.MainTabControl.Name = "MainTabControl"
         Me.MainTabControl.Size = New System.Drawing.Size(480, 350)
-        Me.MainTabControl.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.InfoTabPage, Me.CoursesTabPage, Me.CalculatorTabPage})
+        Me.MainTabControl.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.GpaTabPage, Me.ConversionsTabPage, Me.WeightsTabPage})
         '
-        'InfoTabPage
+        'GpaTabPage
         '
-        Me.InfoTabPage.Controls.Add(Me.HelpLabel)
-        Me.InfoTabPage.Controls.Add(Me.MaximumLabel)
-        Me.InfoTabPage.Controls.Add(Me.NameTextEdit)
-        Me.InfoTabPage.Controls.Add(Me.NameLabel)
-        Me.InfoTabPage.Controls.Add(Me.ClassCountBox)
-        Me.InfoTabPage.Controls.Add(Me.StatusLabel)
-        Me.InfoTabPage.Controls.Add(Me.RemarksTextEdit)
-        Me.InfoTabPage.Controls.Add(Me.SummaryLabel)
-        Me.InfoTabPage.Controls.Add(Me.AverageBox)
-        Me.InfoTabPage.Name = "InfoTabPage"
-        Me.InfoTabPage.Text = "GPA"
+        Me.GpaTabPage.Controls.Add(Me.HelpLabel)
+        Me.GpaTabPage.Controls.Add(Me.StudyTimeLabel)
+        Me.GpaTabPage.Controls.Add(Me.StudyTimeBox)
+        Me.GpaTabPage.Controls.Add(Me.ItemCountLabel)
+        Me.GpaTabPage.Controls.Add(Me.ItemCountBox)
+        Me.GpaTabPage.Controls.Add(Me.TotalCreditsLabel)
+        Me.GpaTabPage.Controls.Add(Me.TotalCreditsBox)
+        Me.GpaTabPage.Controls.Add(Me.GpaLabel)
+        Me.GpaTabPage.Controls.Add(Me.AverageBox)
+        Me.GpaTabPage.Name = "InfoTabPage"
+        Me.GpaTabPage.Text = "GPA"
         Me.HelpLabel.Location = New System.Drawing.Point(440, 12)
         Me.HelpLabel.Name = "HelpLabel"
         Me.HelpLabel.Size = New System.Drawing.Size(20, 13)
         Me.HelpLabel.Text = "?"
-        Me.MaximumLabel.Location = New System.Drawing.Point(12, 45)
-        Me.MaximumLabel.Name = "MaximumLabel"
-        Me.MaximumLabel.Size = New System.Drawing.Size(100, 13)
-        Me.MaximumLabel.Text = "Study time"
-        Me.NameTextEdit.Location = New System.Drawing.Point(130, 42)
-        Me.NameTextEdit.Name = "NameTextEdit"
-        Me.NameTextEdit.Size = New System.Drawing.Size(100, 20)
-        Me.NameTextEdit.Properties.ReadOnly = True
-        Me.NameLabel.Location = New System.Drawing.Point(12, 75)
-        Me.NameLabel.Name = "NameLabel"
-        Me.NameLabel.Size = New System.Drawing.Size(100, 13)
-        Me.NameLabel.Text = "Items"
-        Me.ClassCountBox.Location = New System.Drawing.Point(130, 72)
-        Me.ClassCountBox.Name = "ClassCountBox"
-        Me.ClassCountBox.Size = New System.Drawing.Size(100, 20)
-        Me.ClassCountBox.Properties.ReadOnly = True
-        Me.StatusLabel.Location = New System.Drawing.Point(12, 105)
-        Me.StatusLabel.Name = "StatusLabel"
-        Me.StatusLabel.Size = New System.Drawing.Size(100, 13)
-        Me.StatusLabel.Text = "Credits"
-        Me.RemarksTextEdit.Location = New System.Drawing.Point(130, 102)
-        Me.RemarksTextEdit.Name = "RemarksTextEdit"
-        Me.RemarksTextEdit.Size = New System.Drawing.Size(100, 20)
-        Me.RemarksTextEdit.Properties.ReadOnly = True
-        Me.SummaryLabel.Location = New System.Drawing.Point(12, 135)
-        Me.SummaryLabel.Name = "SummaryLabel"
-        Me.SummaryLabel.Size = New System.Drawing.Size(100, 13)
-        Me.SummaryLabel.Text = "GPA"
+        Me.StudyTimeLabel.Location = New System.Drawing.Point(12, 45)
+        Me.StudyTimeLabel.Name = "MaximumLabel"
+        Me.StudyTimeLabel.Size = New System.Drawing.Size(100, 13)
+        Me.StudyTimeLabel.Text = "Study time"
+        Me.StudyTimeBox.Location = New System.Drawing.Point(130, 42)
+        Me.StudyTimeBox.Name = "NameTextEdit"
+        Me.StudyTimeBox.Size = New System.Drawing.Size(100, 20)
+        Me.StudyTimeBox.Properties.ReadOnly = True
+        Me.ItemCountLabel.Location = New System.Drawing.Point(12, 75)
+        Me.ItemCountLabel.Name = "NameLabel"
+        Me.ItemCountLabel.Size = New System.Drawing.Size(100, 13)
+        Me.ItemCountLabel.Text = "Items"
+        Me.ItemCountBox.Location = New System.Drawing.Point(130, 72)
+        Me.ItemCountBox.Name = "ClassCountBox"
+        Me.ItemCountBox.Size = New System.Drawing.Size(100, 20)
+        Me.ItemCountBox.Properties.ReadOnly = True
+        Me.TotalCreditsLabel.Location = New System.Drawing.Point(12, 105)
+        Me.TotalCreditsLabel.Name = "StatusLabel"
+        Me.TotalCreditsLabel.Size = New System.Drawing.Size(100, 13)
+        Me.TotalCreditsLabel.Text = "Credits"
+        Me.TotalCreditsBox.Location = New System.Drawing.Point(130, 102)
+        Me.TotalCreditsBox.Name = "RemarksTextEdit"
+        Me.TotalCreditsBox.Size = New System.Drawing.Size(100, 20)
+        Me.TotalCreditsBox.Properties.ReadOnly = True
+        Me.GpaLabel.Location = New System.Drawing.Point(12, 135)
+        Me.GpaLabel.Name = "SummaryLabel"
+        Me.GpaLabel.Size = New System.Drawing.Size(100, 13)
+        Me.GpaLabel.Text = "GPA"
         Me.AverageBox.Location = New System.Drawing.Point(130, 132)
         Me.AverageBox.Name = "AverageBox"
         Me.AverageBox.Size = New System.Drawing.Size(100, 20)
         Me.AverageBox.Properties.ReadOnly = True
         '
-        'CoursesTabPage
+        'ConversionsTabPage
         '
-        Me.CoursesTabPage.Controls.Add(Me.CourseComboBox)
-        Me.CoursesTabPage.Controls.Add(Me.IncludeWeightedCheck)
-        Me.CoursesTabPage.Controls.Add(Me.HintLabel)
-        Me.CoursesTabPage.Controls.Add(Me.MinimumLabel)
-        Me.CoursesTabPage.Controls.Add(Me.MaximumSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.ExtraLabel)
-        Me.CoursesTabPage.Controls.Add(Me.MinimumSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.BonusLabel2)
-        Me.CoursesTabPage.Controls.Add(Me.ExtraSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.TotalLabel)
-        Me.CoursesTabPage.Controls.Add(Me.BonusSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.AverageLabel2)
-        Me.CoursesTabPage.Controls.Add(Me.TotalSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.TargetLabel)
-        Me.CoursesTabPage.Controls.Add(Me.AverageSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.ScoreLabel)
-        Me.CoursesTabPage.Controls.Add(Me.TargetSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.GradeTotalLabel)
-        Me.CoursesTabPage.Controls.Add(Me.ScoreSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.WeightLabel)
-        Me.CoursesTabPage.Controls.Add(Me.GradeTotalSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.PointsLabel)
-        Me.CoursesTabPage.Controls.Add(Me.WeightSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.HoursLabel)
-        Me.CoursesTabPage.Controls.Add(Me.PointsSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.CourseCountLabel)
-        Me.CoursesTabPage.Controls.Add(Me.HoursSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.TitleLabel3)
-        Me.CoursesTabPage.Controls.Add(Me.CourseCountSpinEdit)
-        Me.CoursesTabPage.Controls.Add(Me.PreviousButton)
-        Me.CoursesTabPage.Controls.Add(Me.LoadRecordButton)
-        Me.CoursesTabPage.Name = "CoursesTabPage"
-        Me.CoursesTabPage.Text = "Conversions"
-        Me.CourseComboBox.Location = New System.Drawing.Point(12, 12)
-        Me.CourseComboBox.Name = "CourseComboBox"
-        Me.CourseComboBox.Size = New System.Drawing.Size(200, 20)
-        Me.CourseComboBox.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
-        Me.IncludeWeightedCheck.Location = New System.Drawing.Point(225, 12)
-        Me.IncludeWeightedCheck.Name = "IncludeWeightedCheck"
-        Me.IncludeWeightedCheck.Size = New System.Drawing.Size(180, 20)
-        Me.IncludeWeightedCheck.Text = "Plus and minus grades"
-        Me.HintLabel.Location = New System.Drawing.Point(440, 12)
-        Me.HintLabel.Name = "HintLabel"
-        Me.HintLabel.Size = New System.Drawing.Size(20, 13)
-        Me.HintLabel.Text = "?"
-        Me.MinimumLabel.Location = New System.Drawing.Point(12, 48)
-        Me.MinimumLabel.Name = "MinimumLabel"
-        Me.MinimumLabel.Size = New System.Drawing.Size(100, 13)
-        Me.MaximumSpinEdit.Location = New System.Drawing.Point(120, 45)
-        Me.MaximumSpinEdit.Name = "MaximumSpinEdit"
-        Me.MaximumSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.ExtraLabel.Location = New System.Drawing.Point(12, 78)
-        Me.ExtraLabel.Name = "ExtraLabel"
-        Me.ExtraLabel.Size = New System.Drawing.Size(100, 13)
-        Me.MinimumSpinEdit.Location = New System.Drawing.Point(120, 75)
-        Me.MinimumSpinEdit.Name = "MinimumSpinEdit"
-        Me.MinimumSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.BonusLabel2.Location = New System.Drawing.Point(12, 108)
-        Me.BonusLabel2.Name = "BonusLabel2"
-        Me.BonusLabel2.Size = New System.Drawing.Size(100, 13)
-        Me.ExtraSpinEdit.Location = New System.Drawing.Point(120, 105)
-        Me.ExtraSpinEdit.Name = "ExtraSpinEdit"
-        Me.ExtraSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.TotalLabel.Location = New System.Drawing.Point(12, 138)
-        Me.TotalLabel.Name = "TotalLabel"
-        Me.TotalLabel.Size = New System.Drawing.Size(100, 13)
-        Me.BonusSpinEdit.Location = New System.Drawing.Point(120, 135)
-        Me.BonusSpinEdit.Name = "BonusSpinEdit"
-        Me.BonusSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.AverageLabel2.Location = New System.Drawing.Point(12, 168)
-        Me.AverageLabel2.Name = "AverageLabel2"
-        Me.AverageLabel2.Size = New System.Drawing.Size(100, 13)
-        Me.TotalSpinEdit.Location = New System.Drawing.Point(120, 165)
-        Me.TotalSpinEdit.Name = "TotalSpinEdit"
-        Me.TotalSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.TargetLabel.Location = New System.Drawing.Point(12, 198)
-        Me.TargetLabel.Name = "TargetLabel"
-        Me.TargetLabel.Size = New System.Drawing.Size(100, 13)
-        Me.AverageSpinEdit.Location = New System.Drawing.Point(120, 195)
-        Me.AverageSpinEdit.Name = "AverageSpinEdit"
-        Me.AverageSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.ScoreLabel.Location = New System.Drawing.Point(12, 228)
-        Me.ScoreLabel.Name = "ScoreLabel"
-        Me.ScoreLabel.Size = New System.Drawing.Size(100, 13)
-        Me.TargetSpinEdit.Location = New System.Drawing.Point(120, 225)
-        Me.TargetSpinEdit.Name = "TargetSpinEdit"
-        Me.TargetSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.GradeTotalLabel.Location = New System.Drawing.Point(242, 48)
-        Me.GradeTotalLabel.Name = "GradeTotalLabel"
-        Me.GradeTotalLabel.Size = New System.Drawing.Size(100, 13)
-        Me.ScoreSpinEdit.Location = New System.Drawing.Point(350, 45)
-        Me.ScoreSpinEdit.Name = "ScoreSpinEdit"
-        Me.ScoreSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.WeightLabel.Location = New System.Drawing.Point(242, 78)
-        Me.WeightLabel.Name = "WeightLabel"
-        Me.WeightLabel.Size = New System.Drawing.Size(100, 13)
-        Me.GradeTotalSpinEdit.Location = New System.Drawing.Point(350, 75)
-        Me.GradeTotalSpinEdit.Name = "GradeTotalSpinEdit"
-        Me.GradeTotalSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.PointsLabel.Location = New System.Drawing.Point(242, 108)
-        Me.PointsLabel.Name = "PointsLabel"
-        Me.PointsLabel.Size = New System.Drawing.Size(100, 13)
-        Me.WeightSpinEdit.Location = New System.Drawing.Point(350, 105)
-        Me.WeightSpinEdit.Name = "WeightSpinEdit"
-        Me.WeightSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.HoursLabel.Location = New System.Drawing.Point(242, 138)
-        Me.HoursLabel.Name = "HoursLabel"
-        Me.HoursLabel.Size = New System.Drawing.Size(100, 13)
-        Me.PointsSpinEdit.Location = New System.Drawing.Point(350, 135)
-        Me.PointsSpinEdit.Name = "PointsSpinEdit"
-        Me.PointsSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.CourseCountLabel.Location = New System.Drawing.Point(242, 168)
-        Me.CourseCountLabel.Name = "CourseCountLabel"
-        Me.CourseCountLabel.Size = New System.Drawing.Size(100, 13)
-        Me.HoursSpinEdit.Location = New System.Drawing.Point(350, 165)
-        Me.HoursSpinEdit.Name = "HoursSpinEdit"
-        Me.HoursSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.TitleLabel3.Location = New System.Drawing.Point(242, 198)
-        Me.TitleLabel3.Name = "TitleLabel3"
-        Me.TitleLabel3.Size = New System.Drawing.Size(100, 13)
-        Me.CourseCountSpinEdit.Location = New System.Drawing.Point(350, 195)
-        Me.CourseCountSpinEdit.Name = "CourseCountSpinEdit"
-        Me.CourseCountSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.PreviousButton.Location = New System.Drawing.Point(12, 270)
-        Me.PreviousButton.Name = "PreviousButton"
-        Me.PreviousButton.Size = New System.Drawing.Size(75, 23)
-        Me.PreviousButton.Text = "Save"
-        Me.LoadRecordButton.Location = New System.Drawing.Point(95, 270)
-        Me.LoadRecordButton.Name = "LoadRecordButton"
-        Me.LoadRecordButton.Size = New System.Drawing.Size(75, 23)
-        Me.LoadRecordButton.Text = "Defaults"
+        Me.ConversionsTabPage.Controls.Add(Me.ConversionsClassComboBox)
+        Me.ConversionsTabPage.Controls.Add(Me.ConversionsPlusMinusCheck)
+        Me.ConversionsTabPage.Controls.Add(Me.ConversionsHelpLabel)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel1)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin1)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel2)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin2)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel3)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin3)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel4)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin4)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel5)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin5)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel6)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin6)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel7)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin7)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel8)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin8)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel9)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin9)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel10)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin10)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel11)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin11)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel12)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin12)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel13)
+        Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin13)
+        Me.ConversionsTabPage.Controls.Add(Me.SaveConversionsButton)
+        Me.ConversionsTabPage.Controls.Add(Me.ConversionsDefaultsButton)
+        Me.ConversionsTabPage.Name = "CoursesTabPage"
+        Me.ConversionsTabPage.Text = "Conversions"
+        Me.ConversionsClassComboBox.Location = New System.Drawing.Point(12, 12)
+        Me.ConversionsClassComboBox.Name = "CourseComboBox"
+        Me.ConversionsClassComboBox.Size = New System.Drawing.Size(200, 20)
+        Me.ConversionsClassComboBox.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
+        Me.ConversionsPlusMinusCheck.Location = New System.Drawing.Point(225, 12)
+        Me.ConversionsPlusMinusCheck.Name = "IncludeWeightedCheck"
+        Me.ConversionsPlusMinusCheck.Size = New System.Drawing.Size(180, 20)
+        Me.ConversionsPlusMinusCheck.Text = "Plus and minus grades"
+        Me.ConversionsHelpLabel.Location = New System.Drawing.Point(440, 12)
+        Me.ConversionsHelpLabel.Name = "HintLabel"
+        Me.ConversionsHelpLabel.Size = New System.Drawing.Size(20, 13)
+        Me.ConversionsHelpLabel.Text = "?"
+        Me.CutoffLabel1.Location = New System.Drawing.Point(12, 48)
+        Me.CutoffLabel1.Name = "MinimumLabel"
+        Me.CutoffLabel1.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin1.Location = New System.Drawing.Point(120, 45)
+        Me.CutoffSpin1.Name = "MaximumSpinEdit"
+        Me.CutoffSpin1.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel2.Location = New System.Drawing.Point(12, 78)
+        Me.CutoffLabel2.Name = "ExtraLabel"
+        Me.CutoffLabel2.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin2.Location = New System.Drawing.Point(120, 75)
+        Me.CutoffSpin2.Name = "MinimumSpinEdit"
+        Me.CutoffSpin2.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel3.Location = New System.Drawing.Point(12, 108)
+        Me.CutoffLabel3.Name = "BonusLabel2"
+        Me.CutoffLabel3.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin3.Location = New System.Drawing.Point(120, 105)
+        Me.CutoffSpin3.Name = "ExtraSpinEdit"
+        Me.CutoffSpin3.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel4.Location = New System.Drawing.Point(12, 138)
+        Me.CutoffLabel4.Name = "TotalLabel"
+        Me.CutoffLabel4.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin4.Location = New System.Drawing.Point(120, 135)
+        Me.CutoffSpin4.Name = "BonusSpinEdit"
+        Me.CutoffSpin4.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel5.Location = New System.Drawing.Point(12, 168)
+        Me.CutoffLabel5.Name = "AverageLabel2"
+        Me.CutoffLabel5.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin5.Location = New System.Drawing.Point(120, 165)
+        Me.CutoffSpin5.Name = "TotalSpinEdit"
+        Me.CutoffSpin5.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel6.Location = New System.Drawing.Point(12, 198)
+        Me.CutoffLabel6.Name = "TargetLabel"
+        Me.CutoffLabel6.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin6.Location = New System.Drawing.Point(120, 195)
+        Me.CutoffSpin6.Name = "AverageSpinEdit"
+        Me.CutoffSpin6.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel7.Location = New System.Drawing.Point(12, 228)
+        Me.CutoffLabel7.Name = "ScoreLabel"
+        Me.CutoffLabel7.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin7.Location = New System.Drawing.Point(120, 225)
+        Me.CutoffSpin7.Name = "TargetSpinEdit"
+        Me.CutoffSpin7.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel8.Location = New System.Drawing.Point(242, 48)
+        Me.CutoffLabel8.Name = "GradeTotalLabel"
+        Me.CutoffLabel8.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin8.Location = New System.Drawing.Point(350, 45)
+        Me.CutoffSpin8.Name = "ScoreSpinEdit"
+        Me.CutoffSpin8.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel9.Location = New System.Drawing.Point(242, 78)
+        Me.CutoffLabel9.Name = "WeightLabel"
+        Me.CutoffLabel9.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin9.Location = New System.Drawing.Point(350, 75)
+        Me.CutoffSpin9.Name = "GradeTotalSpinEdit"
+        Me.CutoffSpin9.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel10.Location = New System.Drawing.Point(242, 108)
+        Me.CutoffLabel10.Name = "PointsLabel"
+        Me.CutoffLabel10.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin10.Location = New System.Drawing.Point(350, 105)
+        Me.CutoffSpin10.Name = "WeightSpinEdit"
+        Me.CutoffSpin10.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel11.Location = New System.Drawing.Point(242, 138)
+        Me.CutoffLabel11.Name = "HoursLabel"
+        Me.CutoffLabel11.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin11.Location = New System.Drawing.Point(350, 135)
+        Me.CutoffSpin11.Name = "PointsSpinEdit"
+        Me.CutoffSpin11.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel12.Location = New System.Drawing.Point(242, 168)
+        Me.CutoffLabel12.Name = "CourseCountLabel"
+        Me.CutoffLabel12.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin12.Location = New System.Drawing.Point(350, 165)
+        Me.CutoffSpin12.Name = "HoursSpinEdit"
+        Me.CutoffSpin12.Size = New System.Drawing.Size(80, 20)
+        Me.CutoffLabel13.Location = New System.Drawing.Point(242, 198)
+        Me.CutoffLabel13.Name = "TitleLabel3"
+        Me.CutoffLabel13.Size = New System.Drawing.Size(100, 13)
+        Me.CutoffSpin13.Location = New System.Drawing.Point(350, 195)
+        Me.CutoffSpin13.Name = "CourseCountSpinEdit"
+        Me.CutoffSpin13.Size = New System.Drawing.Size(80, 20)
+        Me.SaveConversionsButton.Location = New System.Drawing.Point(12, 270)
+        Me.SaveConversionsButton.Name = "PreviousButton"
+        Me.SaveConversionsButton.Size = New System.Drawing.Size(75, 23)
+        Me.SaveConversionsButton.Text = "Save"
+        Me.ConversionsDefaultsButton.Location = New System.Drawing.Point(95, 270)
+        Me.ConversionsDefaultsButton.Name = "LoadRecordButton"
+        Me.ConversionsDefaultsButton.Size = New System.Drawing.Size(75, 23)
+        Me.ConversionsDefaultsButton.Text = "Defaults"
         '
-        'CalculatorTabPage
+        'WeightsTabPage
         '
-        Me.CalculatorTabPage.Controls.Add(Me.CourseCodeComboBox)
-        Me.CalculatorTabPage.Controls.Add(Me.DetailedCheck)
-        Me.CalculatorTabPage.Controls.Add(Me.InfoLabel)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeLabel)
-        Me.CalculatorTabPage.Controls.Add(Me.CreditsSpinEdit)
-        Me.CalculatorTabPage.Controls.Add(Me.BonusLabel)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeSpin1)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeLabel2)
-        Me.CalculatorTabPage.Controls.Add(Me.BonusSpin)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeLabel32)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeSpin3)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeLabel4)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeSpin4)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeLabel5)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeSpin5)
-        Me.CalculatorTabPage.Controls.Add(Me.ExamWeightLabel)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeSpin6)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeLabel7)
-        Me.CalculatorTabPage.Controls.Add(Me.ExamWeightSpin)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeLabel8)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeSpin8)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeLabel9)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeSpin9)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeLabel10)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeSpin10)
-        Me.CalculatorTabPage.Controls.Add(Me.CreditHoursLabel)
-        Me.CalculatorTabPage.Controls.Add(Me.GradeSpin11)
-        Me.CalculatorTabPage.Controls.Add(Me.ClassLabel)
-        Me.CalculatorTabPage.Controls.Add(Me.CreditHoursSpin)
-        Me.CalculatorTabPage.Controls.Add(Me.CalculateButton)
-        Me.CalculatorTabPage.Controls.Add(Me.ResetButton)
-        Me.CalculatorTabPage.Name = "CalculatorTabPage"
-        Me.CalculatorTabPage.Text = "Weights"
-        Me.CourseCodeComboBox.Location = New System.Drawing.Point(12, 12)
-        Me.CourseCodeComboBox.Name = "CourseCodeComboBox"
-        Me.CourseCodeComboBox.Size = New System.Drawing.Size(200, 20)
-        Me.CourseCodeComboBox.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
-        Me.DetailedCheck.Location = New System.Drawing.Point(225, 12)
-        Me.DetailedCheck.Name = "DetailedCheck"
-        Me.DetailedCheck.Size = New System.Drawing.Size(180, 20)
-        Me.DetailedCheck.Text = "Plus and minus grades"
-        Me.InfoLabel.Location = New System.Drawing.Point(440, 12)
-        Me.InfoLabel.Name = "InfoLabel"
-        Me.InfoLabel.Size = New System.Drawing.Size(20, 13)
-        Me.InfoLabel.Text = "?"
-        Me.GradeLabel.Location = New System.Drawing.Point(12, 48)
-        Me.GradeLabel.Name = "GradeLabel"
-        Me.GradeLabel.Size = New System.Drawing.Size(100, 13)
-        Me.CreditsSpinEdit.Location = New System.Drawing.Point(120, 45)
-        Me.CreditsSpinEdit.Name = "CreditsSpinEdit"
-        Me.CreditsSpinEdit.Size = New System.Drawing.Size(80, 20)
-        Me.BonusLabel.Location = New System.Drawing.Point(12, 78)
-        Me.BonusLabel.Name = "BonusLabel"
-        Me.BonusLabel.Size = New System.Drawing.Size(100, 13)
-        Me.GradeSpin1.Location = New System.Drawing.Point(120, 75)
-        Me.GradeSpin1.Name = "GradeSpin1"
-        Me.GradeSpin1.Size = New System.Drawing.Size(80, 20)
-        Me.GradeLabel2.Location = New System.Drawing.Point(12, 108)
-        Me.GradeLabel2.Name = "GradeLabel2"
-        Me.GradeLabel2.Size = New System.Drawing.Size(100, 13)
-        Me.BonusSpin.Location = New System.Drawing.Point(120, 105)
-        Me.BonusSpin.Name = "BonusSpin"
-        Me.BonusSpin.Size = New System.Drawing.Size(80, 20)
-        Me.GradeLabel32.Location = New System.Drawing.Point(12, 138)
-        Me.GradeLabel32.Name = "GradeLabel32"
-        Me.GradeLabel32.Size = New System.Drawing.Size(100, 13)
-        Me.GradeSpin3.Location = New System.Drawing.Point(120, 135)
-        Me.GradeSpin3.Name = "GradeSpin3"
-        Me.GradeSpin3.Size = New System.Drawing.Size(80, 20)
-        Me.GradeLabel4.Location = New System.Drawing.Point(12, 168)
-        Me.GradeLabel4.Name = "GradeLabel4"
-        Me.GradeLabel4.Size = New System.Drawing.Size(100, 13)
-        Me.GradeSpin4.Location = New System.Drawing.Point(120, 165)
-        Me.GradeSpin4.Name = "GradeSpin4"
-        Me.GradeSpin4.Size = New System.Drawing.Size(80, 20)
-        Me.GradeLabel5.Location = New System.Drawing.Point(12, 198)
-        Me.GradeLabel5.Name = "GradeLabel5"
-        Me.GradeLabel5.Size = New System.Drawing.Size(100, 13)
-        Me.GradeSpin5.Location = New System.Drawing.Point(120, 195)
-        Me.GradeSpin5.Name = "GradeSpin5"
-        Me.GradeSpin5.Size = New System.Drawing.Size(80, 20)
-        Me.ExamWeightLabel.Location = New System.Drawing.Point(12, 228)
-        Me.ExamWeightLabel.Name = "ExamWeightLabel"
-        Me.ExamWeightLabel.Size = New System.Drawing.Size(100, 13)
-        Me.GradeSpin6.Location = New System.Drawing.Point(120, 225)
-        Me.GradeSpin6.Name = "GradeSpin6"
-        Me.GradeSpin6.Size = New System.Drawing.Size(80, 20)
-        Me.GradeLabel7.Location = New System.Drawing.Point(242, 48)
-        Me.GradeLabel7.Name = "GradeLabel7"
-        Me.GradeLabel7.Size = New System.Drawing.Size(100, 13)
-        Me.ExamWeightSpin.Location = New System.Drawing.Point(350, 45)
-        Me.ExamWeightSpin.Name = "ExamWeightSpin"
-        Me.ExamWeightSpin.Size = New System.Drawing.Size(80, 20)
-        Me.GradeLabel8.Location = New System.Drawing.Point(242, 78)
-        Me.GradeLabel8.Name = "GradeLabel8"
-        Me.GradeLabel8.Size = New System.Drawing.Size(100, 13)
-        Me.GradeSpin8.Location = New System.Drawing.Point(350, 75)
-        Me.GradeSpin8.Name = "GradeSpin8"
-        Me.GradeSpin8.Size = New System.Drawing.Size(80, 20)
-        Me.GradeLabel9.Location = New System.Drawing.Point(242, 108)
-        Me.GradeLabel9.Name = "GradeLabel9"
-        Me.GradeLabel9.Size = New System.Drawing.Size(100, 13)
-        Me.GradeSpin9.Location = New System.Drawing.Point(350, 105)
-        Me.GradeSpin9.Name = "GradeSpin9"
-        Me.GradeSpin9.Size = New System.Drawing.Size(80, 20)
-        Me.GradeLabel10.Location = New System.Drawing.Point(242, 138)
-        Me.GradeLabel10.Name = "GradeLabel10"
-        Me.GradeLabel10.Size = New System.Drawing.Size(100, 13)
-        Me.GradeSpin10.Location = New System.Drawing.Point(350, 135)
-        Me.GradeSpin10.Name = "GradeSpin10"
-        Me.GradeSpin10.Size = New System.Drawing.Size(80, 20)
-        Me.CreditHoursLabel.Location = New System.Drawing.Point(242, 168)
-        Me.CreditHoursLabel.Name = "CreditHoursLabel"
-        Me.CreditHoursLabel.Size = New System.Drawing.Size(100, 13)
-        Me.GradeSpin11.Location = New System.Drawing.Point(350, 165)
-        Me.GradeSpin11.Name = "GradeSpin11"
-        Me.GradeSpin11.Size = New System.Drawing.Size(80, 20)
-        Me.ClassLabel.Location = New System.Drawing.Point(242, 198)
-        Me.ClassLabel.Name = "ClassLabel"
-        Me.ClassLabel.Size = New System.Drawing.Size(100, 13)
-        Me.CreditHoursSpin.Location = New System.Drawing.Point(350, 195)
-        Me.CreditHoursSpin.Name = "CreditHoursSpin"
-        Me.CreditHoursSpin.Size = New System.Drawing.Size(80, 20)
-        Me.CalculateButton.Location = New System.Drawing.Point(12, 270)
-        Me.CalculateButton.Name = "CalculateButton"
-        Me.CalculateButton.Size = New System.Drawing.Size(75, 23)
-        Me.CalculateButton.Text = "Save"
-        Me.ResetButton.Location = New System.Drawing.Point(95, 270)
-        Me.ResetButton.Name = "ResetButton"
-        Me.ResetButton.Size = New System.Drawing.Size(75, 23)
-        Me.ResetButton.Text = "Defaults"
+        Me.WeightsTabPage.Controls.Add(Me.WeightsClassComboBox)
+        Me.WeightsTabPage.Controls.Add(Me.WeightsPlusMinusCheck)
+        Me.WeightsTabPage.Controls.Add(Me.WeightsHelpLabel)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel1)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin1)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel2)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin2)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel3)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin3)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel4)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin4)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel5)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin5)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel6)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin6)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel7)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin7)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel8)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin8)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel9)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin9)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel10)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin10)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel11)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin11)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel12)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin12)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointLabel13)
+        Me.WeightsTabPage.Controls.Add(Me.GradePointSpin13)
+        Me.WeightsTabPage.Controls.Add(Me.SaveWeightsButton)
+        Me.WeightsTabPage.Controls.Add(Me.WeightsDefaultsButton)
+        Me.WeightsTabPage.Name = "CalculatorTabPage"
+        Me.WeightsTabPage.Text = "Weights"
+        Me.WeightsClassComboBox.Location = New System.Drawing.Point(12, 12)
+        Me.WeightsClassComboBox.Name = "CourseCodeComboBox"
+        Me.WeightsClassComboBox.Size = New System.Drawing.Size(200, 20)
+        Me.WeightsClassComboBox.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
+        Me.WeightsPlusMinusCheck.Location = New System.Drawing.Point(225, 12)
+        Me.WeightsPlusMinusCheck.Name = "DetailedCheck"
+        Me.WeightsPlusMinusCheck.Size = New System.Drawing.Size(180, 20)
+        Me.WeightsPlusMinusCheck.Text = "Plus and minus grades"
+        Me.WeightsHelpLabel.Location = New System.Drawing.Point(440, 12)
+        Me.WeightsHelpLabel.Name = "InfoLabel"
+        Me.WeightsHelpLabel.Size = New System.Drawing.Size(20, 13)
+        Me.WeightsHelpLabel.Text = "?"
+        Me.GradePointLabel1.Location = New System.Drawing.Point(12, 48)
+        Me.GradePointLabel1.Name = "GradeLabel"
+        Me.GradePointLabel1.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin1.Location = New System.Drawing.Point(120, 45)
+        Me.GradePointSpin1.Name = "CreditsSpinEdit"
+        Me.GradePointSpin1.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel2.Location = New System.Drawing.Point(12, 78)
+        Me.GradePointLabel2.Name = "BonusLabel"
+        Me.GradePointLabel2.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin2.Location = New System.Drawing.Point(120, 75)
+        Me.GradePointSpin2.Name = "GradeSpin1"
+        Me.GradePointSpin2.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel3.Location = New System.Drawing.Point(12, 108)
+        Me.GradePointLabel3.Name = "GradeLabel2"
+        Me.GradePointLabel3.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin3.Location = New System.Drawing.Point(120, 105)
+        Me.GradePointSpin3.Name = "BonusSpin"
+        Me.GradePointSpin3.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel4.Location = New System.Drawing.Point(12, 138)
+        Me.GradePointLabel4.Name = "GradeLabel32"
+        Me.GradePointLabel4.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin4.Location = New System.Drawing.Point(120, 135)
+        Me.GradePointSpin4.Name = "GradeSpin3"
+        Me.GradePointSpin4.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel5.Location = New System.Drawing.Point(12, 168)
+        Me.GradePointLabel5.Name = "GradeLabel4"
+        Me.GradePointLabel5.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin5.Location = New System.Drawing.Point(120, 165)
+        Me.GradePointSpin5.Name = "GradeSpin4"
+        Me.GradePointSpin5.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel6.Location = New System.Drawing.Point(12, 198)
+        Me.GradePointLabel6.Name = "GradeLabel5"
+        Me.GradePointLabel6.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin6.Location = New System.Drawing.Point(120, 195)
+        Me.GradePointSpin6.Name = "GradeSpin5"
+        Me.GradePointSpin6.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel7.Location = New System.Drawing.Point(12, 228)
+        Me.GradePointLabel7.Name = "ExamWeightLabel"
+        Me.GradePointLabel7.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin7.Location = New System.Drawing.Point(120, 225)
+        Me.GradePointSpin7.Name = "GradeSpin6"
+        Me.GradePointSpin7.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel8.Location = New System.Drawing.Point(242, 48)
+        Me.GradePointLabel8.Name = "GradeLabel7"
+        Me.GradePointLabel8.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin8.Location = New System.Drawing.Point(350, 45)
+        Me.GradePointSpin8.Name = "ExamWeightSpin"
+        Me.GradePointSpin8.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel9.Location = New System.Drawing.Point(242, 78)
+        Me.GradePointLabel9.Name = "GradeLabel8"
+        Me.GradePointLabel9.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin9.Location = New System.Drawing.Point(350, 75)
+        Me.GradePointSpin9.Name = "GradeSpin8"
+        Me.GradePointSpin9.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel10.Location = New System.Drawing.Point(242, 108)
+        Me.GradePointLabel10.Name = "GradeLabel9"
+        Me.GradePointLabel10.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin10.Location = New System.Drawing.Point(350, 105)
+        Me.GradePointSpin10.Name = "GradeSpin9"
+        Me.GradePointSpin10.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel11.Location = New System.Drawing.Point(242, 138)
+        Me.GradePointLabel11.Name = "GradeLabel10"
+        Me.GradePointLabel11.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin11.Location = New System.Drawing.Point(350, 135)
+        Me.GradePointSpin11.Name = "GradeSpin10"
+        Me.GradePointSpin11.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel12.Location = New System.Drawing.Point(242, 168)
+        Me.GradePointLabel12.Name = "CreditHoursLabel"
+        Me.GradePointLabel12.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin12.Location = New System.Drawing.Point(350, 165)
+        Me.GradePointSpin12.Name = "GradeSpin11"
+        Me.GradePointSpin12.Size = New System.Drawing.Size(80, 20)
+        Me.GradePointLabel13.Location = New System.Drawing.Point(242, 198)
+        Me.GradePointLabel13.Name = "ClassLabel"
+        Me.GradePointLabel13.Size = New System.Drawing.Size(100, 13)
+        Me.GradePointSpin13.Location = New System.Drawing.Point(350, 195)
+        Me.GradePointSpin13.Name = "CreditHoursSpin"
+        Me.GradePointSpin13.Size = New System.Drawing.Size(80, 20)
+        Me.SaveWeightsButton.Location = New System.Drawing.Point(12, 270)
+        Me.SaveWeightsButton.Name = "CalculateButton"
+        Me.SaveWeightsButton.Size = New System.Drawing.Size(75, 23)
+        Me.SaveWeightsButton.Text = "Save"
+        Me.WeightsDefaultsButton.Location = New System.Drawing.Point(95, 270)
+        Me.WeightsDefaultsButton.Name = "ResetButton"
+        Me.WeightsDefaultsButton.Size = New System.Drawing.Size(75, 23)
+        Me.WeightsDefaultsButton.Text = "Defaults"
         Me.CloseButton.Location = New System.Drawing.Point(417, 370)
         Me.CloseButton.Name = "CloseButton"
         Me.CloseButton.Size = New System.Drawing.Size(75, 23)

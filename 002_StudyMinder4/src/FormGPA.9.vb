@@ -8,15 +8,15 @@ Partial Public NotInheritable Class FormGPA
     ''' order. The term must be an undeleted Terms row, so the trial marker row never matches. A
     ''' class whose Notes hold no valid grade scale is given the default notes.
     ''' </summary>
-    Private Sub UpdateClassNotes()
+    Private Sub LoadTermClasses()
         ClassNames = New Collection
         ClassIds = New Collection
         Credits = New Collection
         GradeTexts = New Collection
-        Grades = New Collection
-        QualityPoints = New Collection
-        GradePoints = New Collection
-        GradeSymbols = New Collection
+        ScoreSums = New Collection
+        MaxScoreSums = New Collection
+        ClassLetters = New Collection
+        ClassPercentages = New Collection
         Counts = New Collection
         Durations = New Collection
         Rows = New Collection
@@ -30,10 +30,10 @@ Partial Public NotInheritable Class FormGPA
             ClassIds.Add(cls.ID)
             Credits.Add(CDbl(cls.Credits.GetValueOrDefault))
             If AppOptions.IsValidNotes(cls.Notes) Then GradeTexts.Add(cls.Notes) Else GradeTexts.Add(AppOptions.LastSelectedClass)
-            Grades.Add(0.0)
-            QualityPoints.Add(0.0)
-            GradePoints.Add("")
-            GradeSymbols.Add("")
+            ScoreSums.Add(0.0)
+            MaxScoreSums.Add(0.0)
+            ClassLetters.Add("")
+            ClassPercentages.Add("")
             Counts.Add(0.0)
             Durations.Add(0.0)
             Rows.Add(cls)
@@ -46,11 +46,11 @@ Partial Public NotInheritable Class FormGPA
     ''' the summary of its work with the GPA on the GPA page.
     ''' </summary>
     Private Sub LoadTermInfo()
-        CourseComboBox.Properties.Items.Clear()
-        CourseCodeComboBox.Properties.Items.Clear()
+        ConversionsClassComboBox.Properties.Items.Clear()
+        WeightsClassComboBox.Properties.Items.Clear()
         For i As Integer = 1 To ClassNames.Count
-            CourseComboBox.Properties.Items.Add(ClassNames(i))
-            CourseCodeComboBox.Properties.Items.Add(ClassNames(i))
+            ConversionsClassComboBox.Properties.Items.Add(ClassNames(i))
+            WeightsClassComboBox.Properties.Items.Add(ClassNames(i))
         Next
         CalculateSummary()
     End Sub

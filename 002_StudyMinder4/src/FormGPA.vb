@@ -138,10 +138,10 @@ Partial Public NotInheritable Class FormGPA
     Private ClassIds As Collection
     Private Credits As Collection
     Private GradeTexts As Collection
-    Private Grades As Collection
-    Private QualityPoints As Collection
-    Private GradePoints As Collection
-    Private GradeSymbols As Collection
+    Private ScoreSums As Collection
+    Private MaxScoreSums As Collection
+    Private ClassLetters As Collection
+    Private ClassPercentages As Collection
     Private Counts As Collection
     Private Durations As Collection
     Private Rows As Collection
@@ -150,20 +150,20 @@ Partial Public NotInheritable Class FormGPA
     ''' All five flags start at False. Their values persist across calls on this form instance, so
     ''' any path that sets one must also clear it where that is required.
     ''' </summary>
-    Private GradesChanged As Boolean = False
-    Private _isDirty As Boolean = False
-    Private ClassesChanged As Boolean = False
-    Private _isUpdating As Boolean = False
-    Private _isClosing As Boolean = False
+    Private ConversionsChanged As Boolean = False
+    Private _conversionsUpdating As Boolean = False
+    Private WeightsChanged As Boolean = False
+    Private _weightsUpdating As Boolean = False
+    Private _conversionsSaved As Boolean = False
 
     ''' <summary>
     ''' These counters and indexes have no initializer, so they start at 0 until assigned.
     ''' </summary>
     Private _creditCount As Integer
-    Private _classCount As Integer
-    Private _selectedIndex2 As Integer
-    Private _studyHours As Integer
-    Private _selectedIndex As Integer
+    Private _conversionsClassIndex As Integer
+    Private _weightsClassIndex As Integer
+    Private _conversionsComboIndex As Integer
+    Private _weightsComboIndex As Integer
 
     ''' <summary>
     ''' The five short letters are read from resource strings when the instance is created. The
