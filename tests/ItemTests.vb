@@ -124,7 +124,7 @@ Public Class ItemTests
             Drive(Sub() Open(main, "Laundry"),
                   Sub(form)
                       form.SubjectEdit.Text = "Wash"
-                      form.CancelButton.PerformClick()
+                      form.DeleteButton.PerformClick()
                   End Sub, DialogResult.Yes, DialogResult.Yes)
 
             Assert.Equal({"0|Long essay|1|2|22", "4|Call home|-1|-1|0", "0|Quiz 2|1|2|22"}, Rows())
@@ -221,25 +221,25 @@ Public Class ItemTests
                               Sub(form)
                                   Dim values() As String = input.Split("|"c)
                                   If subject = "Laundry" Then
-                                      form.IntervalCombo.EditValue = values(0)
+                                      form.TaskPercentCombo.EditValue = values(0)
                                       Invoke(form, GetType(FormAppointments), "ApplyPercentComplete")
-                                      result = form.IntervalCombo.EditValue & "|" & form.CheckEditTaskDone.Checked
+                                      result = form.TaskPercentCombo.EditValue & "|" & form.CheckEditTaskDone.Checked
                                   ElseIf values(0).Contains(":") Then
                                       form.DurationComboBox.EditValue = values(0)
-                                      form.EndTimeEdit.EditValue = values(1)
+                                      form.AssignmentPercentCombo.EditValue = values(1)
                                       Invoke(form, GetType(FormAppointments), "CommitDuration")
-                                      result = form.DurationComboBox.EditValue & "|" & form.DescriptionTextEdit.EditValue
+                                      result = form.DurationComboBox.EditValue & "|" & form.TimeLeftEdit.EditValue
                                   ElseIf values(1).Contains(":") Then
-                                      form.EndTimeEdit.EditValue = values(0)
+                                      form.AssignmentPercentCombo.EditValue = values(0)
                                       form.DurationComboBox.EditValue = values(1)
                                       Invoke(form, GetType(FormAppointments), "CommitPercent")
-                                      result = form.AllDayCheck2.Checked & "|" & form.DescriptionTextEdit.EditValue
+                                      result = form.AssignmentDoneCheck.Checked & "|" & form.TimeLeftEdit.EditValue
                                   Else
                                       Editor(Of DevExpress.XtraEditors.TextEdit)(form, "PointsEarnedEdit").EditValue = values(0)
-                                      Editor(Of DevExpress.XtraEditors.TextEdit)(form, "DescriptionEdit2").EditValue = values(1)
+                                      Editor(Of DevExpress.XtraEditors.TextEdit)(form, "PointsPossibleEdit").EditValue = values(1)
                                       Invoke(form, GetType(FormAppointments), "ValidatePointsPossible")
-                                      result = Editor(Of DevExpress.XtraEditors.TextEdit)(form, "DescriptionEdit2").EditValue & "|" &
-                                               Editor(Of DevExpress.XtraEditors.TextEdit)(form, "EntryTextEdit").EditValue & "|" &
+                                      result = Editor(Of DevExpress.XtraEditors.TextEdit)(form, "PointsPossibleEdit").EditValue & "|" &
+                                               Editor(Of DevExpress.XtraEditors.TextEdit)(form, "GradePercentEdit").EditValue & "|" &
                                                Editor(Of DevExpress.XtraEditors.TextEdit)(form, "GradeEdit").EditValue
                                   End If
                                   form.Close()

@@ -5,18 +5,18 @@ Partial Public NotInheritable Class FormAppointments
 
     ''' <summary>
     ''' Rebuilds EndTimeCombo's items as 96 entries, four per hour across 24 hours, each 15 minutes
-    ''' after the one before, starting at DateCombo's time. With any True, each entry also gets
-    ''' resource 37152 and an offset label after the time. With any False it holds only the time and
+    ''' after the one before, starting at StartTimeCombo's time. With withOffsets True, each entry also gets
+    ''' resource 37152 and an offset label after the time. With withOffsets False it holds only the time and
     ''' its marker. Example: a start of 9:10 gives 9:10, 9:25, 9:40, 9:55, then 10:10 and so on.
     ''' </summary>
-    Private Sub PopulateTimeSlots(ByVal any As Boolean)
-        ' DateCombo.EditValue must convert to a Date. CDate throws otherwise, and that happens
+    Private Sub PopulateTimeSlots(ByVal withOffsets As Boolean)
+        ' StartTimeCombo.EditValue must convert to a Date. CDate throws otherwise, and that happens
         ' before the old items are cleared.
-        Dim localHour = CDate(DateCombo.EditValue).Hour
-        Dim localMin = CDate(DateCombo.EditValue).Minute
+        Dim localHour = CDate(StartTimeCombo.EditValue).Hour
+        Dim localMin = CDate(StartTimeCombo.EditValue).Minute
         ' localMode holds the last two characters of the start's short time string. As the hours
         ' advance, the loop flips it between resource strings 37064 and 37069.
-        Dim localMode = Strings.Right(CDate(DateCombo.EditValue).ToShortTimeString, 2)
+        Dim localMode = Strings.Right(CDate(StartTimeCombo.EditValue).ToShortTimeString, 2)
         Dim internalHour = 0
         Dim internalMin = 0
         Dim offsetMin = 0
@@ -106,7 +106,7 @@ Partial Public NotInheritable Class FormAppointments
                         End If
                         ' Every offset label begins with resource 37074, which is what lets
                         ' CommitTimeSlot split the label off again.
-                        If (any) Then
+                        If (withOffsets) Then
                             .Add(CStr(internalHour) & ResourceStrings.GetString(35660) & internalString & ResourceStrings.GetString(35639) & internalInput & ResourceStrings.GetString(37152) & offsetString)
                         Else
                             .Add(CStr(internalHour) & ResourceStrings.GetString(35660) & internalString & ResourceStrings.GetString(35639) & internalInput)
@@ -123,15 +123,15 @@ Partial Public NotInheritable Class FormAppointments
 
     ''' <summary>
     ''' Typing switches the list to plain times: if it currently carries offset labels
-    ''' (_isInitialized True), it is rebuilt without them and the flag is cleared. Enter then
+    ''' (_endTimeListHasOffsets True), it is rebuilt without them and the flag is cleared. Enter then
     ''' commits the typed text.
     ''' </summary>
     Private Sub OnTimeKeyDown(sender As Object, e As KeyEventArgs) _
         Handles EndTimeCombo.KeyDown
         If (_isUpdating) Then Exit Sub
-        If (_isInitialized) Then
+        If (_endTimeListHasOffsets) Then
             PopulateTimeSlots(False)
-            _isInitialized = False
+            _endTimeListHasOffsets = False
         End If
         If (e.KeyCode = Keys.Enter) Then
             CommitTimeSlot()
@@ -145,9 +145,9 @@ Partial Public NotInheritable Class FormAppointments
     Private Sub OnTimeMouseDown(sender As Object, e As MouseEventArgs) _
         Handles EndTimeCombo.MouseDown
         If (_isUpdating) Then Exit Sub
-        If (_isInitialized = False) Then
+        If (_endTimeListHasOffsets = False) Then
             PopulateTimeSlots(True)
-            _isInitialized = True
+            _endTimeListHasOffsets = True
         End If
     End Sub
     ''' <summary>
@@ -168,9 +168,9 @@ Partial Public NotInheritable Class FormAppointments
         Handles EndTimeCombo.Spin
         If (_isUpdating) Then Exit Sub
         If (EndTimeCombo.IsPopupOpen = False) Then
-            If (_isInitialized) Then
+            If (_endTimeListHasOffsets) Then
                 PopulateTimeSlots(False)
-                _isInitialized = False
+                _endTimeListHasOffsets = False
             End If
             CommitTimeSlot()
         End If
@@ -180,7 +180,7 @@ Partial Public NotInheritable Class FormAppointments
     ''' Validating fires as focus leaves the combo, so typed text is normalized then. e.Cancel is
     ''' never set, so leaving is never blocked.
     ''' </summary>
-    Private Sub OnPickerClosing(sender As Object, e As System.ComponentModel.CancelEventArgs) _
+    Private Sub OnEndTimeValidating(sender As Object, e As System.ComponentModel.CancelEventArgs) _
         Handles EndTimeCombo.Validating
         If (_isUpdating) Then Exit Sub
         CommitTimeSlot()
@@ -213,7 +213,7 @@ Partial Public NotInheritable Class FormAppointments
     ''' <summary>
     ''' The spell-check button runs the checker over the rich-text description.
     ''' </summary>
-    Private Sub OnSpellCheckClicked(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles ItemClickButton.ItemClick
+    Private Sub OnSpellCheckClicked(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles SpellCheckButton.ItemClick
         SpellCheckProvider.Check(DescriptionEdit)
     End Sub
 
@@ -232,25 +232,25 @@ Partial Public NotInheritable Class FormAppointments
     End Sub
     ''' <summary>
     ''' Each key press in the description marks the form dirty; the handlers below do the same for
-    ''' the notes, title, recurrence and category editors.
+    ''' the subject, assignment type, priority and class editors.
     ''' </summary>
     Private Sub OnNotesKeyPress(sender As Object, e As KeyPressEventArgs) Handles DescriptionEdit.KeyPress
         _isDirty = True
     End Sub
 
-    Private Sub OnNotesChanged(sender As Object, e As EventArgs) Handles SubjectEdit.EditValueChanged
+    Private Sub OnSubjectChanged(sender As Object, e As EventArgs) Handles SubjectEdit.EditValueChanged
         _isDirty = True
     End Sub
 
-    Private Sub OnTitleChanged(sender As Object, e As EventArgs) Handles AssignmentTypeCombo.SelectedIndexChanged
+    Private Sub OnAssignmentTypeChanged(sender As Object, e As EventArgs) Handles AssignmentTypeCombo.SelectedIndexChanged
         _isDirty = True
     End Sub
 
-    Private Sub OnRecurrenceChanged(sender As Object, e As EventArgs) Handles PriorityCombo.EditValueChanged
+    Private Sub OnPriorityChanged(sender As Object, e As EventArgs) Handles PriorityCombo.EditValueChanged
         _isDirty = True
     End Sub
 
-    Private Sub OnCategoryChanged(sender As Object, e As EventArgs) Handles ClassComboBox.EditValueChanged
+    Private Sub OnClassChanged(sender As Object, e As EventArgs) Handles ClassComboBox.EditValueChanged
         _isDirty = True
     End Sub
 

@@ -404,13 +404,13 @@ Partial Public NotInheritable Class FormAppointments
 
     ''' <summary>
     ''' Wraps a single integer in a reference type, so every holder of the same instance sees
-    ''' updates to Counter.
+    ''' updates to ClassId.
     ''' </summary>
     Friend NotInheritable Class ClassSelection
         ''' <summary>
         ''' Public mutable field with no bounds check. It starts at zero when an instance is
         ''' created.
         ''' </summary>
-        Public Counter As Integer
+        Public ClassId As Integer
     End Class
 End Class

@@ -9,14 +9,13 @@ Partial Public NotInheritable Class FormAppointments
     Friend WithEvents AppointmentLabelEditor As DevExpress.XtraScheduler.UI.AppointmentLabelEdit
     Friend WithEvents SubjectEdit As DevExpress.XtraEditors.TextEdit
     Friend WithEvents AllDayCheck As DevExpress.XtraEditors.CheckEdit
-    Private WithEvents StartDateEdit As DevExpress.XtraEditors.DateEdit
     Private WithEvents EndDateEdit As DevExpress.XtraEditors.DateEdit
+    Private WithEvents StartDateEdit As DevExpress.XtraEditors.DateEdit
     Private WithEvents GradeEdit As DevExpress.XtraEditors.TextEdit
     ''' <summary>
-    ''' DescriptionEdit2 is a plain TextEdit, separate from the RichEditControl DescriptionEdit
-    ''' below. Nothing in this class shares text between the two.
+    ''' Total points possible (caption "Total"); ValidatePointsPossible checks it.
     ''' </summary>
-    Private WithEvents DescriptionEdit2 As DevExpress.XtraEditors.TextEdit
+    Private WithEvents PointsPossibleEdit As DevExpress.XtraEditors.TextEdit
     Friend WithEvents ActionsPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents ConfirmButton As DevExpress.XtraBars.BarButtonItem
     ''' <summary>

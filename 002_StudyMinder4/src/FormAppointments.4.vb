@@ -21,25 +21,25 @@ Partial Public NotInheritable Class FormAppointments
         ' Kind chooses the picker contents. 0 and 2 list the filtered term's classes, 1 gives one
         ' task label, and 3 and 4 give a "none" entry plus twenty custom labels. Any other value
         ' leaves the picker as it was.
-        If _appointmentController.Kind = 0 Or _appointmentController.Kind = 2 Then 'either study or revision period
+        If _appointmentController.Kind = TaskKindType.Class_Assignment Or _appointmentController.Kind = TaskKindType.In_Class_Event Then
 
             'Next five lines determine if Term Filter has been applied
-            Dim dbMe As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
+            Dim termDb As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
             ' Only non-deleted terms with positive IDs are scanned. If several share the matching
             ' name, the last one enumerated wins, because the loop overwrites _termId each time.
-            Dim GetTerms = From Terms In dbMe.Terms Where Terms.ID > 0 AndAlso Terms.Deleted = False Select Terms
+            Dim GetTerms = From Terms In termDb.Terms Where Terms.ID > 0 AndAlso Terms.Deleted = False Select Terms
             For Each item In GetTerms
                 If item.TermName.ToString = My.Forms.AppOptions.NameTermAll Then
                     Me._termId = item.ID
                 End If
             Next
-            dbMe.Dispose()
+            termDb.Dispose()
 
             'Routine to list classes of the filtered term
-            Dim db3 As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
+            Dim classDb As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
             ' Ordering by ID keeps the item order, and with it each item's image index, the same
             ' every time the form opens.
-            Dim GetList = From Classes In db3.Classes Where Classes.TermID = _termId AndAlso Classes.Deleted = False _
+            Dim GetList = From Classes In classDb.Classes Where Classes.TermID = _termId AndAlso Classes.Deleted = False _
             Order By Classes.ID Select Classes
 
             ' count is the image index. It advances together with ColorImages, so item n shows the
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class FormAppointments
             Me.ColorImages.Clear()
             With Me.ClassComboBox.Properties
                 .Items.Clear()
-            For Each classtitle In GetList
+            For Each classRow In GetList
                 ' Swatch layout is a 16x16 bitmap with a black outline drawn over pixels 0 to 15
                 ' and the colour filled into the inner 14x14 square from (1,1). AddColorImage
                 ' draws the same layout.
@@ -60,19 +60,19 @@ Partial Public NotInheritable Class FormAppointments
                 g.DrawRectangle(Pens.Black, 0, 0, 15, 15)
                 ' The class colour is stored as an HTML colour string; for example "#FF0000" gives
                 ' red.
-                Dim sb As New SolidBrush(System.Drawing.ColorTranslator.FromHtml(classtitle.BackColor))
+                Dim sb As New SolidBrush(System.Drawing.ColorTranslator.FromHtml(classRow.BackColor))
                 g.FillRectangle(sb, rec)
                 sb.Dispose()
                 g.Dispose()
 
                 ' Each item shows the class name, carries the class ID as its value, and uses
                 ' count as its image; for example, the third class listed gets image 2.
-                Dim item As Integer = .Items.Add(New ImageComboBoxItem(classtitle.ClassName.ToString, classtitle.ID, count))
+                Dim item As Integer = .Items.Add(New ImageComboBoxItem(classRow.ClassName.ToString, classRow.ID, count))
 
                 Me.ColorImages.AddImage(ColourImage)
                 count += 1
-            Next classtitle
-            db3.Dispose()
+            Next classRow
+            classDb.Dispose()
 
             ' Assigned after the loop so the picker uses the complete image collection.
             .SmallImages = Me.ColorImages
@@ -80,8 +80,8 @@ Partial Public NotInheritable Class FormAppointments
             ' Preselects the first class, which is the one with the lowest ID.
             Me.ClassComboBox.SelectedIndex = 0
             ' The caption names the term whose classes are listed.
-            Me.DetailLabelOne.Text = My.Resources.LabelClass & My.Forms.AppOptions.NameTermAll
-        ElseIf _appointmentController.Kind = 1 Then 'task
+            Me.ClassLabel.Text = My.Resources.LabelClass & My.Forms.AppOptions.NameTermAll
+        ElseIf _appointmentController.Kind = TaskKindType.Appointment Then
             Dim item As Integer
             Me.ColorImages.Clear()
             With Me.ClassComboBox.Properties
@@ -97,9 +97,9 @@ Partial Public NotInheritable Class FormAppointments
             End With
             ' With index -1 nothing is selected, so a task starts with no label chosen.
             Me.ClassComboBox.SelectedIndex = -1
-            Me.DetailLabelOne.Text = My.Resources.LabelLabel
+            Me.ClassLabel.Text = My.Resources.LabelLabel
 
-        ElseIf _appointmentController.Kind = 3 Or _appointmentController.Kind = 4 Then 'reminder or holiday
+        ElseIf _appointmentController.Kind = TaskKindType.Goal Or _appointmentController.Kind = TaskKindType.Personal_Tasks Then
             Dim item As Integer
             Me.ColorImages.Clear()
             With Me.ClassComboBox.Properties
@@ -180,7 +180,7 @@ Partial Public NotInheritable Class FormAppointments
             End With
             ' Index 0 is the "none" entry.
             Me.ClassComboBox.SelectedIndex = 0
-            Me.DetailLabelOne.Text = My.Resources.LabelLabel
+            Me.ClassLabel.Text = My.Resources.LabelLabel
 
         End If
     End Sub
@@ -203,14 +203,14 @@ Partial Public NotInheritable Class FormAppointments
 
 #End Region
 
-#Region "AppointmentRecurrence"
+#Region "Recurrence and reminder"
     ''' <summary>
-    ''' Only acts when _isReadOnly is True. Clearing the flag first means a repeat of this event
+    ''' Only acts when _isRecurrenceFormPending is True. Clearing the flag first means a repeat of this event
     ''' does not open the dialog again.
     ''' </summary>
-    Private Sub HandleDeferredRefresh(ByVal sender As Object, ByVal e As System.EventArgs)
-        If _isReadOnly Then
-            _isReadOnly = False
+    Private Sub HandleDeferredRecurrenceForm(ByVal sender As Object, ByVal e As System.EventArgs)
+        If _isRecurrenceFormPending Then
+            _isRecurrenceFormPending = False
             HandleRecurrenceRequest()
         End If
     End Sub
@@ -288,13 +288,13 @@ Partial Public NotInheritable Class FormAppointments
     ''' The IsUpdateSuspended guard returns early so that changes made inside this handler, which
     ''' can raise further change events, do not run it again.
     ''' </summary>
-    Private Sub ToggleReminder(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles CheckedCommand.CheckedChanged
+    Private Sub ToggleReminder(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ReminderCheckItem.CheckedChanged
         If IsUpdateSuspended Then
             Return
         End If
         SuspendUpdate()
         Try
-            If CheckedCommand.Checked = False Then
+            If ReminderCheckItem.Checked = False Then
                 Me.ReminderTimeItem.Enabled = False
                 _appointmentController.HasReminder = False
                 ' Both branches clear the time editor before any new value is set.
@@ -306,8 +306,7 @@ Partial Public NotInheritable Class FormAppointments
 
                 ' Switching a reminder on sets a zero lead time, so the reminder fires at the
                 ' appointment's start.
-                Dim DefaultReminderInterval As New TimeSpan(0, 0, 0, 0, 0)
-                _appointmentController.ReminderTimeBeforeStart = DefaultReminderInterval
+                _appointmentController.ReminderTimeBeforeStart = New TimeSpan(0, 0, 0, 0, 0)
             End If
         Finally
             ' In Finally so updates resume even if a controller setter throws.
@@ -318,7 +317,7 @@ Partial Public NotInheritable Class FormAppointments
     ''' <summary>
     ''' Every change to the reminder time editor is passed through NormalizeReminderTime.
     ''' </summary>
-    Private Sub HandleReminderRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReminderTimeItem.EditValueChanged
+    Private Sub OnReminderTimeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReminderTimeItem.EditValueChanged
         NormalizeReminderTime()
     End Sub
 

@@ -28,121 +28,120 @@ Partial Public NotInheritable Class FormAppointments
             Return
         End If
         SuspendUpdate()
-        Dim ff As Integer  ' For loop controls
-        Dim si As String  ' Controls string manipulation later
-        Dim temp_double_1, temp_double_2 As Double  ' Temporary value
-        Dim TS_X, TS As TimeSpan
+        Dim i As Integer  ' For loop controls
+        Dim part As String  ' Controls string manipulation later
+        Dim amount, minutes As Double  ' Temporary value
+        Dim leadTime As TimeSpan
         ' Starts at zero, so input with no number or an unknown unit hands the controller a zero
         ' lead time.
-        TS_X = New TimeSpan(0, 0, 0, 0, 0)
+        leadTime = New TimeSpan(0, 0, 0, 0, 0)
         Try
             If ReminderTimeItem.Enabled Then
-                Dim InS As Object
-                Dim sUnit As String
+                Dim entry As Object
+                Dim unit As String
                 ' An empty EditValue trims to an empty string, so both loops are skipped and the
                 ' number check below fails.
-                InS = Trim(ReminderTimeItem.EditValue)
-                si = ""
+                entry = Trim(ReminderTimeItem.EditValue)
+                part = ""
 
                 ' Get number
-                For ff = 1 To Len(InS)
+                For i = 1 To Len(entry)
                     ' Stops at the first non-digit. A decimal part is dropped, and text that
                     ' starts with a letter yields no number.
-                    If Mid(InS, ff, 1) = "0" Or (Mid(InS, ff, 1) >= "1" And Mid(InS, ff, 1) <= "9") Then
-                        si = si & Mid(InS, ff, 1)
+                    If Mid(entry, i, 1) = "0" Or (Mid(entry, i, 1) >= "1" And Mid(entry, i, 1) <= "9") Then
+                        part = part & Mid(entry, i, 1)
                     Else : Exit For
                     End If
                 Next
 
                 ' No leading digits means the editor is cleared and the lead time stays zero.
-                If Not IsNumeric(si) Then
-                    InS = Nothing
+                If Not IsNumeric(part) Then
+                    entry = Nothing
                 Else
 
                     ' Validate number
-                    If si > 250000 Then temp_double_1 = 250000 Else temp_double_1 = si
+                    If part > 250000 Then amount = 250000 Else amount = part
 
                     ' Get component
-                    si = ""
+                    part = ""
                     ' Walks back from the end collecting letters until a non-letter. "15 min"
                     ' gives "min".
-                    For ff = Len(InS) To 1 Step -1
-                        If (Mid(InS, ff, 1) >= "a" And Mid(InS, ff, 1) <= "z") Or (Mid(InS, ff, 1) >= "A" And Mid(InS, ff, 1) <= "Z") Then
-                            si = Mid(InS, ff, 1) & si
+                    For i = Len(entry) To 1 Step -1
+                        If (Mid(entry, i, 1) >= "a" And Mid(entry, i, 1) <= "z") Or (Mid(entry, i, 1) >= "A" And Mid(entry, i, 1) <= "Z") Then
+                            part = Mid(entry, i, 1) & part
                         Else : Exit For
                         End If
                     Next
 
-                    si = LCase(si)
+                    part = LCase(part)
                     ' Only the first letter picks the unit, so "m", "min" and "mins" all mean
-                    ' minutes. Anything else jumps to A0 with the text cleared.
-                    If Strings.Left(si, 1) = "m" Then
-                        sUnit = "minute"
-                    ElseIf Strings.Left(si, 1) = "h" Then
-                        sUnit = "hour"
-                    ElseIf Strings.Left(si, 1) = "d" Then
-                        sUnit = "day"
-                    ElseIf Strings.Left(si, 1) = "w" Then
-                        sUnit = "week"
-                    Else : InS = Nothing
-                        GoTo A0
+                    ' minutes. Anything else jumps to StoreResult with the text cleared.
+                    If Strings.Left(part, 1) = "m" Then
+                        unit = "minute"
+                    ElseIf Strings.Left(part, 1) = "h" Then
+                        unit = "hour"
+                    ElseIf Strings.Left(part, 1) = "d" Then
+                        unit = "day"
+                    ElseIf Strings.Left(part, 1) = "w" Then
+                        unit = "week"
+                    Else : entry = Nothing
+                        GoTo StoreResult
                     End If
 
                     ' Pluralize
-                    If Not temp_double_1 = 1 Then
+                    If Not amount = 1 Then
                         ' Any count other than 1 gets a plural unit, such as "2 hours". The checks
                         ' below still see the same first letter.
-                        sUnit = sUnit & "s"
+                        unit = unit & "s"
                     End If
 
                     ' Validate component
-                    If Strings.Left(sUnit, 1) = "m" Then
+                    If Strings.Left(unit, 1) = "m" Then
                         ' Minutes are capped only by the general 250000 limit above.
-                        temp_double_1 = Int(temp_double_1)
-                        TS_X = New TimeSpan(0, 0, temp_double_1, 0, 0)
-                    ElseIf Strings.Left(sUnit, 1) = "h" Then
+                        amount = Int(amount)
+                        leadTime = New TimeSpan(0, 0, amount, 0, 0)
+                    ElseIf Strings.Left(unit, 1) = "h" Then
                         ' Hours are capped at 4320 and converted to minutes: 3 hours gives 180.
-                        If temp_double_1 > 4320 Then temp_double_1 = 4320
-                        temp_double_2 = Int(temp_double_1 * 60)
-                        TS_X = New TimeSpan(0, 0, temp_double_2, 0, 0)
-                    ElseIf Strings.Left(sUnit, 1) = "d" Then
+                        If amount > 4320 Then amount = 4320
+                        minutes = Int(amount * 60)
+                        leadTime = New TimeSpan(0, 0, minutes, 0, 0)
+                    ElseIf Strings.Left(unit, 1) = "d" Then
                         ' Days are capped at 180. Example: 2 days gives 2 × 24 × 60 = 2880
                         ' minutes.
-                        If temp_double_1 > 180 Then temp_double_1 = 180
-                        temp_double_2 = temp_double_1 * 24
-                        temp_double_2 = Int(temp_double_2 * 60)
-                        TS_X = New TimeSpan(0, 0, temp_double_2, 0, 0)
-                    ElseIf Strings.Left(sUnit, 1) = "w" Then
+                        If amount > 180 Then amount = 180
+                        minutes = amount * 24
+                        minutes = Int(minutes * 60)
+                        leadTime = New TimeSpan(0, 0, minutes, 0, 0)
+                    ElseIf Strings.Left(unit, 1) = "w" Then
                         ' Weeks are capped at 26. Example: 1 week gives 7 × 24 × 60 = 10080
                         ' minutes.
-                        If temp_double_1 > 26 Then temp_double_1 = 26
-                        temp_double_2 = temp_double_1 * 7
-                        temp_double_2 = temp_double_2 * 24
-                        temp_double_2 = Int(temp_double_2 * 60)
-                        TS_X = New TimeSpan(0, 0, temp_double_2, 0, 0)
+                        If amount > 26 Then amount = 26
+                        minutes = amount * 7
+                        minutes = minutes * 24
+                        minutes = Int(minutes * 60)
+                        leadTime = New TimeSpan(0, 0, minutes, 0, 0)
                     End If
 
-                    InS = Format(temp_double_1, ScheduleFmtNo)
-                    If Strings.Right(InS, 1) = "0" Then InS = Strings.Left(InS, Len(InS) - 1)
+                    entry = Format(amount, ScheduleFmtNo)
+                    If Strings.Right(entry, 1) = "0" Then entry = Strings.Left(entry, Len(entry) - 1)
                     ' If formatting yields nothing, the editor is cleared instead of showing a
                     ' bare unit.
-                    If InS <> "" Then
-                        InS = InS & " " & sUnit
-                    Else : InS = Nothing
+                    If entry <> "" Then
+                        entry = entry & " " & unit
+                    Else : entry = Nothing
                     End If
 
                 End If
 ' Reached both after parsing and from the unknown-unit jump. It always stores the text and the
 ' span together and marks the form dirty.
-A0:             ReminderTimeItem.EditValue = InS
-                _appointmentController.ReminderTimeBeforeStart = TS_X
+StoreResult:             ReminderTimeItem.EditValue = entry
+                _appointmentController.ReminderTimeBeforeStart = leadTime
                 _isDirty = True
             End If
         Catch
             ' Any failure while parsing clears the text and resets the lead time to zero.
             ReminderTimeItem.EditValue = Nothing
-            TS = New TimeSpan(0, 0, 0, 0, 0)
-            _appointmentController.ReminderTimeBeforeStart = TS
+            _appointmentController.ReminderTimeBeforeStart = New TimeSpan(0, 0, 0, 0, 0)
         Finally
             ResumeUpdate()
         End Try
@@ -160,19 +159,19 @@ A0:             ReminderTimeItem.EditValue = InS
         SuspendUpdate()
         Try
             If Not _appointmentController.HasReminder Then
-                CheckedCommand.Checked = False
+                ReminderCheckItem.Checked = False
                 ReminderTimeItem.Enabled = False
                 ReminderTimeItem.EditValue = Nothing
             Else
-                CheckedCommand.Checked = True
+                ReminderCheckItem.Checked = True
                 ReminderTimeItem.Enabled = True
                 ReminderTimeItem.EditValue = _appointmentController.ReminderTime
             End If
             ' A blackout-time appointment without a set date cannot toggle its reminder at all.
             If _appointmentController.Kind = AppointmentKind.BlackoutTime And Not _appointmentController.DateSet Then
-                CheckedCommand.Enabled = False
+                ReminderCheckItem.Enabled = False
             Else
-                CheckedCommand.Enabled = True
+                ReminderCheckItem.Enabled = True
             End If
         Finally
             ResumeUpdate()
@@ -183,30 +182,30 @@ A0:             ReminderTimeItem.EditValue = InS
     ''' Ticking the box sets the percent to "0" and turns the labels and box green. Unticking clears
     ''' the percent and turns them white. The time range is then recalculated.
     ''' </summary>
-    Private Sub OnImportantCheckChanged(sender As Object, e As EventArgs) Handles AllDayCheck2.CheckedChanged
+    Private Sub OnAssignmentDoneChanged(sender As Object, e As EventArgs) Handles AssignmentDoneCheck.CheckedChanged
         If _isUpdating Then
             Return
         End If
         _isUpdating = True
-        If AllDayCheck2.Checked = True Then
-            ' Writing EditValue raises EndTimeEdit events. _isUpdating, set just above, makes
+        If AssignmentDoneCheck.Checked = True Then
+            ' Writing EditValue raises AssignmentPercentCombo events. _isUpdating, set just above, makes
             ' CommitPercent ignore them.
-            EndTimeEdit.EditValue = "0"
-            DetailLabelTwelve.ForeColor = Color.Green
-            AllDayCheck2.BackColor = Color.Green
-            DetailLabelSeventeen.BackColor = Color.Green
+            AssignmentPercentCombo.EditValue = "0"
+            AssignmentPercentLabel.ForeColor = Color.Green
+            AssignmentDoneCheck.BackColor = Color.Green
+            AssignmentDoneLabel.BackColor = Color.Green
         Else
-            EndTimeEdit.EditValue = Nothing
-            DetailLabelTwelve.ForeColor = ColorTranslator.FromHtml("#FFFFFF")
-            AllDayCheck2.BackColor = ColorTranslator.FromHtml("#FFFFFF")
-            DetailLabelSeventeen.BackColor = ColorTranslator.FromHtml("#FFFFFF")
+            AssignmentPercentCombo.EditValue = Nothing
+            AssignmentPercentLabel.ForeColor = ColorTranslator.FromHtml("#FFFFFF")
+            AssignmentDoneCheck.BackColor = ColorTranslator.FromHtml("#FFFFFF")
+            AssignmentDoneLabel.BackColor = ColorTranslator.FromHtml("#FFFFFF")
         End If
-        UpdateTimeRange()
+        UpdateTimeLeft()
         _isUpdating = False
         _isDirty = True
     End Sub
 
-    Private Sub PercentKeyDown(sender As Object, e As KeyEventArgs) Handles EndTimeEdit.KeyDown
+    Private Sub PercentKeyDown(sender As Object, e As KeyEventArgs) Handles AssignmentPercentCombo.KeyDown
         If _isUpdating Then
             Return
         End If
@@ -219,15 +218,15 @@ A0:             ReminderTimeItem.EditValue = InS
     ''' A negative index means the text was typed rather than picked from the list, so nothing is
     ''' committed on this event.
     ''' </summary>
-    Private Sub PercentSelectedIndexChanged(sender As Object, e As EventArgs) Handles EndTimeEdit.SelectedIndexChanged
+    Private Sub PercentSelectedIndexChanged(sender As Object, e As EventArgs) Handles AssignmentPercentCombo.SelectedIndexChanged
         If _isUpdating Then
             Return
         End If
-        If EndTimeEdit.SelectedIndex < 0 Then Return
+        If AssignmentPercentCombo.SelectedIndex < 0 Then Return
         CommitPercent()
     End Sub
 
-    Private Sub PercentValidating(sender As Object, e As CancelEventArgs) Handles EndTimeEdit.Validating
+    Private Sub PercentValidating(sender As Object, e As CancelEventArgs) Handles AssignmentPercentCombo.Validating
         CommitPercent()
     End Sub
 
@@ -242,47 +241,47 @@ A0:             ReminderTimeItem.EditValue = InS
         End If
 
         ' General
-        Dim bb As Integer  ' For loop controls
-        Dim sa As Object
+        Dim i As Integer  ' For loop controls
+        Dim value As Object
 
-        sa = EndTimeEdit.EditValue
+        value = AssignmentPercentCombo.EditValue
         ' Strips the tab this method appends on write, so a committed value can be committed again
         ' unchanged.
-        sa = Replace(sa, vbTab, "")
-        If Len(sa) > 3 Then sa = "0"
+        value = Replace(value, vbTab, "")
+        If Len(value) > 3 Then value = "0"
 
         ' Make sure only digits are entered
-        For bb = 1 To Len(sa)
-            If Asc(Mid(sa, bb, 1)) < 48 Or Asc(Mid(sa, bb, 1)) > 57 Then
-                sa = "0"
+        For i = 1 To Len(value)
+            If Asc(Mid(value, i, 1)) < 48 Or Asc(Mid(value, i, 1)) > 57 Then
+                value = "0"
                 Exit For
             End If
         Next
 
         ' An empty or missing value falls back to "0".
-        If sa = "" Or Not IsNumeric(sa) Then sa = "0"
-        If CInt(sa) > 100 Or CInt(sa) < 0 Then sa = "0"
+        If value = "" Or Not IsNumeric(value) Then value = "0"
+        If CInt(value) > 100 Or CInt(value) < 0 Then value = "0"
 
         _isUpdating = True
-        EndTimeEdit.EditValue = sa & vbTab
+        AssignmentPercentCombo.EditValue = value & vbTab
 
         ' The committed value is compared without the tab, which the editor's value now carries.
-        If sa = "0" Then
+        If value = "0" Then
             ' The CheckedChanged event this raises returns early, because _isUpdating is already
             ' True.
-            AllDayCheck2.Checked = True
-            DetailLabelTwelve.ForeColor = Color.Green
-            AllDayCheck2.BackColor = Color.Green
-            DetailLabelSeventeen.BackColor = Color.Green
+            AssignmentDoneCheck.Checked = True
+            AssignmentPercentLabel.ForeColor = Color.Green
+            AssignmentDoneCheck.BackColor = Color.Green
+            AssignmentDoneLabel.BackColor = Color.Green
 
         Else
-            AllDayCheck2.Checked = False
-            DetailLabelTwelve.ForeColor = ColorTranslator.FromHtml("#FFFFFF")
-            AllDayCheck2.BackColor = ColorTranslator.FromHtml("#FFFFFF")
-            DetailLabelSeventeen.BackColor = ColorTranslator.FromHtml("#FFFFFF")
+            AssignmentDoneCheck.Checked = False
+            AssignmentPercentLabel.ForeColor = ColorTranslator.FromHtml("#FFFFFF")
+            AssignmentDoneCheck.BackColor = ColorTranslator.FromHtml("#FFFFFF")
+            AssignmentDoneLabel.BackColor = ColorTranslator.FromHtml("#FFFFFF")
         End If
 
-        UpdateTimeRange()
+        UpdateTimeLeft()
         _isUpdating = False
         _isDirty = True
     End Sub
@@ -312,56 +311,56 @@ A0:             ReminderTimeItem.EditValue = InS
         End If
 
         ' General
-        Dim bb As Integer  ' For loop controls
-        Dim sa As Object, c() As String
+        Dim i As Integer  ' For loop controls
+        Dim value As Object, parts() As String
 
-        sa = DurationComboBox.EditValue
+        value = DurationComboBox.EditValue
         ' Empty text, or text longer than eight characters, is rejected as "0".
-        If sa = "" Or Len(sa) > 8 Then sa = "0"
+        If value = "" Or Len(value) > 8 Then value = "0"
 
         ' Allow only digits, colons and spaces
-        For bb = 1 To Len(sa)
+        For i = 1 To Len(value)
             ' Character code 58 is the colon, so only digits, colons and spaces pass.
-            If Not Mid(sa, bb, 1) = " " And (Asc(Mid(sa, bb, 1)) < 48 Or Asc(Mid(sa, bb, 1)) > 58) Then
-                sa = "0"
+            If Not Mid(value, i, 1) = " " And (Asc(Mid(value, i, 1)) < 48 Or Asc(Mid(value, i, 1)) > 58) Then
+                value = "0"
                 Exit For
             End If
         Next
 
         ' Separate hours and minutes
-        c = Split(sa, ":", 2)
+        parts = Split(value, ":", 2)
         ' Without a colon there are no separate hours and minutes, so the whole value becomes "0".
-        If UBound(c) < 1 Then
-            sa = "0"
+        If UBound(parts) < 1 Then
+            value = "0"
 
         Else
 
             ' Trim
-            c(0) = Trim(c(0))
-            c(1) = Trim(c(1))
+            parts(0) = Trim(parts(0))
+            parts(1) = Trim(parts(1))
 
             ' Two digit hour
-            If c(0) = "" Or Not IsNumeric(c(0)) Then c(0) = "0"
+            If parts(0) = "" Or Not IsNumeric(parts(0)) Then parts(0) = "0"
             ' The string is compared as a number, so "120" hours is clamped to 99.
-            If c(0) > 99 Then c(0) = 99
+            If parts(0) > 99 Then parts(0) = 99
 
             ' Two digit minute
-            If c(1) = "" Or Not IsNumeric(c(1)) Then c(1) = "00"
-            If c(1) > 59 Then c(1) = "59"
+            If parts(1) = "" Or Not IsNumeric(parts(1)) Then parts(1) = "00"
+            If parts(1) > 59 Then parts(1) = "59"
 
             ' A zero duration is raised to one minute, so "0:00" becomes "00:01".
-            If c(0) = 0 And c(1) = 0 Then c(1) = "1"
+            If parts(0) = 0 And parts(1) = 0 Then parts(1) = "1"
 
             ' Combine
-            sa = Strings.Right("0" & c(0), 2) & ":" & Strings.Right("0" & c(1), 2)
+            value = Strings.Right("0" & parts(0), 2) & ":" & Strings.Right("0" & parts(1), 2)
 
         End If
 
         ' Guards against the SelectedIndexChanged, Spin or Validating events that the write below
         ' may raise.
         _isUpdating = True
-        DurationComboBox.EditValue = sa
-        UpdateTimeRange()
+        DurationComboBox.EditValue = value
+        UpdateTimeLeft()
         _isUpdating = False
 
         ' Update data

@@ -10,19 +10,19 @@ Partial Public NotInheritable Class FormAppointments
     Inherits DevExpress.XtraEditors.XtraForm
 
 
-#Region "reminder"
+#Region "Time left"
 
     ''' <summary>
-    ''' Works out a reminder offset in whole minutes from the duration and the percentage, then
-    ''' writes it to DescriptionTextEdit.
+    ''' Works out the time left in whole minutes from the estimated duration and the percent done,
+    ''' then writes it to TimeLeftEdit.
     ''' </summary>
-    Private Sub UpdateTimeRange()
-        ' Appointments of any kind other than Normal leave the reminder field untouched.
-        If _appointmentController.Kind <> AppointmentType.Normal Then Exit Sub
+    Private Sub UpdateTimeLeft()
+        ' Items of any kind other than an assignment leave the time-left field untouched.
+        If _appointmentController.Kind <> TaskKindType.Class_Assignment Then Exit Sub
         Dim CalculatedAlarmTime As Long
-        ' An all-day appointment, or an EndTimeEdit that equals this resource value, gives an
+        ' An all-day appointment, or an AssignmentPercentCombo that equals this resource value, gives an
         ' offset of 0 with no arithmetic.
-        If AllDayCheck2.Checked Or EndTimeEdit.EditValue = ResourceStrings.GetString(25499) Then
+        If AssignmentDoneCheck.Checked Or AssignmentPercentCombo.EditValue = ResourceStrings.GetString(25499) Then
             CalculatedAlarmTime = 0
         Else
             Dim AlarmTime As Long
@@ -32,7 +32,7 @@ Partial Public NotInheritable Class FormAppointments
             ' The subtraction leaves the stated percentage of the duration. With 90 minutes and
             ' 50, the result is 90 - 0.9 * 50 = 45. "/" is floating division here, and the Double
             ' result is rounded when it is stored in the Long.
-            CalculatedAlarmTime = AlarmTime - (AlarmTime / 100 * CInt(Replace(EndTimeEdit.EditValue, ResourceStrings.GetString(35657), "")))
+            CalculatedAlarmTime = AlarmTime - (AlarmTime / 100 * CInt(Replace(AssignmentPercentCombo.EditValue, ResourceStrings.GetString(35657), "")))
             ' A computed zero, for example at 100%, becomes one minute, so only the branch above
             ' ever yields 0.
             If CalculatedAlarmTime = 0 Then
@@ -42,12 +42,12 @@ Partial Public NotInheritable Class FormAppointments
         ' Whole hours come from "\ 60" and the remaining minutes from "Mod 60". Each part has a
         ' resource prefix added and keeps only its rightmost two characters before the parts are
         ' joined with a separator. For example, 45 gives hours 0 and minutes 45.
-        DescriptionTextEdit.EditValue = Strings.Right(ResourceStrings.GetString(35552) & CalculatedAlarmTime \ 60, 2) & ResourceStrings.GetString(35678) & Strings.Right(ResourceStrings.GetString(35552) & CalculatedAlarmTime Mod 60, 2)
+        TimeLeftEdit.EditValue = Strings.Right(ResourceStrings.GetString(35552) & CalculatedAlarmTime \ 60, 2) & ResourceStrings.GetString(35678) & Strings.Right(ResourceStrings.GetString(35552) & CalculatedAlarmTime Mod 60, 2)
     End Sub
 
 #End Region
 
-#Region "AppointmentChanged"
+#Region "Points, grade and task progress"
 
     Private Sub OnPointsEarnedValidating(k_Sender As Object, k_E As System.ComponentModel.CancelEventArgs) Handles PointsEarnedEdit.Validating
         ValidatePointsEarned()
@@ -85,7 +85,7 @@ Partial Public NotInheritable Class FormAppointments
         ' Blank input is allowed. It skips both the write-back and the message, but still reaches
         ' UpdateGrade.
         If itemval = "" Then
-            GoTo bitklar
+            GoTo Finish
         ElseIf Not IsNumeric(itemval) Then
             itemval = ""
             _ValueOutOfRange = True
@@ -104,10 +104,10 @@ Partial Public NotInheritable Class FormAppointments
             MsgBox(_MessageToUser, _MsgBoxStyle, _Title)
             ' On rejection the user is told, and focus returns to the cleared editor.
             PointsEarnedEdit.Focus()
-            GoTo bitklar
+            GoTo Finish
         End If
 
-bitklar:
+Finish:
 
         UpdateGrade()
 
@@ -118,14 +118,14 @@ bitklar:
 
     End Sub
 
-    Private Sub OnPointsPossibleKeyDown(k_Sender As Object, k_E As System.Windows.Forms.KeyEventArgs) Handles DescriptionEdit2.KeyDown
+    Private Sub OnPointsPossibleKeyDown(k_Sender As Object, k_E As System.Windows.Forms.KeyEventArgs) Handles PointsPossibleEdit.KeyDown
         If k_E.KeyCode = Keys.Enter Then
             ValidatePointsPossible()
         Else
         End If
     End Sub
 
-    Private Sub OnPointsPossibleValidating(k_Sender As Object, k_E As System.ComponentModel.CancelEventArgs) Handles DescriptionEdit2.Validating
+    Private Sub OnPointsPossibleValidating(k_Sender As Object, k_E As System.ComponentModel.CancelEventArgs) Handles PointsPossibleEdit.Validating
         ValidatePointsPossible()
     End Sub
 
@@ -144,10 +144,10 @@ bitklar:
         _Title = ResourceStrings.GetString(35784)
         _MsgBoxStyle = MsgBoxStyle.OkOnly + MsgBoxStyle.Information
 
-        Dim itemval As Object = Trim(DescriptionEdit2.EditValue)
+        Dim itemval As Object = Trim(PointsPossibleEdit.EditValue)
 
         If itemval = "" Then
-            GoTo bitklar
+            GoTo Finish
         ElseIf Not IsNumeric(itemval) Then
             itemval = ""
             _ValueOutOfRange = True
@@ -159,14 +159,14 @@ bitklar:
             _ValueOutOfRange = True
         End If
         _isUpdating = True
-        DescriptionEdit2.EditValue = itemval
+        PointsPossibleEdit.EditValue = itemval
         If _ValueOutOfRange Then
             MsgBox(_MessageToUser, _MsgBoxStyle, _Title)
-            DescriptionEdit2.Focus()
-            GoTo bitklar
+            PointsPossibleEdit.Focus()
+            GoTo Finish
         End If
 
-bitklar:
+Finish:
 
         UpdateGrade()
 
@@ -185,28 +185,28 @@ bitklar:
 
         ' Five-level labels. They reappear at positions 1, 4, 7, 10 and 12 of the thirteen-level
         ' list below.
-        Dim _GradeSystem() As String = _
+        Dim _FiveLevelGrades() As String = _
             {ResourceStrings.GetString(24167), ResourceStrings.GetString(35910), ResourceStrings.GetString(35913), ResourceStrings.GetString(26365), ResourceStrings.GetString(35916)}
-        Dim _GradeArr() As String = _
+        Dim _ThirteenLevelGrades() As String = _
             {ResourceStrings.GetString(35919), ResourceStrings.GetString(24167), ResourceStrings.GetString(35924), ResourceStrings.GetString(35929), ResourceStrings.GetString(35910), ResourceStrings.GetString(35934), ResourceStrings.GetString(35939), ResourceStrings.GetString(35913), ResourceStrings.GetString(35944), ResourceStrings.GetString(35949), ResourceStrings.GetString(26365), ResourceStrings.GetString(35954), ResourceStrings.GetString(35916)}
 
-        If IsNumeric(PointsEarnedEdit.EditValue) And IsNumeric(DescriptionEdit2.EditValue) Then
+        If IsNumeric(PointsEarnedEdit.EditValue) And IsNumeric(PointsPossibleEdit.EditValue) Then
             ' The string value is converted to Boolean, so a possible-points value of 0 takes the
             ' Else branch and no division by zero occurs.
-            If DescriptionEdit2.EditValue Then
-                Dim b As New ClassSelection
+            If PointsPossibleEdit.EditValue Then
+                Dim selectedClass As New ClassSelection
                 ' For example, 45 earned out of 50 possible gives 90.
-                Dim _Result = PointsEarnedEdit.EditValue / DescriptionEdit2.EditValue * 100
-                ' Uses the same resource suffix that UpdateTimeRange strips from EndTimeEdit.
-                EntryTextEdit.EditValue = Format(_Result, ResourceStrings.GetString(35959)) & ResourceStrings.GetString(35657)
-                b.Counter = ClassComboBox.Value
+                Dim _Result = PointsEarnedEdit.EditValue / PointsPossibleEdit.EditValue * 100
+                ' Uses the same resource suffix that UpdateTimeLeft strips from AssignmentPercentCombo.
+                GradePercentEdit.EditValue = Format(_Result, ResourceStrings.GetString(35959)) & ResourceStrings.GetString(35657)
+                selectedClass.ClassId = ClassComboBox.Value
 
                 Dim db As New DataClassStudyMinderDataContext(AppConfig.Settings.studyminder_dataConnectionString)
                 ' Reads the Notes of the class whose ID matches the chosen combo value. The data
                 ' context is disposed as soon as the value is copied, or when the query fails.
                 Dim _NotesStr As String = Nothing
                 Try
-                    Dim cls = (From c In db.Classes Where c.ID = b.Counter Select c).FirstOrDefault
+                    Dim cls = (From c In db.Classes Where c.ID = selectedClass.ClassId Select c).FirstOrDefault
                     If cls IsNot Nothing Then
                         _NotesStr = cls.Notes
                     End If
@@ -222,93 +222,93 @@ bitklar:
                 Dim _GradingStr = Split(_NotesStr, ResourceStrings.GetString(35969))
                 ' Only the first segment of the notes is used. It is split into threshold strings,
                 ' which are compared with the Double result through implicit conversion.
-                Dim _GradePercentage() As String = Split(_GradingStr(0), ResourceStrings.GetString(35972))
+                Dim _GradeThresholds() As String = Split(_GradingStr(0), ResourceStrings.GetString(35972))
 
                 ' Seven or more thresholds select the thirteen-level scale, which reads thresholds
                 ' 0 to 11. Fewer thresholds select the five-level scale, which reads 0 to 3.
                 ' Thresholds must run from highest to lowest, because the first one met wins. For
-                ' example, with 90, 80, 70 and 60, a result of 85 gives _GradeSystem(1).
-                If UBound(_GradePercentage) > 5 Then
-                    If _Result >= _GradePercentage(0) Then
-                        GradeEdit.EditValue = _GradeArr(0)
-                    ElseIf _Result >= _GradePercentage(1) Then
-                        GradeEdit.EditValue = _GradeArr(1)
-                    ElseIf _Result >= _GradePercentage(2) Then
-                        GradeEdit.EditValue = _GradeArr(2)
-                    ElseIf _Result >= _GradePercentage(3) Then
-                        GradeEdit.EditValue = _GradeArr(3)
-                    ElseIf _Result >= _GradePercentage(4) Then
-                        GradeEdit.EditValue = _GradeArr(4)
-                    ElseIf _Result >= _GradePercentage(5) Then
-                        GradeEdit.EditValue = _GradeArr(5)
-                    ElseIf _Result >= _GradePercentage(6) Then
-                        GradeEdit.EditValue = _GradeArr(6)
-                    ElseIf _Result >= _GradePercentage(7) Then
-                        GradeEdit.EditValue = _GradeArr(7)
-                    ElseIf _Result >= _GradePercentage(8) Then
-                        GradeEdit.EditValue = _GradeArr(8)
-                    ElseIf _Result >= _GradePercentage(9) Then
-                        GradeEdit.EditValue = _GradeArr(9)
-                    ElseIf _Result >= _GradePercentage(10) Then
-                        GradeEdit.EditValue = _GradeArr(10)
-                    ElseIf _Result >= _GradePercentage(11) Then
-                        GradeEdit.EditValue = _GradeArr(11)
+                ' example, with 90, 80, 70 and 60, a result of 85 gives _FiveLevelGrades(1).
+                If UBound(_GradeThresholds) > 5 Then
+                    If _Result >= _GradeThresholds(0) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(0)
+                    ElseIf _Result >= _GradeThresholds(1) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(1)
+                    ElseIf _Result >= _GradeThresholds(2) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(2)
+                    ElseIf _Result >= _GradeThresholds(3) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(3)
+                    ElseIf _Result >= _GradeThresholds(4) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(4)
+                    ElseIf _Result >= _GradeThresholds(5) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(5)
+                    ElseIf _Result >= _GradeThresholds(6) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(6)
+                    ElseIf _Result >= _GradeThresholds(7) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(7)
+                    ElseIf _Result >= _GradeThresholds(8) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(8)
+                    ElseIf _Result >= _GradeThresholds(9) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(9)
+                    ElseIf _Result >= _GradeThresholds(10) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(10)
+                    ElseIf _Result >= _GradeThresholds(11) Then
+                        GradeEdit.EditValue = _ThirteenLevelGrades(11)
                     Else
-                        GradeEdit.EditValue = _GradeArr(12)
+                        GradeEdit.EditValue = _ThirteenLevelGrades(12)
                     End If
                 Else
-                    If _Result >= _GradePercentage(0) Then
-                        GradeEdit.EditValue = _GradeSystem(0)
-                    ElseIf _Result >= _GradePercentage(1) Then
-                        GradeEdit.EditValue = _GradeSystem(1)
-                    ElseIf _Result >= _GradePercentage(2) Then
-                        GradeEdit.EditValue = _GradeSystem(2)
-                    ElseIf _Result >= _GradePercentage(3) Then
-                        GradeEdit.EditValue = _GradeSystem(3)
+                    If _Result >= _GradeThresholds(0) Then
+                        GradeEdit.EditValue = _FiveLevelGrades(0)
+                    ElseIf _Result >= _GradeThresholds(1) Then
+                        GradeEdit.EditValue = _FiveLevelGrades(1)
+                    ElseIf _Result >= _GradeThresholds(2) Then
+                        GradeEdit.EditValue = _FiveLevelGrades(2)
+                    ElseIf _Result >= _GradeThresholds(3) Then
+                        GradeEdit.EditValue = _FiveLevelGrades(3)
                     Else
-                        GradeEdit.EditValue = _GradeSystem(4)
+                        GradeEdit.EditValue = _FiveLevelGrades(4)
                     End If
                 End If
-                ' Once a grade is shown, both detail labels take DetailLabelFourteen's colour.
-                DetailLabelNine.ForeColor = DetailLabelFourteen.ForeColor
-                DetailLabelThirteen.ForeColor = DetailLabelFourteen.ForeColor
+                ' Once a grade is shown, both detail labels take PointsEarnedLabel's colour.
+                GradeLabel.ForeColor = PointsEarnedLabel.ForeColor
+                GradePercentLabel.ForeColor = PointsEarnedLabel.ForeColor
             Else
-                EntryTextEdit.EditValue = ""
+                GradePercentEdit.EditValue = ""
                 GradeEdit.EditValue = ""
-                DetailLabelThirteen.ForeColor = Color.DarkGray
-                DetailLabelNine.ForeColor = Color.DarkGray
+                GradePercentLabel.ForeColor = Color.DarkGray
+                GradeLabel.ForeColor = Color.DarkGray
             End If
         Else
-            EntryTextEdit.EditValue = ""
+            GradePercentEdit.EditValue = ""
             GradeEdit.EditValue = ""
-            DetailLabelThirteen.ForeColor = Color.DarkGray
-            DetailLabelNine.ForeColor = Color.DarkGray
+            GradePercentLabel.ForeColor = Color.DarkGray
+            GradeLabel.ForeColor = Color.DarkGray
         End If
 
     End Sub
 
     ''' <summary>
-    ''' Ticking the box sets IntervalCombo to one fixed value with green highlights; unticking sets
+    ''' Ticking the box sets TaskPercentCombo to one fixed value with green highlights; unticking sets
     ''' another value and a colour parsed from an HTML colour string.
     ''' </summary>
-    Private Sub OnHighlightCheckedChanged(k_Sender As Object, k_E As System.EventArgs) Handles CheckEditTaskDone.CheckedChanged
+    Private Sub OnTaskDoneChanged(k_Sender As Object, k_E As System.EventArgs) Handles CheckEditTaskDone.CheckedChanged
 
 
         If _isUpdating Then Exit Sub
 
-        ' Without the guard, setting IntervalCombo.EditValue would fire
-        ' OnRepeatSelectedIndexChanged and call ApplyPercentComplete.
+        ' Without the guard, setting TaskPercentCombo.EditValue would fire
+        ' OnTaskPercentSelectedIndexChanged and call ApplyPercentComplete.
         _isUpdating = True
 
         If CheckEditTaskDone.Checked Then
-            IntervalCombo.EditValue = ResourceStrings.GetString(25499)
+            TaskPercentCombo.EditValue = ResourceStrings.GetString(25499)
 
             CheckEditTaskDone.BackColor = Color.Green
-            EndLabel.BackColor = Color.Green
+            TaskDoneLabel.BackColor = Color.Green
         Else
-            IntervalCombo.EditValue = ResourceStrings.GetString(25417)
+            TaskPercentCombo.EditValue = ResourceStrings.GetString(25417)
             CheckEditTaskDone.BackColor = ColorTranslator.FromHtml(ResourceStrings.GetString(35642))
-            EndLabel.BackColor = ColorTranslator.FromHtml(ResourceStrings.GetString(35642))
+            TaskDoneLabel.BackColor = ColorTranslator.FromHtml(ResourceStrings.GetString(35642))
 
         End If
 
@@ -318,7 +318,7 @@ bitklar:
 
     End Sub
 
-    Private Sub OnRepeatKeyDown(k_Sender As Object, k_E As System.Windows.Forms.KeyEventArgs) Handles IntervalCombo.KeyDown
+    Private Sub OnTaskPercentKeyDown(k_Sender As Object, k_E As System.Windows.Forms.KeyEventArgs) Handles TaskPercentCombo.KeyDown
         If _isUpdating Then Exit Sub
 
         If k_E.KeyCode = Keys.Enter Then
@@ -327,12 +327,12 @@ bitklar:
         End If
     End Sub
 
-    Private Sub OnRepeatSelectedIndexChanged(k_Sender As Object, k_E As System.EventArgs) Handles IntervalCombo.SelectedIndexChanged
+    Private Sub OnTaskPercentSelectedIndexChanged(k_Sender As Object, k_E As System.EventArgs) Handles TaskPercentCombo.SelectedIndexChanged
 
         If _isUpdating Then Exit Sub
 
         ' An index of -1 means no list item is selected, so nothing is applied.
-        If Not IntervalCombo.SelectedIndex < 0 Then
+        If Not TaskPercentCombo.SelectedIndex < 0 Then
             ApplyPercentComplete()
         End If
 
@@ -341,7 +341,7 @@ bitklar:
     ''' <summary>
     ''' Runs on every focus loss, whether or not the guard is raised.
     ''' </summary>
-    Private Sub OnRepeatValidating(k_Sender As Object, k_E As System.ComponentModel.CancelEventArgs) Handles IntervalCombo.Validating
+    Private Sub OnTaskPercentValidating(k_Sender As Object, k_E As System.ComponentModel.CancelEventArgs) Handles TaskPercentCombo.Validating
         ApplyPercentComplete()
     End Sub
 

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class FormAppointments
 
 
     ''' <summary>
-    ''' Normalizes the text in IntervalCombo to a whole percentage from 0 to 100 with a trailing
+    ''' Normalizes the text in TaskPercentCombo to a whole percentage from 0 to 100 with a trailing
     ''' "%", falling back to "0" on any bad input. For example, "75%" becomes "75" and passes every
     ''' check, giving "75%"; "1000" is over three characters, "-5" fails the digit test on "-", and
     ''' "150" fails the range test, so each becomes "0%".
@@ -22,43 +22,43 @@ Partial Public NotInheritable Class FormAppointments
 
         Dim i As Integer
 
-        Dim value2 As Object
+        Dim value As Object
 
 
-        value2 = IntervalCombo.EditValue
-        value2 = Replace(value2, "%", "")
+        value = TaskPercentCombo.EditValue
+        value = Replace(value, "%", "")
 
-        If Len(value2) > 3 Then value2 = "0"
+        If Len(value) > 3 Then value = "0"
 
-        For i = 1 To Len(value2)
+        For i = 1 To Len(value)
 
             ' Only the characters 0 to 9 (codes 48 to 57) are accepted, so signs, spaces and
             ' decimal points all reset the value.
-            If Asc(Mid(value2, i, 1)) < 48 Or Asc(Mid(value2, i, 1)) > 57 Then
-                value2 = "0"
+            If Asc(Mid(value, i, 1)) < 48 Or Asc(Mid(value, i, 1)) > 57 Then
+                value = "0"
                 Exit For
             End If
         Next
 
-        If value2 = "" Or Not IsNumeric(value2) Then
-            value2 = "0"
+        If value = "" Or Not IsNumeric(value) Then
+            value = "0"
         End If
 
-        If CInt(value2) > 100 Or CInt(value2) < 0 Then value2 = "0"
+        If CInt(value) > 100 Or CInt(value) < 0 Then value = "0"
 
         _isUpdating = True
-        IntervalCombo.EditValue = value2 & "%"
+        TaskPercentCombo.EditValue = value & "%"
 
         ' Only an exact "100%" sets the done check and green colors; every other percentage clears
         ' it and uses the other color.
-        If IntervalCombo.EditValue = "100%" Then
+        If TaskPercentCombo.EditValue = "100%" Then
             CheckEditTaskDone.Checked = True
             CheckEditTaskDone.BackColor = Color.Green
-            EndLabel.BackColor = Color.Green
+            TaskDoneLabel.BackColor = Color.Green
         Else
             CheckEditTaskDone.Checked = False
             CheckEditTaskDone.BackColor = ColorTranslator.FromHtml("#b43c41")
-            EndLabel.BackColor = ColorTranslator.FromHtml("#b43c41")
+            TaskDoneLabel.BackColor = ColorTranslator.FromHtml("#b43c41")
         End If
         _isUpdating = False
         _isDirty = True
@@ -68,35 +68,35 @@ Partial Public NotInheritable Class FormAppointments
 
     ''' <summary>
     ''' Enables the due date and time controls while HasDueDateCheck is checked. Unchecking also
-    ''' clears CheckedCommand before disabling it, so it cannot stay checked while disabled.
+    ''' clears ReminderCheckItem before disabling it, so it cannot stay checked while disabled.
     ''' </summary>
     Private Sub UpdateDateSetControls(ByVal S As System.Object, ByVal e As System.EventArgs) Handles HasDueDateCheck.CheckedChanged
         If HasDueDateCheck.Checked Then
 
-            EndDateEdit.Enabled = True
+            StartDateEdit.Enabled = True
 
-            DateCombo.Enabled = True
-            CheckedCommand.Enabled = True
+            StartTimeCombo.Enabled = True
+            ReminderCheckItem.Enabled = True
 
         Else
 
-            EndDateEdit.Enabled = False
+            StartDateEdit.Enabled = False
 
-            DateCombo.Enabled = False
-            CheckedCommand.Checked = False
-            CheckedCommand.Enabled = False
+            StartTimeCombo.Enabled = False
+            ReminderCheckItem.Checked = False
+            ReminderCheckItem.Enabled = False
 
         End If
         UpdateOverdueLabel()
         _isDirty = True
     End Sub
 
-    Private Sub OnStartTimeEditChanged(sender As System.Object, e As System.EventArgs) Handles EndDateEdit.EditValueChanged
+    Private Sub OnStartDateChanged(sender As System.Object, e As System.EventArgs) Handles StartDateEdit.EditValueChanged
         If Not IsUpdateSuspended Then
 
-            ' The start is built from the date in EndDateEdit plus the time of day parsed from
-            ' DateCombo's text; for example, 3/4 and "2:30 PM" give 3/4 2:30 PM.
-            _appointmentController.DisplayStart = EndDateEdit.DateTime.Date + CDate(DateCombo.EditValue).TimeOfDay
+            ' The start is built from the date in StartDateEdit plus the time of day parsed from
+            ' StartTimeCombo's text; for example, 3/4 and "2:30 PM" give 3/4 2:30 PM.
+            _appointmentController.DisplayStart = StartDateEdit.DateTime.Date + CDate(StartTimeCombo.EditValue).TimeOfDay
 
         End If
 
@@ -109,7 +109,7 @@ Partial Public NotInheritable Class FormAppointments
     Private Sub OnStartTimeComboChanged(sender As System.Object, e As System.EventArgs) Handles StartTimeEdit.EditValueChanged
         If Not IsUpdateSuspended Then
 
-            _appointmentController.DisplayStart = EndDateEdit.DateTime.Date + (CDate(DateCombo.EditValue).TimeOfDay)
+            _appointmentController.DisplayStart = StartDateEdit.DateTime.Date + (CDate(StartTimeCombo.EditValue).TimeOfDay)
 
         End If
 
@@ -123,7 +123,7 @@ Partial Public NotInheritable Class FormAppointments
         ' An end before the start is rejected: instead of storing it, EndTimeEdit2 is reset to
         ' DisplayEnd's time of day, carried on DateTime's zero date.
         If IsEndAfterStart() Then
-            _appointmentController.DisplayEnd = StartDateEdit.DateTime.Date + CDate(EndTimeCombo.EditValue).TimeOfDay
+            _appointmentController.DisplayEnd = EndDateEdit.DateTime.Date + CDate(EndTimeCombo.EditValue).TimeOfDay
         Else
             EndTimeEdit2.EditValue = New DateTime(_appointmentController.DisplayEnd.TimeOfDay.Ticks)
         End If
@@ -138,7 +138,7 @@ Partial Public NotInheritable Class FormAppointments
         If IsUpdateSuspended Then Return
 
         If IsEndAfterStart() Then
-            _appointmentController.DisplayEnd = StartDateEdit.DateTime.Date + CDate(EndTimeCombo.EditValue).TimeOfDay
+            _appointmentController.DisplayEnd = EndDateEdit.DateTime.Date + CDate(EndTimeCombo.EditValue).TimeOfDay
         Else
             EndTimeEdit2.EditValue = New DateTime(_appointmentController.DisplayEnd.TimeOfDay.Ticks)
         End If
@@ -146,13 +146,13 @@ Partial Public NotInheritable Class FormAppointments
     End Sub
 
     ''' <summary>
-    ''' Performs the same start-time store and control refresh as OnStartTimeEditChanged, for
+    ''' Performs the same start-time store and control refresh as OnStartDateChanged, for
     ''' callers that are not events.
     ''' </summary>
     Private Sub SyncStartTimeToEdit()
         If Not IsUpdateSuspended Then
 
-            _appointmentController.DisplayStart = EndDateEdit.DateTime.Date + CDate(DateCombo.EditValue).TimeOfDay
+            _appointmentController.DisplayStart = StartDateEdit.DateTime.Date + CDate(StartTimeCombo.EditValue).TimeOfDay
 
         End If
 
@@ -160,15 +160,15 @@ Partial Public NotInheritable Class FormAppointments
         _isDirty = True
     End Sub
 
-    Private Sub OnEndDateChanged(sender As System.Object, e As System.EventArgs) Handles StartDateEdit.EditValueChanged
+    Private Sub OnEndDateChanged(sender As System.Object, e As System.EventArgs) Handles EndDateEdit.EditValueChanged
         If IsUpdateSuspended Then Return
 
         If IsEndAfterStart() Then
-            _appointmentController.DisplayEnd = StartDateEdit.DateTime.Date + CDate(EndTimeCombo.EditValue).TimeOfDay
+            _appointmentController.DisplayEnd = EndDateEdit.DateTime.Date + CDate(EndTimeCombo.EditValue).TimeOfDay
         Else
-            ' When the new end date would fall before the start, StartDateEdit is set back to the
+            ' When the new end date would fall before the start, EndDateEdit is set back to the
             ' date of DisplayEnd.
-            StartDateEdit.EditValue = _appointmentController.DisplayEnd.Date
+            EndDateEdit.EditValue = _appointmentController.DisplayEnd.Date
         End If
         _isDirty = True
     End Sub
@@ -180,8 +180,8 @@ Partial Public NotInheritable Class FormAppointments
     Private Function IsEndAfterStart() As Boolean
         Dim rEnd As DateTime
         Dim s As DateTime
-        s = EndDateEdit.DateTime + CDate(DateCombo.EditValue).TimeOfDay
-        rEnd = StartDateEdit.DateTime + CDate(EndTimeCombo.EditValue).TimeOfDay
+        s = StartDateEdit.DateTime + CDate(StartTimeCombo.EditValue).TimeOfDay
+        rEnd = EndDateEdit.DateTime + CDate(EndTimeCombo.EditValue).TimeOfDay
         Return rEnd >= s
 
     End Function
@@ -202,12 +202,12 @@ Partial Public NotInheritable Class FormAppointments
     ''' at zero so an extra call cannot make it negative.
     ''' </summary>
     Protected Sub SuspendUpdate()
-        _lastStatusIndex = _lastStatusIndex + 1
+        _suspendUpdateCount = _suspendUpdateCount + 1
     End Sub
 
     Protected Sub ResumeUpdate()
-        If _lastStatusIndex > 0 Then
-            _lastStatusIndex = _lastStatusIndex - 1
+        If _suspendUpdateCount > 0 Then
+            _suspendUpdateCount = _suspendUpdateCount - 1
         End If
     End Sub
 
@@ -220,7 +220,7 @@ Partial Public NotInheritable Class FormAppointments
 
             AppointmentStatusRepository2.Storage = _schedulerControl.Storage
 
-            EditValueBarItem.EditValue = Appointments.Statuses(_appointmentController.StatusId)
+            StatusItem.EditValue = Appointments.Statuses(_appointmentController.StatusId)
             AppointmentLabelEditor.Storage = _schedulerControl.Storage
 
             AppointmentLabelEditor.Label = Appointments.Labels(_appointmentController.LabelId)
@@ -228,11 +228,11 @@ Partial Public NotInheritable Class FormAppointments
 
             ' Kinds 0 and 2 select the stored ClassID unless it is DBNull, kind 1 always selects
             ' the first entry, and any other kind uses LabelId as the list index.
-            If (_appointmentController.Kind = 0 Or _appointmentController.Kind = 2) Then
+            If (_appointmentController.Kind = TaskKindType.Class_Assignment Or _appointmentController.Kind = TaskKindType.In_Class_Event) Then
                 If Not IsDBNull(_appointmentController.ClassID) Then
                     ClassComboBox.Value = _appointmentController.ClassID
                 End If
-            ElseIf _appointmentController.Kind = 1 Then
+            ElseIf _appointmentController.Kind = TaskKindType.Appointment Then
                 ClassComboBox.SelectedIndex = 0
             Else
                 ClassComboBox.SelectedIndex = _appointmentController.LabelId
@@ -241,12 +241,12 @@ Partial Public NotInheritable Class FormAppointments
 
             SubjectEdit.Text = Trim(_appointmentController.Subject)
 
-            EndDateEdit.DateTime = _appointmentController.Start.Date
-            StartDateEdit.DateTime = _appointmentController.End.Date
+            StartDateEdit.DateTime = _appointmentController.Start.Date
+            EndDateEdit.DateTime = _appointmentController.End.Date
 
             ' Only the time of day is kept, on DateTime's zero date, and shown as "h:mm tt"; for
             ' example, 14:30 shows as "2:30 PM".
-            DateCombo.EditValue = Format(Date.MinValue.AddTicks(_appointmentController.Start.TimeOfDay.Ticks), "h:mm tt")
+            StartTimeCombo.EditValue = Format(Date.MinValue.AddTicks(_appointmentController.Start.TimeOfDay.Ticks), "h:mm tt")
             EndTimeCombo.EditValue = Format(Date.MinValue.AddTicks(_appointmentController.End.TimeOfDay.Ticks), "h:mm tt")
 
             AllDayCheck.Checked = _appointmentController.AllDay
@@ -254,34 +254,34 @@ Partial Public NotInheritable Class FormAppointments
             AssignmentTypeCombo.EditValue = Trim(_appointmentController.AssignmentType)
 
             DurationComboBox.EditValue = Trim(_appointmentController.EstTime)
-            EndTimeEdit.EditValue = Trim(_appointmentController.PercentComplete)
-            DescriptionTextEdit.EditValue = Trim(_appointmentController.TimeLeft)
+            AssignmentPercentCombo.EditValue = Trim(_appointmentController.PercentComplete)
+            TimeLeftEdit.EditValue = Trim(_appointmentController.TimeLeft)
 
-            AllDayCheck2.Checked = _appointmentController.Done
-            If AllDayCheck2.Checked Then
-                AllDayCheck2.BackColor = Color.Green
-                DetailLabelSeventeen.BackColor = Color.Green
-                DetailLabelTwelve.ForeColor = Color.Green
+            AssignmentDoneCheck.Checked = _appointmentController.Done
+            If AssignmentDoneCheck.Checked Then
+                AssignmentDoneCheck.BackColor = Color.Green
+                AssignmentDoneLabel.BackColor = Color.Green
+                AssignmentPercentLabel.ForeColor = Color.Green
             Else
-                AllDayCheck2.BackColor = ColorTranslator.FromHtml("#b43c41")
-                DetailLabelSeventeen.BackColor = ColorTranslator.FromHtml("#b43c41")
-                DetailLabelTwelve.ForeColor = ColorTranslator.FromHtml("#b43c41")
+                AssignmentDoneCheck.BackColor = ColorTranslator.FromHtml("#b43c41")
+                AssignmentDoneLabel.BackColor = ColorTranslator.FromHtml("#b43c41")
+                AssignmentPercentLabel.ForeColor = ColorTranslator.FromHtml("#b43c41")
             End If
             PointsEarnedEdit.EditValue = Trim(_appointmentController.Score)
-            DescriptionEdit2.Text = Trim(_appointmentController.Total)
+            PointsPossibleEdit.Text = Trim(_appointmentController.Total)
             GradeEdit.Text = Trim(_appointmentController.Grade)
-            EntryTextEdit.EditValue = Trim(_appointmentController.GradePercent)
-            ' An empty grade grays its label; otherwise the label takes DetailLabelFourteen's
+            GradePercentEdit.EditValue = Trim(_appointmentController.GradePercent)
+            ' An empty grade grays its label; otherwise the label takes PointsEarnedLabel's
             ' color.
             If GradeEdit.EditValue = "" Then
-                DetailLabelNine.ForeColor = Color.DarkGray
+                GradeLabel.ForeColor = Color.DarkGray
             Else
-                DetailLabelNine.ForeColor = DetailLabelFourteen.ForeColor
+                GradeLabel.ForeColor = PointsEarnedLabel.ForeColor
             End If
-            If EntryTextEdit.EditValue = "" Then
-                DetailLabelThirteen.ForeColor = Color.DarkGray
+            If GradePercentEdit.EditValue = "" Then
+                GradePercentLabel.ForeColor = Color.DarkGray
             Else
-                DetailLabelThirteen.ForeColor = DetailLabelFourteen.ForeColor
+                GradePercentLabel.ForeColor = PointsEarnedLabel.ForeColor
             End If
             DescriptionEdit.RtfText = _appointmentController.RTFDescription
             ' Without a reminder, ReminderTimeItem keeps whatever value it already held.
@@ -289,14 +289,14 @@ Partial Public NotInheritable Class FormAppointments
                 ReminderTimeItem.EditValue = _appointmentController.ReminderTime
             End If
 
-            IntervalCombo.EditValue = Trim(_appointmentController.PercentComplete)
+            TaskPercentCombo.EditValue = Trim(_appointmentController.PercentComplete)
             CheckEditTaskDone.Checked = _appointmentController.Done
             If CheckEditTaskDone.Checked Then
                 CheckEditTaskDone.BackColor = Color.Green
-                EndLabel.BackColor = Color.Green
+                TaskDoneLabel.BackColor = Color.Green
             Else
                 CheckEditTaskDone.BackColor = ColorTranslator.FromHtml("#b43c41")
-                EndLabel.BackColor = ColorTranslator.FromHtml("#b43c41")
+                TaskDoneLabel.BackColor = ColorTranslator.FromHtml("#b43c41")
             End If
             PriorityCombo.EditValue = Trim(_appointmentController.Priority)
 
@@ -305,15 +305,15 @@ Partial Public NotInheritable Class FormAppointments
 
             If HasDueDateCheck.Checked Then
 
-                EndDateEdit.Enabled = True
+                StartDateEdit.Enabled = True
 
-                DateCombo.Enabled = True
+                StartTimeCombo.Enabled = True
 
             Else
 
-                EndDateEdit.Enabled = False
+                StartDateEdit.Enabled = False
 
-                DateCombo.Enabled = False
+                StartTimeCombo.Enabled = False
 
 
             End If
@@ -326,18 +326,18 @@ Partial Public NotInheritable Class FormAppointments
         UpdateIntervalControls()
         ' For kind 4, the due-date check decides again whether the start date and time controls
         ' are enabled, replacing what UpdateIntervalControls just set.
-        If _appointmentController.Kind = 4 Then
+        If _appointmentController.Kind = TaskKindType.Personal_Tasks Then
             If HasDueDateCheck.Checked Then
 
-                EndDateEdit.Enabled = True
+                StartDateEdit.Enabled = True
 
-                DateCombo.Enabled = True
+                StartTimeCombo.Enabled = True
 
             Else
 
-                EndDateEdit.Enabled = False
+                StartDateEdit.Enabled = False
 
-                DateCombo.Enabled = False
+                StartTimeCombo.Enabled = False
 
 
             End If
@@ -354,9 +354,9 @@ Partial Public NotInheritable Class FormAppointments
         SuspendUpdate()
         Try
 
-            EndDateEdit.EditValue = _appointmentController.Start.Date
-            StartDateEdit.EditValue = _appointmentController.End.Date
-            DateCombo.EditValue = Format(Date.MinValue.AddTicks(_appointmentController.Start.TimeOfDay.Ticks), "h:mm tt")
+            StartDateEdit.EditValue = _appointmentController.Start.Date
+            EndDateEdit.EditValue = _appointmentController.End.Date
+            StartTimeCombo.EditValue = Format(Date.MinValue.AddTicks(_appointmentController.Start.TimeOfDay.Ticks), "h:mm tt")
             EndTimeCombo.EditValue = Format(Date.MinValue.AddTicks(_appointmentController.End.TimeOfDay.Ticks), "h:mm tt")
 
             Dim editedAppointmentCopy As Appointment = _appointmentController.EditedAppointmentCopy
@@ -365,11 +365,11 @@ Partial Public NotInheritable Class FormAppointments
             ' one always can. Time controls are also disabled for all-day items, so a new all-day
             ' item has dates enabled and times disabled.
             Dim isVisible As Boolean = IsNewAppointment OrElse (editedAppointmentCopy.Type <> AppointmentType.Pattern)
-            EndDateEdit.Enabled = isVisible
             StartDateEdit.Enabled = isVisible
+            EndDateEdit.Enabled = isVisible
 
             Dim isIntervalVisible As Boolean = isVisible AndAlso (Not _appointmentController.AllDay)
-            DateCombo.Enabled = isIntervalVisible
+            StartTimeCombo.Enabled = isIntervalVisible
             EndTimeCombo.Enabled = isIntervalVisible
 
             AllDayCheck.Enabled = isVisible

@@ -20,7 +20,7 @@ Partial Public NotInheritable Class FormAppointments
             Dim intChoice As DialogResult
 
             ' SelectedIndex is -1 when no class is picked. Focus goes back to the class combo, and
-            ' IsSaved is set False so that OnFormClosing cancels the close instead of discarding
+            ' IsSaved is set False so that HandleFormClosing cancels the close instead of discarding
             ' the entry.
             If ClassComboBox.SelectedIndex = -1 Then
                 intChoice = MessageBox.Show(App.ResourceStrings.GetString(35994), App.ResourceStrings.GetString(24020), MessageBoxButtons.OK,
@@ -39,20 +39,20 @@ Partial Public NotInheritable Class FormAppointments
         _appointmentController.Description = Strings.Left(DescriptionEdit.Text, 500)
         ' DirectCast requires the bar item's EditValue to already be an AppointmentStatusBase, and
         ' any other type throws InvalidCastException.
-        _appointmentController.SetStatus(DirectCast(EditValueBarItem.EditValue, AppointmentStatusBase))
+        _appointmentController.SetStatus(DirectCast(StatusItem.EditValue, AppointmentStatusBase))
         _appointmentController.AllDay = AllDayCheck.Checked
 
         ' The date part of one editor is added to the time of day from a combo. For example, a
         ' date at midnight plus a 14:30 value gives that date at 14:30.
         _appointmentController.DisplayStart =
-            EndDateEdit.DateTime.Date + CDate(DateCombo.EditValue).TimeOfDay
+            StartDateEdit.DateTime.Date + CDate(StartTimeCombo.EditValue).TimeOfDay
 
         ' For all-day entries the end is built from exactly the same date and time as the start.
-        ' Otherwise it takes the StartDateEdit date with the EndTimeCombo time.
+        ' Otherwise it takes the EndDateEdit date with the EndTimeCombo time.
         If AllDayCheck.Checked Then
-            _appointmentController.DisplayEnd = EndDateEdit.DateTime.Date + CDate(DateCombo.EditValue).TimeOfDay
+            _appointmentController.DisplayEnd = StartDateEdit.DateTime.Date + CDate(StartTimeCombo.EditValue).TimeOfDay
         Else
-            _appointmentController.DisplayEnd = StartDateEdit.DateTime.Date + CDate(EndTimeCombo.EditValue).TimeOfDay
+            _appointmentController.DisplayEnd = EndDateEdit.DateTime.Date + CDate(EndTimeCombo.EditValue).TimeOfDay
         End If
 
         _appointmentController.RTFDescription = DescriptionEdit.RtfText
@@ -75,13 +75,13 @@ Partial Public NotInheritable Class FormAppointments
             _appointmentController.DueDate = Today
             _appointmentController.AssignmentType = Trim(CStr(AssignmentTypeCombo.EditValue))
             _appointmentController.EstTime = Trim(CStr(DurationComboBox.EditValue))
-            _appointmentController.PercentComplete = Trim(CStr(EndTimeEdit.EditValue))
-            _appointmentController.TimeLeft = Trim(CStr(DescriptionTextEdit.EditValue))
-            _appointmentController.Done = AllDayCheck2.Checked
+            _appointmentController.PercentComplete = Trim(CStr(AssignmentPercentCombo.EditValue))
+            _appointmentController.TimeLeft = Trim(CStr(TimeLeftEdit.EditValue))
+            _appointmentController.Done = AssignmentDoneCheck.Checked
             _appointmentController.Score = Trim(CStr(PointsEarnedEdit.EditValue))
-            _appointmentController.Total = Trim(CStr(DescriptionEdit2.EditValue))
+            _appointmentController.Total = Trim(CStr(PointsPossibleEdit.EditValue))
             _appointmentController.Grade = Trim(CStr(GradeEdit.EditValue))
-            _appointmentController.GradePercent = Trim(CStr(EntryTextEdit.EditValue))
+            _appointmentController.GradePercent = Trim(CStr(GradePercentEdit.EditValue))
             ' HasReminder is stored as a numeric flag: 1 when set, 0 when not.
             If _appointmentController.HasReminder Then
                 _appointmentController.ReminderSet = 1
@@ -112,16 +112,16 @@ Partial Public NotInheritable Class FormAppointments
         Else
             ' For tasks, DateSet follows the due-date check box instead of always being True as it
             ' is for the other kinds.
-            _appointmentController.DateSet = CBool(HasDueDateCheck.Checked)
+            _appointmentController.DateSet = HasDueDateCheck.Checked
             _appointmentController.Priority = Trim(CStr(PriorityCombo.EditValue))
-            _appointmentController.PercentComplete = Trim(CStr(IntervalCombo.EditValue))
+            _appointmentController.PercentComplete = Trim(CStr(TaskPercentCombo.EditValue))
             _appointmentController.Done = CheckEditTaskDone.Checked
             _appointmentController.LabelId = ClassComboBox.SelectedIndex
 
             If HasDueDateCheck.Checked Then
-                _appointmentController.DueDate = EndDateEdit.DateTime.Date + CDate(DateCombo.EditValue).TimeOfDay
+                _appointmentController.DueDate = StartDateEdit.DateTime.Date + CDate(StartTimeCombo.EditValue).TimeOfDay
             Else
-                _appointmentController.DueDate = EndDateEdit.DateTime.Date + CDate(DateCombo.EditValue).TimeOfDay
+                _appointmentController.DueDate = StartDateEdit.DateTime.Date + CDate(StartTimeCombo.EditValue).TimeOfDay
             End If
 
 
@@ -140,7 +140,7 @@ Partial Public NotInheritable Class FormAppointments
         ' still set, the save prompt would appear again for changes that were just applied.
         _isDirty = False
 
-        ' Window position and size are stored in OnFormClosing, which this call triggers.
+        ' Window position and size are stored in HandleFormClosing, which this call triggers.
         Me.Close()
 
     End Sub
@@ -150,7 +150,7 @@ Partial Public NotInheritable Class FormAppointments
     ''' both stay empty strings and the box shows no text. Only a Yes answer acts; No and Cancel
     ''' leave the form open and unchanged.
     ''' </summary>
-    Private Sub OnDeleteClick(sender As Object, e As ItemClickEventArgs) Handles CancelButton.ItemClick
+    Private Sub OnDeleteClick(sender As Object, e As ItemClickEventArgs) Handles DeleteButton.ItemClick
 
         Dim strMsg As String = ""
         Dim strTitle As String = ""
@@ -203,7 +203,7 @@ Partial Public NotInheritable Class FormAppointments
     ''' themselves. The prompt appears only while there are unsaved edits. The window layout is
     ''' saved on every close except a cancelled one.
     ''' </summary>
-    Private Sub OnFormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim intChoice As DialogResult
 
         If _isDirty Then
@@ -265,7 +265,7 @@ Partial Public NotInheritable Class FormAppointments
                 Me.Top = CInt((App.MyShortcuts.Computer.Screen.WorkingArea.Height - Me.Height) / 2)
 
             Else
-                ' Restores the exact position and size saved by OnFormClosing. The stored values
+                ' Restores the exact position and size saved by HandleFormClosing. The stored values
                 ' are not checked against the current screen.
                 Me.Left = App.MyShortcuts.AppSession.AppOptions.FormLeft
                 Me.Top = App.MyShortcuts.AppSession.AppOptions.FormTop
@@ -314,7 +314,7 @@ Partial Public NotInheritable Class FormAppointments
     ''' While minimized, the layout update is skipped. It runs again once the window is restored or
     ''' resized to a normal size.
     ''' </summary>
-    Private Sub OnResize(sender As Object, e As EventArgs) Handles Me.SizeChanged
+    Private Sub OnFormSizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         'call any procedure here that is affected by change in form size
         If Me.WindowState <> FormWindowState.Minimized Then
             UpdateLayout()

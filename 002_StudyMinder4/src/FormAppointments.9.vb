@@ -5,31 +5,31 @@ Imports DevExpress.XtraEditors.Controls
 Partial Public NotInheritable Class FormAppointments
     Inherits DevExpress.XtraEditors.XtraForm
 
-#Region "#apointmentform"
+#Region "Layout and start time"
 
     ''' <summary>
     ''' Rebuilds the whole arrangement from scratch on every call, so repeated calls give the same
     ''' result for the same Kind and size. There are two shapes: Appointment, with schedule and
     ''' detail groups at the right, and a compact form for every other kind, where Task swaps the
-    ''' second and third row controls for due-date, priority, interval and done controls.
+    ''' second and third row controls for due-date, priority, percent-done and done controls.
     ''' </summary>
     Private Sub UpdateLayout()
 
         ' Gap kept between controls and the client edges; a full-width control subtracts it twice,
         ' once per side.
-        Dim labelgap As Integer = 12
+        Dim edgeGap As Integer = 12
         ' Each caption label sits this many pixels above its editor, so an editor at Top 175 gets
         ' its label at 161.
-        Dim indent As Integer = 14
+        Dim captionOffset As Integer = 14
         ' All Top values are offsets below the ribbon, so a taller ribbon pushes every field down
         ' by the same amount.
-        Dim sx As Integer = MainRibbon.Height
+        Dim ribbonHeight As Integer = MainRibbon.Height
         ' Used as a horizontal gap between SubjectEdit and ClassComboBox, not as a height.
-        Const height2 As Integer = 22
+        Const subjectClassGap As Integer = 22
 
         ' Extra space kept between SubjectEdit and the schedule group in the wide Appointment
         ' layout.
-        Dim MoreOptionsHeight As Integer = 25
+        Dim subjectGroupGap As Integer = 25
 
         ' Paired with ResumeLayout at the end so the many Top, Width and Visible changes are
         ' applied in one layout pass.
@@ -61,13 +61,13 @@ Partial Public NotInheritable Class FormAppointments
 
                 ' Appointment uses the same caption as Lesson: a resource text followed by the
                 ' current class name.
-                DetailLabelOne.Text = App.ResourceStrings.GetString(35515) & App.MyShortcuts.Forms.AppOptions.CurrentClassName
+                ClassLabel.Text = App.ResourceStrings.GetString(35515) & App.MyShortcuts.Forms.AppOptions.CurrentClassName
 
-                ' The appointment form has no start-date or end-time row and no label or location
+                ' The appointment form has no end-date or end-time row and no label or location
                 ' editors; they are hidden each time because the other branch may have shown them.
-                DetailLabelEighteen.Visible = False
-                StartDateEdit.Visible = False
-                DetailLabelNineteen.Visible = False
+                EndDateLabel.Visible = False
+                EndDateEdit.Visible = False
+                EndTimeLabel.Visible = False
                 EndTimeCombo.Visible = False
                 AppointmentLabelEditor.Visible = False
                 DetailLabelFifteen.Visible = False
@@ -77,55 +77,55 @@ Partial Public NotInheritable Class FormAppointments
                 ' Rows sit at 32, 71 and 110 below the ribbon, with the description at 154; with a
                 ' 143-pixel ribbon SubjectEdit lands at 175 and IconLabel at 156, which is its
                 ' label's 161 minus 5.
-                DetailLabelTen.Top = 0 + sx
-                SubjectEdit.Top = 32 + sx
-                DetailLabelFour.Top = SubjectEdit.Top - indent
-                IconLabel.Top = DetailLabelFour.Top - 5
-                ClassComboBox.Top = 71 + sx
-                DetailLabelOne.Top = ClassComboBox.Top - indent
-                AssignmentTypeCombo.Top = 71 + sx
-                DetailLabelSeven.Top = AssignmentTypeCombo.Top - indent
-                DurationComboBox.Top = 71 + sx
-                DetailLabelSix.Top = DurationComboBox.Top - indent
-                EndDateEdit.Top = 110 + sx
-                DetailLabelTwo.Top = EndDateEdit.Top - indent
-                DateCombo.Top = 110 + sx
-                DateLabel.Top = DateCombo.Top - indent
+                OverdueLabel.Top = 0 + ribbonHeight
+                SubjectEdit.Top = 32 + ribbonHeight
+                SubjectLabel.Top = SubjectEdit.Top - captionOffset
+                IconLabel.Top = SubjectLabel.Top - 5
+                ClassComboBox.Top = 71 + ribbonHeight
+                ClassLabel.Top = ClassComboBox.Top - captionOffset
+                AssignmentTypeCombo.Top = 71 + ribbonHeight
+                AssignmentTypeLabel.Top = AssignmentTypeCombo.Top - captionOffset
+                DurationComboBox.Top = 71 + ribbonHeight
+                DurationLabel.Top = DurationComboBox.Top - captionOffset
+                StartDateEdit.Top = 110 + ribbonHeight
+                StartDateLabel.Top = StartDateEdit.Top - captionOffset
+                StartTimeCombo.Top = 110 + ribbonHeight
+                StartTimeLabel.Top = StartTimeCombo.Top - captionOffset
                 AllDayCheck.Visible = True
-                AllDayCheck.Top = 111 + sx
-                DescriptionEdit.Top = 154 + sx
-                DescriptionLabel.Top = DescriptionEdit.Top - indent
-                ScheduleGroup.Top = 15 + sx
-                DetailsGroup.Top = 86 + sx
+                AllDayCheck.Top = 111 + ribbonHeight
+                DescriptionEdit.Top = 154 + ribbonHeight
+                DescriptionLabel.Top = DescriptionEdit.Top - captionOffset
+                ProgressGroup.Top = 15 + ribbonHeight
+                GradeGroup.Top = 86 + ribbonHeight
 
                 ' Full width minus a gap on each side: a client width of 900 gives 876.
-                DescriptionEdit.Width = ClientSize.Width - labelgap - labelgap
-                DetailLabelTen.Width = ClientSize.Width
+                DescriptionEdit.Width = ClientSize.Width - edgeGap - edgeGap
+                OverdueLabel.Width = ClientSize.Width
 
                 ' Compares the outer form width, borders included, not ClientSize; below 775 the
                 ' controls get fixed positions and widths instead of following the window edge.
                 If Me.Width < 775 Then
-                    ScheduleGroup.Left = 519
-                    DetailsGroup.Left = 519
+                    ProgressGroup.Left = 519
+                    GradeGroup.Left = 519
                     ClassComboBox.Width = 207
                     AssignmentTypeCombo.Width = 129
                     DurationComboBox.Width = 103
                     SubjectEdit.Width = 482
-                    EndDateEdit.Width = 207
-                    DateCombo.Width = 83
+                    StartDateEdit.Width = 207
+                    StartTimeCombo.Width = 83
                 Else
-                    DescriptionEdit.Width = ClientSize.Width - labelgap - labelgap
+                    DescriptionEdit.Width = ClientSize.Width - edgeGap - edgeGap
                     ' Right-aligns both groups: with client width 900 and a group 240 wide, Left
                     ' becomes 900 - 12 - 240 = 648.
-                    ScheduleGroup.Left = ClientSize.Width - labelgap - ScheduleGroup.Width
-                    DetailsGroup.Left = ClientSize.Width - labelgap - DetailsGroup.Width
+                    ProgressGroup.Left = ClientSize.Width - edgeGap - ProgressGroup.Width
+                    GradeGroup.Left = ClientSize.Width - edgeGap - GradeGroup.Width
                     ' Taken from the group's new Left, so SubjectEdit ends the same gap before it.
-                    SubjectEdit.Width = ScheduleGroup.Left - labelgap - MoreOptionsHeight
+                    SubjectEdit.Width = ProgressGroup.Left - edgeGap - subjectGroupGap
                 End If
 
                 ' Stretches the description down to a gap above the bottom edge; in a short enough
                 ' window the result is zero or negative.
-                DescriptionEdit.Height = ClientSize.Height - labelgap - DescriptionEdit.Top
+                DescriptionEdit.Height = ClientSize.Height - edgeGap - DescriptionEdit.Top
                 Exit Select
 
             ' Exam, Lesson, Exercise, Task and any other kind share this compact layout with the
@@ -134,146 +134,146 @@ Partial Public NotInheritable Class FormAppointments
 
                 Select Case _appointmentController.Kind
                     Case MyAppointmentFormController.AppointmentKind.Exam
-                        DetailLabelOne.Text = App.ResourceStrings.GetString(37043)
+                        ClassLabel.Text = App.ResourceStrings.GetString(37043)
                         Exit Select
 
                     Case MyAppointmentFormController.AppointmentKind.Lesson
-                        DetailLabelOne.Text = App.ResourceStrings.GetString(35515) & App.MyShortcuts.Forms.AppOptions.CurrentClassName
+                        ClassLabel.Text = App.ResourceStrings.GetString(35515) & App.MyShortcuts.Forms.AppOptions.CurrentClassName
                         Exit Select
 
                     ' Exercise, Task and any other kind not named above get this caption.
                     Case Else
-                        DetailLabelOne.Text = App.ResourceStrings.GetString(1635)
+                        ClassLabel.Text = App.ResourceStrings.GetString(1635)
                         Exit Select
                 End Select
 
 
-                ' For Task, DetailLabelTwo keeps whatever text it already had.
+                ' For Task, StartDateLabel keeps whatever text it already had.
                 If _appointmentController.Kind <> MyAppointmentFormController.AppointmentKind.Task Then
-                    DetailLabelTwo.Text = App.ResourceStrings.GetString(34437)
+                    StartDateLabel.Text = App.ResourceStrings.GetString(34437)
                 End If
 
 
                 ' The type and duration pickers and both groups belong only to the appointment
                 ' layout, so they are hidden here.
-                DetailLabelSeven.Visible = False
+                AssignmentTypeLabel.Visible = False
                 AssignmentTypeCombo.Visible = False
-                DetailLabelSix.Visible = False
+                DurationLabel.Visible = False
                 DurationComboBox.Visible = False
                 AppointmentLabelEditor.Visible = False
                 DetailLabelFifteen.Visible = False
                 LocationEdit.Visible = False
                 DetailLabelSixteen.Visible = False
-                ScheduleGroup.Visible = False
-                DetailsGroup.Visible = False
+                ProgressGroup.Visible = False
+                GradeGroup.Visible = False
 
-                ' Task shows priority, recurrence interval, done check and due-date check instead
+                ' Task shows priority, percent done, done check and due-date check instead
                 ' of the all-day check; every other kind shows the reverse.
                 If _appointmentController.Kind <> MyAppointmentFormController.AppointmentKind.Task Then
 
                     PriorityCombo.Visible = False
-                    FooterLabel.Visible = False
+                    PriorityLabel.Visible = False
                     HasDueDateCheck.Visible = False
-                    IntervalCombo.Visible = False
-                    IntervalLabel.Visible = False
+                    TaskPercentCombo.Visible = False
+                    TaskPercentLabel.Visible = False
                     CheckEditTaskDone.Visible = False
-                    EndLabel.Visible = False
+                    TaskDoneLabel.Visible = False
                     AllDayCheck.Visible = True
                 Else
 
                     PriorityCombo.Visible = True
-                    FooterLabel.Visible = True
+                    PriorityLabel.Visible = True
                     HasDueDateCheck.Visible = True
-                    IntervalCombo.Visible = True
-                    IntervalLabel.Visible = True
+                    TaskPercentCombo.Visible = True
+                    TaskPercentLabel.Visible = True
                     CheckEditTaskDone.Visible = True
-                    EndLabel.Visible = True
+                    TaskDoneLabel.Visible = True
                     AllDayCheck.Visible = False
                 End If
 
 
-                DetailLabelTen.Top = 0 + sx
-                SubjectEdit.Top = 32 + sx
-                DetailLabelFour.Top = SubjectEdit.Top - indent
-                IconLabel.Top = DetailLabelFour.Top - 5
+                OverdueLabel.Top = 0 + ribbonHeight
+                SubjectEdit.Top = 32 + ribbonHeight
+                SubjectLabel.Top = SubjectEdit.Top - captionOffset
+                IconLabel.Top = SubjectLabel.Top - 5
                 ' The class picker shares the first row with SubjectEdit here, while in the
                 ' appointment layout it sits one row lower.
-                ClassComboBox.Top = 32 + sx
-                DetailLabelOne.Top = ClassComboBox.Top - indent
-                EndDateEdit.Top = 71 + sx
-                DetailLabelTwo.Top = EndDateEdit.Top - indent
-                DateCombo.Top = 71 + sx
-                DateLabel.Top = DateCombo.Top - indent
+                ClassComboBox.Top = 32 + ribbonHeight
+                ClassLabel.Top = ClassComboBox.Top - captionOffset
+                StartDateEdit.Top = 71 + ribbonHeight
+                StartDateLabel.Top = StartDateEdit.Top - captionOffset
+                StartTimeCombo.Top = 71 + ribbonHeight
+                StartTimeLabel.Top = StartTimeCombo.Top - captionOffset
 
                 ' The all-day check and the due-date check occupy the same spot on the second row;
                 ' only one of them is visible for a given kind.
                 If _appointmentController.Kind <> MyAppointmentFormController.AppointmentKind.Task Then
-                    AllDayCheck.Top = 71 + sx
+                    AllDayCheck.Top = 71 + ribbonHeight
                 Else
-                    HasDueDateCheck.Top = 71 + sx
+                    HasDueDateCheck.Top = 71 + ribbonHeight
                 End If
 
                 ' Applies the same visibility split as above and also places the third-row
                 ' controls, so each kind ends with exactly one set on that row.
                 If _appointmentController.Kind <> MyAppointmentFormController.AppointmentKind.Task Then
-                    FooterLabel.Visible = False
+                    PriorityLabel.Visible = False
                     PriorityCombo.Visible = False
-                    IntervalLabel.Visible = False
-                    IntervalCombo.Visible = False
-                    EndLabel.Visible = False
+                    TaskPercentLabel.Visible = False
+                    TaskPercentCombo.Visible = False
+                    TaskDoneLabel.Visible = False
                     CheckEditTaskDone.Visible = False
-                    StartDateEdit.Visible = True
-                    DetailLabelEighteen.Visible = True
+                    EndDateEdit.Visible = True
+                    EndDateLabel.Visible = True
                     EndTimeCombo.Visible = True
-                    DetailLabelNineteen.Visible = True
+                    EndTimeLabel.Visible = True
 
-                    StartDateEdit.Top = 110 + sx
-                    DetailLabelEighteen.Top = StartDateEdit.Top - indent
-                    EndTimeCombo.Top = 110 + sx
-                    DetailLabelNineteen.Top = EndTimeCombo.Top - indent
+                    EndDateEdit.Top = 110 + ribbonHeight
+                    EndDateLabel.Top = EndDateEdit.Top - captionOffset
+                    EndTimeCombo.Top = 110 + ribbonHeight
+                    EndTimeLabel.Top = EndTimeCombo.Top - captionOffset
 
                 Else
 
-                    StartDateEdit.Visible = False
-                    DetailLabelEighteen.Visible = False
+                    EndDateEdit.Visible = False
+                    EndDateLabel.Visible = False
                     EndTimeCombo.Visible = False
-                    DetailLabelNineteen.Visible = False
+                    EndTimeLabel.Visible = False
 
-                    FooterLabel.Visible = True
+                    PriorityLabel.Visible = True
                     PriorityCombo.Visible = True
-                    IntervalLabel.Visible = True
-                    IntervalCombo.Visible = True
-                    EndLabel.Visible = True
+                    TaskPercentLabel.Visible = True
+                    TaskPercentCombo.Visible = True
+                    TaskDoneLabel.Visible = True
                     CheckEditTaskDone.Visible = True
 
-                    PriorityCombo.Top = 110 + sx
-                    FooterLabel.Top = PriorityCombo.Top - indent
-                    IntervalCombo.Top = 110 + sx
-                    IntervalLabel.Top = IntervalCombo.Top - indent
-                    ' EndLabel sits 6 pixels above the 110 row rather than at the usual label
-                    ' indent.
-                    EndLabel.Top = 104 + sx
+                    PriorityCombo.Top = 110 + ribbonHeight
+                    PriorityLabel.Top = PriorityCombo.Top - captionOffset
+                    TaskPercentCombo.Top = 110 + ribbonHeight
+                    TaskPercentLabel.Top = TaskPercentCombo.Top - captionOffset
+                    ' TaskDoneLabel sits 6 pixels above the 110 row rather than at the usual caption
+                    ' offset.
+                    TaskDoneLabel.Top = 104 + ribbonHeight
 
-                    CheckEditTaskDone.Top = 110 + sx
+                    CheckEditTaskDone.Top = 110 + ribbonHeight
                 End If
 
 
-                DescriptionEdit.Top = 151 + sx
-                DescriptionLabel.Top = DescriptionEdit.Top - indent
+                DescriptionEdit.Top = 151 + ribbonHeight
+                DescriptionLabel.Top = DescriptionEdit.Top - captionOffset
 
                 ' The class picker has a fixed width and is pinned to the right edge: a client
                 ' width of 900 gives Left 900 - 12 - 175 = 713, and SubjectEdit fills the space up
                 ' to it, 713 - 22 - 12 = 679 wide.
                 ClassComboBox.Width = 175
-                ClassComboBox.Left = ClientSize.Width - labelgap - ClassComboBox.Width
-                ' DetailLabelOne moves left with the picker so its caption stays above it.
-                DetailLabelOne.Top = ClassComboBox.Top - indent
-                DetailLabelOne.Left = ClassComboBox.Left
-                SubjectEdit.Width = ClassComboBox.Left - height2 - labelgap
+                ClassComboBox.Left = ClientSize.Width - edgeGap - ClassComboBox.Width
+                ' ClassLabel moves left with the picker so its caption stays above it.
+                ClassLabel.Top = ClassComboBox.Top - captionOffset
+                ClassLabel.Left = ClassComboBox.Left
+                SubjectEdit.Width = ClassComboBox.Left - subjectClassGap - edgeGap
 
-                DescriptionEdit.Width = ClientSize.Width - labelgap - labelgap
-                DetailLabelTen.Width = ClientSize.Width
-                DescriptionEdit.Height = ClientSize.Height - labelgap - DescriptionEdit.Top
+                DescriptionEdit.Width = ClientSize.Width - edgeGap - edgeGap
+                OverdueLabel.Width = ClientSize.Width
+                DescriptionEdit.Height = ClientSize.Height - edgeGap - DescriptionEdit.Top
 
         End Select
 
@@ -284,18 +284,18 @@ Partial Public NotInheritable Class FormAppointments
     ''' <summary>
     ''' Runs whenever the ribbon's client size changes, rebuilding the layout for the new size.
     ''' </summary>
-    Private Sub HandleFormResize(ByVal sender As Object, ByVal e As EventArgs) Handles MainRibbon.ClientSizeChanged
+    Private Sub OnRibbonClientSizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MainRibbon.ClientSizeChanged
         UpdateLayout()
     End Sub
 
     ''' <summary>
     ''' Commits a typed date on Enter; other keys pass through untouched.
     ''' </summary>
-    Private Sub HandleEnterKey(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DateCombo.KeyDown
+    Private Sub OnStartTimeKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles StartTimeCombo.KeyDown
         If Me._isUpdating Then Return
 
         If e.KeyCode = Keys.Enter Then
-            ApplyDateValue()
+            CommitStartTime()
         End If
     End Sub
 
@@ -303,36 +303,36 @@ Partial Public NotInheritable Class FormAppointments
     ''' SelectedIndex is -1 while the text matches no list item, so free text is left for Enter or
     ''' Validating to commit.
     ''' </summary>
-    Private Sub HandleDateSelected(ByVal sender As Object, ByVal e As EventArgs) Handles DateCombo.SelectedIndexChanged
+    Private Sub OnStartTimeSelected(ByVal sender As Object, ByVal e As EventArgs) Handles StartTimeCombo.SelectedIndexChanged
         If Me._isUpdating Then Return
-        If DateCombo.SelectedIndex >= 0 Then ApplyDateValue()
+        If StartTimeCombo.SelectedIndex >= 0 Then CommitStartTime()
     End Sub
 
     ''' <summary>
     ''' Each spin step commits the date straight away.
     ''' </summary>
-    Private Sub HandleDateSpin(ByVal sender As Object, ByVal e As SpinEventArgs) Handles DateCombo.Spin
+    Private Sub OnStartTimeSpin(ByVal sender As Object, ByVal e As SpinEventArgs) Handles StartTimeCombo.Spin
         If Me._isUpdating Then Return
-        ApplyDateValue()
+        CommitStartTime()
     End Sub
 
     ''' <summary>
     ''' Never sets e.Cancel, so focus can always leave; unparseable text is replaced rather than
     ''' rejected.
     ''' </summary>
-    Private Sub HandleDateValidating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles DateCombo.Validating
+    Private Sub OnStartTimeValidating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles StartTimeCombo.Validating
         If Me._isUpdating Then Return
-        ApplyDateValue()
+        CommitStartTime()
     End Sub
 
     ''' <summary>
-    ''' Normalises DateCombo's text to one date format and then refreshes dependent state; all four
-    ''' DateCombo handlers end here.
+    ''' Normalises StartTimeCombo's text to one date format and then refreshes dependent state; all four
+    ''' StartTimeCombo handlers end here.
     ''' </summary>
-    Private Sub ApplyDateValue()
+    Private Sub CommitStartTime()
 
 
-        Dim value As Object = DateCombo.Text
+        Dim value As Object = StartTimeCombo.Text
         ' Text that IsDate cannot parse under the current culture is replaced by a fallback
         ' resource string, which must itself be a date, or CDate below throws
         ' InvalidCastException.
@@ -342,10 +342,10 @@ Partial Public NotInheritable Class FormAppointments
 
         ' Format returns a string, so EditValue holds formatted text, not a DateTime.
         value = Format(CDate(value), App.ResourceStrings.GetString(26332))
-        ' Guards the write so that DateCombo events raised by it return early instead of
+        ' Guards the write so that StartTimeCombo events raised by it return early instead of
         ' re-entering this method.
         Me._isUpdating = True
-        DateCombo.EditValue = value
+        StartTimeCombo.EditValue = value
         Me._isUpdating = False
         ' Marked dirty even when the normalised text equals what was already there.
         _isDirty = True
@@ -353,5 +353,5 @@ Partial Public NotInheritable Class FormAppointments
         PopulateTimeSlots(True)
         SyncStartTimeToEdit()
     End Sub
-#End Region 'apointmentform
+#End Region
 End Class

@@ -35,14 +35,14 @@ Partial Class FormAppointments
     Friend WithEvents ItemEditor As DevExpress.XtraBars.BarEditItem
     Friend WithEvents AppointmentStatusRepository2 As DevExpress.XtraScheduler.UI.RepositoryItemAppointmentStatus
     Friend WithEvents ButtonCommand As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents CheckedCommand As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents ReminderCheckItem As DevExpress.XtraBars.BarCheckItem
     Friend WithEvents ViewNavigationGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents ViewNavigator As DevExpress.XtraScheduler.UI.RibbonViewNavigator
     Friend WithEvents ViewSelector As DevExpress.XtraScheduler.UI.RibbonViewSelector
     Friend WithEvents ReminderTimeItem As DevExpress.XtraBars.BarEditItem
-    Friend WithEvents ComboBoxRepository As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
+    Friend WithEvents ReminderTimeRepository As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
     Friend WithEvents CheckEditRepository As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
-    Friend WithEvents ActionGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RecurrenceGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents RecurrenceItem As DevExpress.XtraBars.BarCheckItem
     Friend WithEvents AppointmentGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents PageBreakCommand As DevExpress.XtraRichEdit.UI.InsertPageBreakItem

@@ -17,17 +17,17 @@ Partial Public NotInheritable Class FormAppointments
     Private _storedIndex As Integer
     Private _isDirty As Boolean = False
     Private _isUpdating As Boolean = False
-    Dim _isInitialized As Boolean = True
+    Dim _endTimeListHasOffsets As Boolean = True
     Private IsSaved As Boolean = True
     Private _schedulerControl As SchedulerControl
     Private _appointment As Appointment
     ''' <summary>
     ''' Set from the constructor's openRecurrenceForm argument.
     ''' </summary>
-    Private _isReadOnly As Boolean = False
+    Private _isRecurrenceFormPending As Boolean = False
     ''' <summary>
     ''' Built from the same scheduler control and appointment passed to the constructor; its
-    ''' IsNewAppointment and Kind decide the Cancel button state and whether ActionGroup is shown.
+    ''' IsNewAppointment and Kind decide the Cancel button state and whether RecurrenceGroup is shown.
     ''' </summary>
     Private _appointmentController As MyAppointmentFormController
 
@@ -37,16 +37,16 @@ Partial Public NotInheritable Class FormAppointments
 
     Friend WithEvents MainRibbon As DevExpress.XtraBars.Ribbon.RibbonControl
     Friend WithEvents HomeRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
-    Friend Shadows WithEvents CancelButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents DeleteButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents DescriptionEdit As DevExpress.XtraRichEdit.RichEditControl
 
-#Region "forms"
+#Region "Constructor and Dispose"
 
     ''' <summary>
     ''' form constructor.
     ''' </summary>
     Public Sub New(ByVal control As DevExpress.XtraScheduler.SchedulerControl, ByVal apt As Appointment, ByVal openRecurrenceForm As Boolean)
-        _isReadOnly = openRecurrenceForm
+        _isRecurrenceFormPending = openRecurrenceForm
         _appointmentController = New MyAppointmentFormController(control, apt)
         _appointment = apt
         _schedulerControl = control
@@ -106,19 +106,19 @@ Partial Public NotInheritable Class FormAppointments
         ' A new appointment gets an empty description document and a disabled Cancel button, while
         ' an existing one enables Cancel.
         If _appointmentController.IsNewAppointment Then
-            Me.CancelButton.Enabled = False
+            Me.DeleteButton.Enabled = False
             DescriptionEdit.CreateNewDocument()
         Else
-            Me.CancelButton.Enabled = True
+            Me.DeleteButton.Enabled = True
         End If
 
         ' Or evaluates both comparisons; the action group is hidden only for simple events and
         ' holidays.
         If _appointmentController.Kind = AppointmentKind.SimpleEvent Or _
             _appointmentController.Kind = AppointmentKind.Holiday Then
-            ActionGroup.Visible = False
+            RecurrenceGroup.Visible = False
         Else
-            ActionGroup.Visible = True
+            RecurrenceGroup.Visible = True
         End If
 
         UpdateOverdueLabel()
@@ -130,9 +130,8 @@ Partial Public NotInheritable Class FormAppointments
         PopulateLabelChoices()
         LoadAppointmentValues()
 
-        ' CBool throws if the setting cannot be converted; True checks as you type, anything else
-        ' waits for an explicit request.
-        If CBool(App.AppConfig.Settings.AutoSpellCheck) Then
+        ' True checks as you type; False waits for an explicit request.
+        If App.AppConfig.Settings.AutoSpellCheck Then
             SpellCheckProvider.SpellCheckMode = DevExpress.XtraSpellChecker.SpellCheckMode.AsYouType
         Else
             SpellCheckProvider.SpellCheckMode = DevExpress.XtraSpellChecker.SpellCheckMode.OnDemand

@@ -59,19 +59,19 @@ Partial Public Class FormMain
 
             End If
 
-            ' Counter takes the row's GetString(1779) value, and zero or a negative value hides
+            ' ClassId takes the row's GetString(1779) value, and zero or a negative value hides
             ' the row through the Else branch below.
             With selectedClass
-                .Counter = dr2(ResourceStrings.GetString(1779))
+                .ClassId = dr2(ResourceStrings.GetString(1779))
             End With
 
-            If selectedClass.Counter > 0 Then
+            If selectedClass.ClassId > 0 Then
 
                 ' A new data context is created for each row the filter visits, so every candidate
                 ' row costs one query against Classes.
                 Dim db As New DataClassStudyMinderDataContext(AppConfig.Settings.studyminder_dataConnectionString)
                 Dim cRow = From c In db.Classes
-                    Where c.ID = selectedClass.Counter
+                    Where c.ID = selectedClass.ClassId
                     Select c
 
                 ' If no class has that ID, e.Handled stays False and the grid's default filtering
