@@ -902,7 +902,7 @@ Public NotInheritable Class GridIBindingListTodayRecords
 
     ''' <summary>
     ''' The columns a bound grid finds: the record's properties, with Icon, DoneData and ID also under
-    ''' the names the list view reads them by (FormMain.11: the type, the done flag and the position in
+    ''' the names the list view reads them by (FormMain.ViewSwitching: the type, the done flag and the position in
     ''' its cache).
     ''' </summary>
     Public Function GetItemProperties(ByVal listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection Implements ITypedList.GetItemProperties

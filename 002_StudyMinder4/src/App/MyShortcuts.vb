@@ -3,7 +3,7 @@ Namespace Global.App
     ''' The My objects for the code in namespace App: Forms, Computer and Application hand back the
     ''' very instances that My.Forms, My.Computer and My.Application give (My.Forms holds one set of
     ''' forms per thread). AppSession.AppOptions is the session's options and state: the main form
-    ''' itself (My.Forms.FormMain), whose members carry them under these names (FormMain.18.vb).
+    ''' itself (My.Forms.FormMain), whose members carry them under these names (FormMain.AppOptions.vb).
     ''' </summary>
     Friend Module MyShortcuts
         Friend ReadOnly Property Forms As Global.StudyMinder4.My.MyProject.MyForms
