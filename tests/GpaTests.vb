@@ -42,7 +42,7 @@ Public Class GpaTests
                     End If
                 End Sub
             timer.Start()
-            start.Main.GpaButton.PerformClick()
+            start.Main.RibbonButtonSixth.PerformClick()
         End Using
         start.Close()
         Return summary

@@ -128,27 +128,27 @@ Public Class ListTests
 
             Assert.True(main.ListCheckItem.Checked AndAlso main.ListGrid.Visible)
             Assert.Equal({"Essay", "Quiz", "Study"}, list().Select(Function(r) r.Description).OrderBy(Function(s) s).ToArray())
-            Dim view As GridView = main.ListGridView
+            Dim view As GridView = main.CustomDataGridView
             Dim study As Integer = Enumerable.Range(0, view.DataRowCount).Single(Function(h) CType(view.GetRow(h), GridIBindingListTodayRecord).Description = "Study")
             Dim essay As Integer = Enumerable.Range(0, view.DataRowCount).Single(Function(h) CType(view.GetRow(h), GridIBindingListTodayRecord).Description = "Essay")
             Assert.Equal({1, 1}, {CInt(view.GetRowCellValue(study, view.Columns(App.ResourceStrings.GetString(61923)))), CInt(view.GetRowCellValue(study, view.Columns(App.ResourceStrings.GetString(1872))))})
             Assert.Equal({0, 0}, {CInt(view.GetRowCellValue(essay, view.Columns(App.ResourceStrings.GetString(61923)))), CInt(view.GetRowCellValue(essay, view.Columns(App.ResourceStrings.GetString(1872))))})
             Assert.Contains("preview", Work(AddressOf main.PrintButton.PerformClick))
 
-            main.PeriodComboBox.SelectedIndex = 4
+            main.SelectionComboBox.SelectedIndex = 4
             Assert.Equal({"Concert"}, list().Select(Function(r) r.Description).ToArray())
-            Assert.Equal(CStr(DateDiff(DateInterval.Day, Today, DateSerial(Year(Today), Month(Today) + 2, 1))), main.DaysLeftLabel.Text)
+            Assert.Equal(CStr(DateDiff(DateInterval.Day, Today, DateSerial(Year(Today), Month(Today) + 2, 1))), main.DetailLabelThird.Text)
 
-            main.AssignmentsCheckItem.PerformClick()
-            Assert.True(main.MainGrid.Visible AndAlso main.MainGrid.MainView Is main.AssignmentsGridView AndAlso main.AssignmentsCheckItem.Checked AndAlso Not main.ListCheckItem.Checked)
-            Assert.Equal({"Essay", "Quiz"}, Subjects(main.AssignmentsGridView))
+            main.RibbonCheckFirst.PerformClick()
+            Assert.True(main.MainGrid.Visible AndAlso main.MainGrid.MainView Is main.MainGridView2 AndAlso main.RibbonCheckFirst.Checked AndAlso Not main.ListCheckItem.Checked)
+            Assert.Equal({"Essay", "Quiz"}, Subjects(main.MainGridView2))
             Assert.Contains("preview", Work(AddressOf main.PrintButton.PerformClick))
 
-            main.TasksCheckItem.PerformClick()
-            Assert.True(main.MainGrid.MainView Is main.TasksGridView AndAlso Not main.AssignmentsCheckItem.Checked)
+            main.RibbonCheckThird.PerformClick()
+            Assert.True(main.MainGrid.MainView Is main.TasksGridView AndAlso Not main.RibbonCheckFirst.Checked)
             Assert.Equal({"Laundry", "Desk"}, Subjects(main.TasksGridView))
 
-            main.CalendarCheckItem.PerformClick()
+            main.RibbonCheckSecond.PerformClick()
             Assert.True(main.Scheduler.Visible AndAlso Not main.MainGrid.Visible AndAlso Not main.ListGrid.Visible)
         End Using
     End Sub
@@ -159,16 +159,16 @@ Public Class ListTests
     Public Sub DoubleClickOpensTheFocusedItem()
         Using home As New TempHome(), start As New MainStart()
             Dim main As FormMain = OpenMain(start)
-            Dim view As GridView = main.ListGridView
+            Dim view As GridView = main.CustomDataGridView
             view.FocusedRowHandle = Enumerable.Range(0, view.DataRowCount).Single(Function(h) CType(view.GetRow(h), GridIBindingListTodayRecord).Description = "Quiz")
             Dim texts = Work(Sub() GetType(Control).GetMethod("OnDoubleClick", Hidden).Invoke(main.ListGrid, {EventArgs.Empty}))
 
-            main.AssignmentsCheckItem.PerformClick()
-            main.AssignmentsGridView.FocusedRowHandle = Handle(main.AssignmentsGridView, "Quiz")
-            texts.AddRange(Work(Sub() GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("RaiseDoubleClick", Hidden).Invoke(main.AssignmentsGridView, {EventArgs.Empty})))
-            texts.AddRange(Work(Sub() EditCell(main.MainGrid, main.AssignmentsGridView, Column(main.AssignmentsGridView, 24242), Handle(main.AssignmentsGridView, "Essay"), 0)))
+            main.RibbonCheckFirst.PerformClick()
+            main.MainGridView2.FocusedRowHandle = Handle(main.MainGridView2, "Quiz")
+            texts.AddRange(Work(Sub() GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("RaiseDoubleClick", Hidden).Invoke(main.MainGridView2, {EventArgs.Empty})))
+            texts.AddRange(Work(Sub() EditCell(main.MainGrid, main.MainGridView2, Column(main.MainGridView2, 24242), Handle(main.MainGridView2, "Essay"), 0)))
 
-            main.TasksCheckItem.PerformClick()
+            main.RibbonCheckThird.PerformClick()
             main.TasksGridView.FocusedRowHandle = Handle(main.TasksGridView, "Desk")
             texts.AddRange(Work(Sub() GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("RaiseDoubleClick", Hidden).Invoke(main.TasksGridView, {EventArgs.Empty})))
 
@@ -183,8 +183,8 @@ Public Class ListTests
     Public Sub AssignmentEditsAndCommandsAreSaved()
         Using home As New TempHome(), start As New MainStart()
             Dim main As FormMain = OpenMain(start)
-            main.AssignmentsCheckItem.PerformClick()
-            Dim view As GridView = main.AssignmentsGridView
+            main.RibbonCheckFirst.PerformClick()
+            Dim view As GridView = main.MainGridView2
             EditCell(main.MainGrid, view, Column(view, 1896), 0, "3")
             EditCell(main.MainGrid, view, Column(view, 1907), 0, "4")
             EditCell(main.MainGrid, view, Column(view, 1872), 0, True)
@@ -204,7 +204,7 @@ Public Class ListTests
             Assert.Contains(App.ResourceStrings.GetString(70296), Assert.Single(texts))
             Assert.Equal(2, Query("SELECT ID FROM Schedule WHERE Subject = 'Quiz'").Length)
             Assert.Equal({App.ResourceStrings.GetString(71177)}, Work(Sub() EditCell(main.MainGrid, view, Column(view, 24242), Handle(view, "Essay"), 2), DialogResult.Yes))
-            main.TasksCheckItem.PerformClick()
+            main.RibbonCheckThird.PerformClick()
             Assert.Equal({App.ResourceStrings.GetString(71274)}, Work(Sub() EditCell(main.MainGrid, main.TasksGridView, Column(main.TasksGridView, 24242), Handle(main.TasksGridView, "Desk"), 2), DialogResult.No))
             Assert.Equal({App.ResourceStrings.GetString(71274)}, Work(Sub() EditCell(main.MainGrid, main.TasksGridView, Column(main.TasksGridView, 24242), Handle(main.TasksGridView, "Laundry"), 2), DialogResult.Yes))
             Assert.Equal({"Desk", "Quiz", "Quiz"}, Query("SELECT Subject FROM Schedule WHERE Kind IN (0, 4) AND TermID = 2 AND ClassID <> 2 ORDER BY Subject"))
@@ -218,7 +218,7 @@ Public Class ListTests
     Public Sub TaskEditsAndLayoutsAreKept()
         Using home As New TempHome(), start As New MainStart()
             Dim main As FormMain = OpenMain(start)
-            main.TasksCheckItem.PerformClick()
+            main.RibbonCheckThird.PerformClick()
             Dim view As GridView = main.TasksGridView
             Dim dateColumn As GridColumn = Column(view, 26572)
             Dim desk As Integer = Handle(view, "Desk")
@@ -235,7 +235,7 @@ Public Class ListTests
             EditCell(main.MainGrid, view, Column(view, 65154), Handle(view, "Laundry"), False)
             view.FocusedRowHandle = Handle(view, "Desk")
             Column(view, 25508).Width = 140
-            main.AssignmentsGridView.Columns("Subject").VisibleIndex = 3
+            main.MainGridView2.Columns("Subject").VisibleIndex = 3
             start.Close()
 
             Assert.Equal({"Desk|50" & App.ResourceStrings.GetString(35657) & "|False|False||", "Laundry|" & App.ResourceStrings.GetString(25499) & "|True|False|" & App.ResourceStrings.GetString(18364) & "|0"},
@@ -243,7 +243,7 @@ Public Class ListTests
             start.Start()
             start.Show()
             Assert.Equal(140, Column(start.Main.TasksGridView, 25508).Width)
-            Assert.Equal(3, start.Main.AssignmentsGridView.Columns("Subject").VisibleIndex)
+            Assert.Equal(3, start.Main.MainGridView2.Columns("Subject").VisibleIndex)
         End Using
     End Sub
 

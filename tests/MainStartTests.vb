@@ -173,7 +173,7 @@ Public Class MainStartTests
 
             Assert.Equal("Fall", start.Main.CurrentTermName)
             Assert.Equal(New Rectangle(40, 30, 900, 650), start.Main.Bounds)
-            Assert.Equal("Fall", start.Main.TermNameLabel.Text)
+            Assert.Equal("Fall", start.Main.DetailLabelFourth.Text)
             Dim list = CType(start.Main.ListGrid.DataSource, GridIBindingListTodayRecords)
             Assert.Equal({"Essay"}, list.Cast(Of GridIBindingListTodayRecord)().Select(Function(r) r.Description).Where(Function(d) d <> ""))
         End Using

@@ -117,7 +117,7 @@ Public Class OptionsTests
             Assert.Equal("New Zealand", Settings.HolidayLocations)
             Dim scheduler = start.Main.Scheduler
             Assert.Equal(zealand, scheduler.WorkDays.OfType(Of DevExpress.Schedule.Holiday)().Select(Function(h) h.DisplayName))
-            start.Main.CalendarCheckItem.PerformClick()
+            start.Main.RibbonCheckSecond.PerformClick()
             scheduler.Start = New Date(2027, 2, 6)
             scheduler.RefreshData()
             Dim header As ListViewItem = scheduler.Controls.OfType(Of ListView)().Single().Items.Cast(Of ListViewItem)().Single(Function(i) Equals(i.Tag, New Date(2027, 2, 6)))
@@ -238,21 +238,21 @@ Public Class OptionsTests
         Using home As New TempHome(), start As New MainStart()
             StartProgram(start)
             Dim main As FormMain = start.Main
-            main.StopwatchNavGroup.Expanded = True
-            main.StopwatchSecondsButton.PerformClick()
-            Dim minutes As String = main.StopwatchTimeLabel.Text
-            main.StopwatchSecondsButton.PerformClick()
-            Dim seconds As String = main.StopwatchTimeLabel.Text
+            main.NavGroupFourth.Expanded = True
+            main.ActionButtonFourth.PerformClick()
+            Dim minutes As String = main.InfoLabelFourth.Text
+            main.ActionButtonFourth.PerformClick()
+            Dim seconds As String = main.InfoLabelFourth.Text
             Assert.StartsWith(minutes & App.ResourceStrings.GetString(35660), seconds)
 
-            main.StopwatchStartButton.PerformClick()
-            Assert.Equal({True, False}, {main.StopwatchTimer.Enabled, main.StopwatchResetButton.Enabled})
-            Assert.Equal(App.ResourceStrings.GetString(71440), main.StopwatchStartButton.Text)
+            main.ActionButtonSixth.PerformClick()
+            Assert.Equal({True, False}, {main.StopwatchTimer.Enabled, main.ActionButtonFifth.Enabled})
+            Assert.Equal(App.ResourceStrings.GetString(71440), main.ActionButtonSixth.Text)
             main.StopwatchTimer.Enabled = False
 
-            main.StopwatchResetButton.Enabled = True
-            main.StopwatchResetButton.PerformClick()
-            Assert.Equal(seconds, main.StopwatchTimeLabel.Text)
+            main.ActionButtonFifth.Enabled = True
+            main.ActionButtonFifth.PerformClick()
+            Assert.Equal(seconds, main.InfoLabelFourth.Text)
         End Using
     End Sub
 
@@ -278,8 +278,8 @@ Public Class OptionsTests
 
             Click(main.PreviousQuoteLabel)
             Assert.Equal(quotes((shown + 1) Mod 3), main.QuoteMemo.Text)
-            Click(main.NextQuoteLabel)
-            Click(main.NextQuoteLabel)
+            Click(main.HoverLabelThird)
+            Click(main.HoverLabelThird)
             Assert.Equal(quotes(shown Mod 3), main.QuoteMemo.Text)
 
             start.Close(DialogResult.OK)
@@ -295,15 +295,15 @@ Public Class OptionsTests
             StartProgram(start)
             Dim main As FormMain = start.Main
             Dim heights As New List(Of Integer)
-            For Each label As Control In {main.MoreMonthsLabel, main.MoreMonthsLabel, main.MoreMonthsLabel, main.MoreMonthsLabel, main.FewerMonthsLabel}
+            For Each label As Control In {main.HoverLabelFirst, main.HoverLabelFirst, main.HoverLabelFirst, main.HoverLabelFirst, main.HoverLabelSecond}
                 Click(label)
                 heights.Add(main.Navigator.Height)
             Next
             Assert.Equal({314, 446, 578, 578, 446}, heights)
-            Assert.Equal(main.Navigator.Bottom + 3, main.MoreMonthsLabel.Top)
+            Assert.Equal(main.Navigator.Bottom + 3, main.HoverLabelFirst.Top)
 
             main.AlertsButton.PerformClick()
-            Assert.Equal({False, False, True, False, False}, {main.CalendarNavGroup.Expanded, main.StudyTimeNavGroup.Expanded, main.AlertsNavGroup.Expanded, main.StopwatchNavGroup.Expanded, main.QuoteNavGroup.Expanded})
+            Assert.Equal({False, False, True, False, False}, {main.NavGroupFirst.Expanded, main.NavGroupSecond.Expanded, main.NavGroupThird.Expanded, main.NavGroupFourth.Expanded, main.QuoteNavGroup.Expanded})
 
             Assert.Equal({True, 10000}, {main.ClockTimer.Enabled, main.ClockTimer.Interval})
             Assert.Equal(Format(Now, App.ResourceStrings.GetString(25176)), main.CurrentTimeItem.Caption)

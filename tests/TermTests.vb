@@ -101,7 +101,7 @@ Public Class TermTests
             start.Close()
             start.Start()
             Assert.Equal({"Trial"}, start.Show())
-            Assert.Equal("Fall", start.Main.TermNameLabel.Text)
+            Assert.Equal("Fall", start.Main.DetailLabelFourth.Text)
             Assert.Equal({"Math|#FF0000", "History|#80FF00", "Art|#0000FF"}, ClassLabels(start.Main))
         End Using
     End Sub

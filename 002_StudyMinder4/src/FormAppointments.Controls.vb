@@ -8,27 +8,27 @@ Partial NotInheritable Class FormAppointments
     Friend WithEvents AppointmentLabelRepository As DevExpress.XtraScheduler.UI.RepositoryItemAppointmentLabel
     Friend WithEvents DateEditRepository As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
     Friend WithEvents TimeEditRepository As DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit
-    Friend WithEvents ClassLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents StartDateLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelOne As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelTwo As DevExpress.XtraEditors.LabelControl
     Friend WithEvents StartTimeLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents SubjectLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelFour As DevExpress.XtraEditors.LabelControl
     Friend WithEvents DescriptionLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents DurationComboBox As DevExpress.XtraEditors.ComboBoxEdit
-    Friend WithEvents DurationLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelSix As DevExpress.XtraEditors.LabelControl
     Friend WithEvents AssignmentTypeCombo As DevExpress.XtraEditors.ComboBoxEdit
-    Friend WithEvents AssignmentTypeLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelSeven As DevExpress.XtraEditors.LabelControl
     Friend WithEvents AssignmentDoneCheck As DevExpress.XtraEditors.CheckEdit
-    Friend WithEvents PointsPossibleLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents GradeLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents OverdueLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelEight As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelNine As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelTen As DevExpress.XtraEditors.LabelControl
     Friend WithEvents AssignmentPercentCombo As DevExpress.XtraEditors.ComboBoxEdit
-    Friend WithEvents TimeLeftLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents AssignmentPercentLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelEleven As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelTwelve As DevExpress.XtraEditors.LabelControl
     Friend WithEvents TimeLeftEdit As DevExpress.XtraEditors.TextEdit
     Private WithEvents GradePercentEdit As DevExpress.XtraEditors.TextEdit
     Private WithEvents PointsEarnedEdit As DevExpress.XtraEditors.TextEdit
-    Friend WithEvents GradePercentLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents PointsEarnedLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelThirteen As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelFourteen As DevExpress.XtraEditors.LabelControl
     Friend WithEvents GradeGroup As DevExpress.XtraEditors.GroupControl
     Friend WithEvents ProgressGroup As DevExpress.XtraEditors.GroupControl
     Friend WithEvents DetailLabelFifteen As DevExpress.XtraEditors.LabelControl
@@ -36,13 +36,13 @@ Partial NotInheritable Class FormAppointments
     Friend WithEvents ColorImages As DevExpress.Utils.ImageCollection
     Friend WithEvents DetailLabelSixteen As DevExpress.XtraEditors.LabelControl
     Friend WithEvents LocationEdit As DevExpress.XtraEditors.TextEdit
-    Friend WithEvents AssignmentDoneLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelSeventeen As DevExpress.XtraEditors.LabelControl
     Friend WithEvents ImageChoiceRepository As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
     Friend WithEvents StatusItem As DevExpress.XtraBars.BarEditItem
     Friend WithEvents AppointmentStatusRepository As DevExpress.XtraScheduler.UI.RepositoryItemAppointmentStatus
     Friend WithEvents StatusImages As DevExpress.Utils.ImageCollection
-    Friend WithEvents EndDateLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents EndTimeLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelEighteen As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelNineteen As DevExpress.XtraEditors.LabelControl
     Friend WithEvents StartTimeCombo As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents EndTimeCombo As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents SecondaryButton As DevExpress.XtraBars.BarButtonItem

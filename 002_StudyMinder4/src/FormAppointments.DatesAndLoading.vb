@@ -22,32 +22,32 @@ Partial Public NotInheritable Class FormAppointments
 
         Dim i As Integer
 
-        Dim value As Object
+        Dim value2 As Object
 
 
-        value = TaskPercentCombo.EditValue
-        value = Replace(value, "%", "")
+        value2 = TaskPercentCombo.EditValue
+        value2 = Replace(value2, "%", "")
 
-        If Len(value) > 3 Then value = "0"
+        If Len(value2) > 3 Then value2 = "0"
 
-        For i = 1 To Len(value)
+        For i = 1 To Len(value2)
 
             ' Only the characters 0 to 9 (codes 48 to 57) are accepted, so signs, spaces and
-            ' decimal points all reset the value.
-            If Asc(Mid(value, i, 1)) < 48 Or Asc(Mid(value, i, 1)) > 57 Then
-                value = "0"
+            ' decimal points all reset the value2.
+            If Asc(Mid(value2, i, 1)) < 48 Or Asc(Mid(value2, i, 1)) > 57 Then
+                value2 = "0"
                 Exit For
             End If
         Next
 
-        If value = "" Or Not IsNumeric(value) Then
-            value = "0"
+        If value2 = "" Or Not IsNumeric(value2) Then
+            value2 = "0"
         End If
 
-        If CInt(value) > 100 Or CInt(value) < 0 Then value = "0"
+        If CInt(value2) > 100 Or CInt(value2) < 0 Then value2 = "0"
 
         _isUpdating = True
-        TaskPercentCombo.EditValue = value & "%"
+        TaskPercentCombo.EditValue = value2 & "%"
 
         ' Only an exact "100%" sets the done check and green colors; every other percentage clears
         ' it and uses the other color.
@@ -260,28 +260,28 @@ Partial Public NotInheritable Class FormAppointments
             AssignmentDoneCheck.Checked = _appointmentController.Done
             If AssignmentDoneCheck.Checked Then
                 AssignmentDoneCheck.BackColor = Color.Green
-                AssignmentDoneLabel.BackColor = Color.Green
-                AssignmentPercentLabel.ForeColor = Color.Green
+                DetailLabelSeventeen.BackColor = Color.Green
+                DetailLabelTwelve.ForeColor = Color.Green
             Else
                 AssignmentDoneCheck.BackColor = ColorTranslator.FromHtml("#b43c41")
-                AssignmentDoneLabel.BackColor = ColorTranslator.FromHtml("#b43c41")
-                AssignmentPercentLabel.ForeColor = ColorTranslator.FromHtml("#b43c41")
+                DetailLabelSeventeen.BackColor = ColorTranslator.FromHtml("#b43c41")
+                DetailLabelTwelve.ForeColor = ColorTranslator.FromHtml("#b43c41")
             End If
             PointsEarnedEdit.EditValue = Trim(_appointmentController.Score)
             PointsPossibleEdit.Text = Trim(_appointmentController.Total)
             GradeEdit.Text = Trim(_appointmentController.Grade)
             GradePercentEdit.EditValue = Trim(_appointmentController.GradePercent)
-            ' An empty grade grays its label; otherwise the label takes PointsEarnedLabel's
+            ' An empty grade grays its label; otherwise the label takes DetailLabelFourteen's
             ' color.
             If GradeEdit.EditValue = "" Then
-                GradeLabel.ForeColor = Color.DarkGray
+                DetailLabelNine.ForeColor = Color.DarkGray
             Else
-                GradeLabel.ForeColor = PointsEarnedLabel.ForeColor
+                DetailLabelNine.ForeColor = DetailLabelFourteen.ForeColor
             End If
             If GradePercentEdit.EditValue = "" Then
-                GradePercentLabel.ForeColor = Color.DarkGray
+                DetailLabelThirteen.ForeColor = Color.DarkGray
             Else
-                GradePercentLabel.ForeColor = PointsEarnedLabel.ForeColor
+                DetailLabelThirteen.ForeColor = DetailLabelFourteen.ForeColor
             End If
             DescriptionEdit.RtfText = _appointmentController.RTFDescription
             ' Without a reminder, ReminderTimeItem keeps whatever value it already held.

@@ -29,25 +29,25 @@ Partial Public NotInheritable Class FormAppointments
         Me.SpellCheckProvider = New DevExpress.XtraSpellChecker.SpellChecker
         Me.ToolTipController = New DevExpress.Utils.DefaultToolTipController
         Me.ColorImages = New DevExpress.Utils.ImageCollection
-        Me.OverdueLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelTen = New DevExpress.XtraEditors.LabelControl
         Me.IconLabel = New DevExpress.XtraEditors.LabelControl
-        Me.SubjectLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelFour = New DevExpress.XtraEditors.LabelControl
         Me.SubjectEdit = New DevExpress.XtraEditors.TextEdit
-        Me.ClassLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelOne = New DevExpress.XtraEditors.LabelControl
         Me.ClassComboBox = New DevExpress.XtraEditors.ImageComboBoxEdit
-        Me.AssignmentTypeLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelSeven = New DevExpress.XtraEditors.LabelControl
         Me.AssignmentTypeCombo = New DevExpress.XtraEditors.ComboBoxEdit
-        Me.DurationLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelSix = New DevExpress.XtraEditors.LabelControl
         Me.DurationComboBox = New DevExpress.XtraEditors.ComboBoxEdit
-        Me.StartDateLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelTwo = New DevExpress.XtraEditors.LabelControl
         Me.StartDateEdit = New DevExpress.XtraEditors.DateEdit
         Me.StartTimeLabel = New DevExpress.XtraEditors.LabelControl
         Me.StartTimeCombo = New DevExpress.XtraEditors.ComboBoxEdit
         Me.AllDayCheck = New DevExpress.XtraEditors.CheckEdit
         Me.HasDueDateCheck = New DevExpress.XtraEditors.CheckEdit
-        Me.EndDateLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelEighteen = New DevExpress.XtraEditors.LabelControl
         Me.EndDateEdit = New DevExpress.XtraEditors.DateEdit
-        Me.EndTimeLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelNineteen = New DevExpress.XtraEditors.LabelControl
         Me.EndTimeCombo = New DevExpress.XtraEditors.ComboBoxEdit
         Me.PriorityLabel = New DevExpress.XtraEditors.LabelControl
         Me.PriorityCombo = New DevExpress.XtraEditors.ComboBoxEdit
@@ -62,20 +62,20 @@ Partial Public NotInheritable Class FormAppointments
         Me.StartTimeEdit = New DevExpress.XtraEditors.TimeEdit
         Me.EndTimeEdit2 = New DevExpress.XtraEditors.TimeEdit
         Me.ProgressGroup = New DevExpress.XtraEditors.GroupControl
-        Me.AssignmentPercentLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelTwelve = New DevExpress.XtraEditors.LabelControl
         Me.AssignmentPercentCombo = New DevExpress.XtraEditors.ComboBoxEdit
-        Me.TimeLeftLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelEleven = New DevExpress.XtraEditors.LabelControl
         Me.TimeLeftEdit = New DevExpress.XtraEditors.TextEdit
-        Me.AssignmentDoneLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelSeventeen = New DevExpress.XtraEditors.LabelControl
         Me.AssignmentDoneCheck = New DevExpress.XtraEditors.CheckEdit
         Me.GradeGroup = New DevExpress.XtraEditors.GroupControl
-        Me.PointsEarnedLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelFourteen = New DevExpress.XtraEditors.LabelControl
         Me.PointsEarnedEdit = New DevExpress.XtraEditors.TextEdit
-        Me.PointsPossibleLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelEight = New DevExpress.XtraEditors.LabelControl
         Me.PointsPossibleEdit = New DevExpress.XtraEditors.TextEdit
-        Me.GradePercentLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelThirteen = New DevExpress.XtraEditors.LabelControl
         Me.GradePercentEdit = New DevExpress.XtraEditors.TextEdit
-        Me.GradeLabel = New DevExpress.XtraEditors.LabelControl
+        Me.DetailLabelNine = New DevExpress.XtraEditors.LabelControl
         Me.GradeEdit = New DevExpress.XtraEditors.TextEdit
         Me.DescriptionLabel = New DevExpress.XtraEditors.LabelControl
         Me.DescriptionEdit = New DevExpress.XtraRichEdit.RichEditControl
@@ -113,35 +113,35 @@ Partial Public NotInheritable Class FormAppointments
         '
         'Header, subject and class
         '
-        Me.OverdueLabel.AutoSize = False
-        Me.OverdueLabel.Location = New System.Drawing.Point(0, 60)
-        Me.OverdueLabel.Size = New System.Drawing.Size(760, 16)
-        Me.OverdueLabel.Visible = False
+        Me.DetailLabelTen.AutoSize = False
+        Me.DetailLabelTen.Location = New System.Drawing.Point(0, 60)
+        Me.DetailLabelTen.Size = New System.Drawing.Size(760, 16)
+        Me.DetailLabelTen.Visible = False
         Me.IconLabel.Location = New System.Drawing.Point(12, 73)
         Me.IconLabel.Size = New System.Drawing.Size(16, 16)
-        Me.SubjectLabel.Location = New System.Drawing.Point(32, 78)
-        Me.SubjectLabel.Text = "Subject"
+        Me.DetailLabelFour.Location = New System.Drawing.Point(32, 78)
+        Me.DetailLabelFour.Text = "Subject"
         Me.SubjectEdit.Location = New System.Drawing.Point(12, 92)
         Me.SubjectEdit.Name = "SubjectEdit"
         Me.SubjectEdit.Size = New System.Drawing.Size(482, 20)
         Me.SubjectEdit.TabIndex = 0
-        Me.ClassLabel.Location = New System.Drawing.Point(12, 117)
+        Me.DetailLabelOne.Location = New System.Drawing.Point(12, 117)
         Me.ClassComboBox.Location = New System.Drawing.Point(12, 131)
         Me.ClassComboBox.Name = "ClassComboBox"
         Me.ClassComboBox.Size = New System.Drawing.Size(207, 20)
-        Me.AssignmentTypeLabel.Location = New System.Drawing.Point(231, 117)
-        Me.AssignmentTypeLabel.Text = "Type"
+        Me.DetailLabelSeven.Location = New System.Drawing.Point(231, 117)
+        Me.DetailLabelSeven.Text = "Type"
         Me.AssignmentTypeCombo.Location = New System.Drawing.Point(231, 131)
         Me.AssignmentTypeCombo.Size = New System.Drawing.Size(129, 20)
-        Me.DurationLabel.Location = New System.Drawing.Point(372, 117)
-        Me.DurationLabel.Text = "Est. time (hh:mm)"
+        Me.DetailLabelSix.Location = New System.Drawing.Point(372, 117)
+        Me.DetailLabelSix.Text = "Est. time (hh:mm)"
         Me.DurationComboBox.Location = New System.Drawing.Point(372, 131)
         Me.DurationComboBox.Size = New System.Drawing.Size(103, 20)
         '
         'Dates and times: StartDateEdit and StartTimeCombo hold the start, EndDateEdit and EndTimeCombo the end
         '
-        Me.StartDateLabel.Location = New System.Drawing.Point(12, 156)
-        Me.StartDateLabel.Text = "Date"
+        Me.DetailLabelTwo.Location = New System.Drawing.Point(12, 156)
+        Me.DetailLabelTwo.Text = "Date"
         Me.StartDateEdit.Location = New System.Drawing.Point(12, 170)
         Me.StartDateEdit.Name = "EndDateEdit"
         Me.StartDateEdit.Size = New System.Drawing.Size(207, 20)
@@ -158,12 +158,12 @@ Partial Public NotInheritable Class FormAppointments
         Me.HasDueDateCheck.Properties.Caption = "Due date"
         Me.HasDueDateCheck.Size = New System.Drawing.Size(90, 19)
         Me.HasDueDateCheck.Visible = False
-        Me.EndDateLabel.Location = New System.Drawing.Point(12, 195)
-        Me.EndDateLabel.Text = "End date"
+        Me.DetailLabelEighteen.Location = New System.Drawing.Point(12, 195)
+        Me.DetailLabelEighteen.Text = "End date"
         Me.EndDateEdit.Location = New System.Drawing.Point(12, 209)
         Me.EndDateEdit.Size = New System.Drawing.Size(207, 20)
-        Me.EndTimeLabel.Location = New System.Drawing.Point(231, 195)
-        Me.EndTimeLabel.Text = "End time"
+        Me.DetailLabelNineteen.Location = New System.Drawing.Point(231, 195)
+        Me.DetailLabelNineteen.Text = "End time"
         Me.EndTimeCombo.Location = New System.Drawing.Point(231, 209)
         Me.EndTimeCombo.Size = New System.Drawing.Size(150, 20)
         '
@@ -199,24 +199,24 @@ Partial Public NotInheritable Class FormAppointments
         '
         'ProgressGroup: an assignment's percent done, done and time left
         '
-        Me.AssignmentPercentLabel.Location = New System.Drawing.Point(8, 22)
-        Me.AssignmentPercentLabel.Text = "% done"
+        Me.DetailLabelTwelve.Location = New System.Drawing.Point(8, 22)
+        Me.DetailLabelTwelve.Text = "% done"
         Me.AssignmentPercentCombo.Location = New System.Drawing.Point(8, 38)
         Me.AssignmentPercentCombo.Size = New System.Drawing.Size(60, 20)
-        Me.AssignmentDoneLabel.Location = New System.Drawing.Point(80, 22)
-        Me.AssignmentDoneLabel.Text = "Done"
+        Me.DetailLabelSeventeen.Location = New System.Drawing.Point(80, 22)
+        Me.DetailLabelSeventeen.Text = "Done"
         Me.AssignmentDoneCheck.Location = New System.Drawing.Point(80, 38)
         Me.AssignmentDoneCheck.Size = New System.Drawing.Size(20, 19)
-        Me.TimeLeftLabel.Location = New System.Drawing.Point(140, 22)
-        Me.TimeLeftLabel.Text = "Time left"
+        Me.DetailLabelEleven.Location = New System.Drawing.Point(140, 22)
+        Me.DetailLabelEleven.Text = "Time left"
         Me.TimeLeftEdit.Location = New System.Drawing.Point(140, 38)
         Me.TimeLeftEdit.Properties.ReadOnly = True
         Me.TimeLeftEdit.Size = New System.Drawing.Size(90, 20)
-        Me.ProgressGroup.Controls.Add(Me.AssignmentPercentLabel)
+        Me.ProgressGroup.Controls.Add(Me.DetailLabelTwelve)
         Me.ProgressGroup.Controls.Add(Me.AssignmentPercentCombo)
-        Me.ProgressGroup.Controls.Add(Me.AssignmentDoneLabel)
+        Me.ProgressGroup.Controls.Add(Me.DetailLabelSeventeen)
         Me.ProgressGroup.Controls.Add(Me.AssignmentDoneCheck)
-        Me.ProgressGroup.Controls.Add(Me.TimeLeftLabel)
+        Me.ProgressGroup.Controls.Add(Me.DetailLabelEleven)
         Me.ProgressGroup.Controls.Add(Me.TimeLeftEdit)
         Me.ProgressGroup.Location = New System.Drawing.Point(508, 75)
         Me.ProgressGroup.Size = New System.Drawing.Size(240, 66)
@@ -224,31 +224,31 @@ Partial Public NotInheritable Class FormAppointments
         '
         'GradeGroup: score, total, grade percent and grade
         '
-        Me.PointsEarnedLabel.Location = New System.Drawing.Point(8, 22)
-        Me.PointsEarnedLabel.Text = "Score"
+        Me.DetailLabelFourteen.Location = New System.Drawing.Point(8, 22)
+        Me.DetailLabelFourteen.Text = "Score"
         Me.PointsEarnedEdit.Location = New System.Drawing.Point(8, 38)
         Me.PointsEarnedEdit.Size = New System.Drawing.Size(50, 20)
-        Me.PointsPossibleLabel.Location = New System.Drawing.Point(64, 22)
-        Me.PointsPossibleLabel.Text = "Total"
+        Me.DetailLabelEight.Location = New System.Drawing.Point(64, 22)
+        Me.DetailLabelEight.Text = "Total"
         Me.PointsPossibleEdit.Location = New System.Drawing.Point(64, 38)
         Me.PointsPossibleEdit.Size = New System.Drawing.Size(50, 20)
-        Me.GradePercentLabel.Location = New System.Drawing.Point(120, 22)
-        Me.GradePercentLabel.Text = "%"
+        Me.DetailLabelThirteen.Location = New System.Drawing.Point(120, 22)
+        Me.DetailLabelThirteen.Text = "%"
         Me.GradePercentEdit.Location = New System.Drawing.Point(120, 38)
         Me.GradePercentEdit.Properties.ReadOnly = True
         Me.GradePercentEdit.Size = New System.Drawing.Size(55, 20)
-        Me.GradeLabel.Location = New System.Drawing.Point(181, 22)
-        Me.GradeLabel.Text = "Grade"
+        Me.DetailLabelNine.Location = New System.Drawing.Point(181, 22)
+        Me.DetailLabelNine.Text = "Grade"
         Me.GradeEdit.Location = New System.Drawing.Point(181, 38)
         Me.GradeEdit.Properties.ReadOnly = True
         Me.GradeEdit.Size = New System.Drawing.Size(50, 20)
-        Me.GradeGroup.Controls.Add(Me.PointsEarnedLabel)
+        Me.GradeGroup.Controls.Add(Me.DetailLabelFourteen)
         Me.GradeGroup.Controls.Add(Me.PointsEarnedEdit)
-        Me.GradeGroup.Controls.Add(Me.PointsPossibleLabel)
+        Me.GradeGroup.Controls.Add(Me.DetailLabelEight)
         Me.GradeGroup.Controls.Add(Me.PointsPossibleEdit)
-        Me.GradeGroup.Controls.Add(Me.GradePercentLabel)
+        Me.GradeGroup.Controls.Add(Me.DetailLabelThirteen)
         Me.GradeGroup.Controls.Add(Me.GradePercentEdit)
-        Me.GradeGroup.Controls.Add(Me.GradeLabel)
+        Me.GradeGroup.Controls.Add(Me.DetailLabelNine)
         Me.GradeGroup.Controls.Add(Me.GradeEdit)
         Me.GradeGroup.Location = New System.Drawing.Point(508, 146)
         Me.GradeGroup.Size = New System.Drawing.Size(240, 66)
@@ -291,25 +291,25 @@ Partial Public NotInheritable Class FormAppointments
         Me.Controls.Add(Me.PriorityCombo)
         Me.Controls.Add(Me.PriorityLabel)
         Me.Controls.Add(Me.EndTimeCombo)
-        Me.Controls.Add(Me.EndTimeLabel)
+        Me.Controls.Add(Me.DetailLabelNineteen)
         Me.Controls.Add(Me.EndDateEdit)
-        Me.Controls.Add(Me.EndDateLabel)
+        Me.Controls.Add(Me.DetailLabelEighteen)
         Me.Controls.Add(Me.HasDueDateCheck)
         Me.Controls.Add(Me.AllDayCheck)
         Me.Controls.Add(Me.StartTimeCombo)
         Me.Controls.Add(Me.StartTimeLabel)
         Me.Controls.Add(Me.StartDateEdit)
-        Me.Controls.Add(Me.StartDateLabel)
+        Me.Controls.Add(Me.DetailLabelTwo)
         Me.Controls.Add(Me.DurationComboBox)
-        Me.Controls.Add(Me.DurationLabel)
+        Me.Controls.Add(Me.DetailLabelSix)
         Me.Controls.Add(Me.AssignmentTypeCombo)
-        Me.Controls.Add(Me.AssignmentTypeLabel)
+        Me.Controls.Add(Me.DetailLabelSeven)
         Me.Controls.Add(Me.ClassComboBox)
-        Me.Controls.Add(Me.ClassLabel)
+        Me.Controls.Add(Me.DetailLabelOne)
         Me.Controls.Add(Me.SubjectEdit)
-        Me.Controls.Add(Me.SubjectLabel)
+        Me.Controls.Add(Me.DetailLabelFour)
         Me.Controls.Add(Me.IconLabel)
-        Me.Controls.Add(Me.OverdueLabel)
+        Me.Controls.Add(Me.DetailLabelTen)
         Me.Controls.Add(Me.MainRibbon)
         Me.ClientSize = New System.Drawing.Size(760, 470)
         Me.MinimumSize = New System.Drawing.Size(600, 420)

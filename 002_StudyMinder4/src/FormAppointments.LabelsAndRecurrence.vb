@@ -24,22 +24,22 @@ Partial Public NotInheritable Class FormAppointments
         If _appointmentController.Kind = TaskKindType.Class_Assignment Or _appointmentController.Kind = TaskKindType.In_Class_Event Then
 
             'Next five lines determine if Term Filter has been applied
-            Dim termDb As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
+            Dim dbMe As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
             ' Only non-deleted terms with positive IDs are scanned. If several share the matching
             ' name, the last one enumerated wins, because the loop overwrites _termId each time.
-            Dim GetTerms = From Terms In termDb.Terms Where Terms.ID > 0 AndAlso Terms.Deleted = False Select Terms
+            Dim GetTerms = From Terms In dbMe.Terms Where Terms.ID > 0 AndAlso Terms.Deleted = False Select Terms
             For Each item In GetTerms
                 If item.TermName.ToString = My.Forms.AppOptions.NameTermAll Then
                     Me._termId = item.ID
                 End If
             Next
-            termDb.Dispose()
+            dbMe.Dispose()
 
             'Routine to list classes of the filtered term
-            Dim classDb As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
+            Dim db3 As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
             ' Ordering by ID keeps the item order, and with it each item's image index, the same
             ' every time the form opens.
-            Dim GetList = From Classes In classDb.Classes Where Classes.TermID = _termId AndAlso Classes.Deleted = False _
+            Dim GetList = From Classes In db3.Classes Where Classes.TermID = _termId AndAlso Classes.Deleted = False _
             Order By Classes.ID Select Classes
 
             ' count is the image index. It advances together with ColorImages, so item n shows the
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class FormAppointments
             Me.ColorImages.Clear()
             With Me.ClassComboBox.Properties
                 .Items.Clear()
-            For Each classRow In GetList
+            For Each classtitle In GetList
                 ' Swatch layout is a 16x16 bitmap with a black outline drawn over pixels 0 to 15
                 ' and the colour filled into the inner 14x14 square from (1,1). AddColorImage
                 ' draws the same layout.
@@ -60,19 +60,19 @@ Partial Public NotInheritable Class FormAppointments
                 g.DrawRectangle(Pens.Black, 0, 0, 15, 15)
                 ' The class colour is stored as an HTML colour string; for example "#FF0000" gives
                 ' red.
-                Dim sb As New SolidBrush(System.Drawing.ColorTranslator.FromHtml(classRow.BackColor))
+                Dim sb As New SolidBrush(System.Drawing.ColorTranslator.FromHtml(classtitle.BackColor))
                 g.FillRectangle(sb, rec)
                 sb.Dispose()
                 g.Dispose()
 
                 ' Each item shows the class name, carries the class ID as its value, and uses
                 ' count as its image; for example, the third class listed gets image 2.
-                Dim item As Integer = .Items.Add(New ImageComboBoxItem(classRow.ClassName.ToString, classRow.ID, count))
+                Dim item As Integer = .Items.Add(New ImageComboBoxItem(classtitle.ClassName.ToString, classtitle.ID, count))
 
                 Me.ColorImages.AddImage(ColourImage)
                 count += 1
-            Next classRow
-            classDb.Dispose()
+            Next classtitle
+            db3.Dispose()
 
             ' Assigned after the loop so the picker uses the complete image collection.
             .SmallImages = Me.ColorImages
@@ -80,7 +80,7 @@ Partial Public NotInheritable Class FormAppointments
             ' Preselects the first class, which is the one with the lowest ID.
             Me.ClassComboBox.SelectedIndex = 0
             ' The caption names the term whose classes are listed.
-            Me.ClassLabel.Text = My.Resources.LabelClass & My.Forms.AppOptions.NameTermAll
+            Me.DetailLabelOne.Text = My.Resources.LabelClass & My.Forms.AppOptions.NameTermAll
         ElseIf _appointmentController.Kind = TaskKindType.Appointment Then
             Dim item As Integer
             Me.ColorImages.Clear()
@@ -97,7 +97,7 @@ Partial Public NotInheritable Class FormAppointments
             End With
             ' With index -1 nothing is selected, so a task starts with no label chosen.
             Me.ClassComboBox.SelectedIndex = -1
-            Me.ClassLabel.Text = My.Resources.LabelLabel
+            Me.DetailLabelOne.Text = My.Resources.LabelLabel
 
         ElseIf _appointmentController.Kind = TaskKindType.Goal Or _appointmentController.Kind = TaskKindType.Personal_Tasks Then
             Dim item As Integer
@@ -180,7 +180,7 @@ Partial Public NotInheritable Class FormAppointments
             End With
             ' Index 0 is the "none" entry.
             Me.ClassComboBox.SelectedIndex = 0
-            Me.ClassLabel.Text = My.Resources.LabelLabel
+            Me.DetailLabelOne.Text = My.Resources.LabelLabel
 
         End If
     End Sub

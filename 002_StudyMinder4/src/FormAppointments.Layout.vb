@@ -17,19 +17,19 @@ Partial Public NotInheritable Class FormAppointments
 
         ' Gap kept between controls and the client edges; a full-width control subtracts it twice,
         ' once per side.
-        Dim edgeGap As Integer = 12
+        Dim labelgap As Integer = 12
         ' Each caption label sits this many pixels above its editor, so an editor at Top 175 gets
         ' its label at 161.
-        Dim captionOffset As Integer = 14
+        Dim indent As Integer = 14
         ' All Top values are offsets below the ribbon, so a taller ribbon pushes every field down
         ' by the same amount.
-        Dim ribbonHeight As Integer = MainRibbon.Height
+        Dim sx As Integer = MainRibbon.Height
         ' Used as a horizontal gap between SubjectEdit and ClassComboBox, not as a height.
-        Const subjectClassGap As Integer = 22
+        Const height2 As Integer = 22
 
         ' Extra space kept between SubjectEdit and the schedule group in the wide Appointment
         ' layout.
-        Dim subjectGroupGap As Integer = 25
+        Dim MoreOptionsHeight As Integer = 25
 
         ' Paired with ResumeLayout at the end so the many Top, Width and Visible changes are
         ' applied in one layout pass.
@@ -61,13 +61,13 @@ Partial Public NotInheritable Class FormAppointments
 
                 ' Appointment uses the same caption as Lesson: a resource text followed by the
                 ' current class name.
-                ClassLabel.Text = App.ResourceStrings.GetString(35515) & App.MyShortcuts.Forms.AppOptions.CurrentClassName
+                DetailLabelOne.Text = App.ResourceStrings.GetString(35515) & App.MyShortcuts.Forms.AppOptions.CurrentClassName
 
                 ' The appointment form has no end-date or end-time row and no label or location
                 ' editors; they are hidden each time because the other branch may have shown them.
-                EndDateLabel.Visible = False
+                DetailLabelEighteen.Visible = False
                 EndDateEdit.Visible = False
-                EndTimeLabel.Visible = False
+                DetailLabelNineteen.Visible = False
                 EndTimeCombo.Visible = False
                 AppointmentLabelEditor.Visible = False
                 DetailLabelFifteen.Visible = False
@@ -77,30 +77,30 @@ Partial Public NotInheritable Class FormAppointments
                 ' Rows sit at 32, 71 and 110 below the ribbon, with the description at 154; with a
                 ' 143-pixel ribbon SubjectEdit lands at 175 and IconLabel at 156, which is its
                 ' label's 161 minus 5.
-                OverdueLabel.Top = 0 + ribbonHeight
-                SubjectEdit.Top = 32 + ribbonHeight
-                SubjectLabel.Top = SubjectEdit.Top - captionOffset
-                IconLabel.Top = SubjectLabel.Top - 5
-                ClassComboBox.Top = 71 + ribbonHeight
-                ClassLabel.Top = ClassComboBox.Top - captionOffset
-                AssignmentTypeCombo.Top = 71 + ribbonHeight
-                AssignmentTypeLabel.Top = AssignmentTypeCombo.Top - captionOffset
-                DurationComboBox.Top = 71 + ribbonHeight
-                DurationLabel.Top = DurationComboBox.Top - captionOffset
-                StartDateEdit.Top = 110 + ribbonHeight
-                StartDateLabel.Top = StartDateEdit.Top - captionOffset
-                StartTimeCombo.Top = 110 + ribbonHeight
-                StartTimeLabel.Top = StartTimeCombo.Top - captionOffset
+                DetailLabelTen.Top = 0 + sx
+                SubjectEdit.Top = 32 + sx
+                DetailLabelFour.Top = SubjectEdit.Top - indent
+                IconLabel.Top = DetailLabelFour.Top - 5
+                ClassComboBox.Top = 71 + sx
+                DetailLabelOne.Top = ClassComboBox.Top - indent
+                AssignmentTypeCombo.Top = 71 + sx
+                DetailLabelSeven.Top = AssignmentTypeCombo.Top - indent
+                DurationComboBox.Top = 71 + sx
+                DetailLabelSix.Top = DurationComboBox.Top - indent
+                StartDateEdit.Top = 110 + sx
+                DetailLabelTwo.Top = StartDateEdit.Top - indent
+                StartTimeCombo.Top = 110 + sx
+                StartTimeLabel.Top = StartTimeCombo.Top - indent
                 AllDayCheck.Visible = True
-                AllDayCheck.Top = 111 + ribbonHeight
-                DescriptionEdit.Top = 154 + ribbonHeight
-                DescriptionLabel.Top = DescriptionEdit.Top - captionOffset
-                ProgressGroup.Top = 15 + ribbonHeight
-                GradeGroup.Top = 86 + ribbonHeight
+                AllDayCheck.Top = 111 + sx
+                DescriptionEdit.Top = 154 + sx
+                DescriptionLabel.Top = DescriptionEdit.Top - indent
+                ProgressGroup.Top = 15 + sx
+                GradeGroup.Top = 86 + sx
 
                 ' Full width minus a gap on each side: a client width of 900 gives 876.
-                DescriptionEdit.Width = ClientSize.Width - edgeGap - edgeGap
-                OverdueLabel.Width = ClientSize.Width
+                DescriptionEdit.Width = ClientSize.Width - labelgap - labelgap
+                DetailLabelTen.Width = ClientSize.Width
 
                 ' Compares the outer form width, borders included, not ClientSize; below 775 the
                 ' controls get fixed positions and widths instead of following the window edge.
@@ -114,18 +114,18 @@ Partial Public NotInheritable Class FormAppointments
                     StartDateEdit.Width = 207
                     StartTimeCombo.Width = 83
                 Else
-                    DescriptionEdit.Width = ClientSize.Width - edgeGap - edgeGap
+                    DescriptionEdit.Width = ClientSize.Width - labelgap - labelgap
                     ' Right-aligns both groups: with client width 900 and a group 240 wide, Left
                     ' becomes 900 - 12 - 240 = 648.
-                    ProgressGroup.Left = ClientSize.Width - edgeGap - ProgressGroup.Width
-                    GradeGroup.Left = ClientSize.Width - edgeGap - GradeGroup.Width
+                    ProgressGroup.Left = ClientSize.Width - labelgap - ProgressGroup.Width
+                    GradeGroup.Left = ClientSize.Width - labelgap - GradeGroup.Width
                     ' Taken from the group's new Left, so SubjectEdit ends the same gap before it.
-                    SubjectEdit.Width = ProgressGroup.Left - edgeGap - subjectGroupGap
+                    SubjectEdit.Width = ProgressGroup.Left - labelgap - MoreOptionsHeight
                 End If
 
                 ' Stretches the description down to a gap above the bottom edge; in a short enough
                 ' window the result is zero or negative.
-                DescriptionEdit.Height = ClientSize.Height - edgeGap - DescriptionEdit.Top
+                DescriptionEdit.Height = ClientSize.Height - labelgap - DescriptionEdit.Top
                 Exit Select
 
             ' Exam, Lesson, Exercise, Task and any other kind share this compact layout with the
@@ -134,31 +134,31 @@ Partial Public NotInheritable Class FormAppointments
 
                 Select Case _appointmentController.Kind
                     Case MyAppointmentFormController.AppointmentKind.Exam
-                        ClassLabel.Text = App.ResourceStrings.GetString(37043)
+                        DetailLabelOne.Text = App.ResourceStrings.GetString(37043)
                         Exit Select
 
                     Case MyAppointmentFormController.AppointmentKind.Lesson
-                        ClassLabel.Text = App.ResourceStrings.GetString(35515) & App.MyShortcuts.Forms.AppOptions.CurrentClassName
+                        DetailLabelOne.Text = App.ResourceStrings.GetString(35515) & App.MyShortcuts.Forms.AppOptions.CurrentClassName
                         Exit Select
 
                     ' Exercise, Task and any other kind not named above get this caption.
                     Case Else
-                        ClassLabel.Text = App.ResourceStrings.GetString(1635)
+                        DetailLabelOne.Text = App.ResourceStrings.GetString(1635)
                         Exit Select
                 End Select
 
 
-                ' For Task, StartDateLabel keeps whatever text it already had.
+                ' For Task, DetailLabelTwo keeps whatever text it already had.
                 If _appointmentController.Kind <> MyAppointmentFormController.AppointmentKind.Task Then
-                    StartDateLabel.Text = App.ResourceStrings.GetString(34437)
+                    DetailLabelTwo.Text = App.ResourceStrings.GetString(34437)
                 End If
 
 
                 ' The type and duration pickers and both groups belong only to the appointment
                 ' layout, so they are hidden here.
-                AssignmentTypeLabel.Visible = False
+                DetailLabelSeven.Visible = False
                 AssignmentTypeCombo.Visible = False
-                DurationLabel.Visible = False
+                DetailLabelSix.Visible = False
                 DurationComboBox.Visible = False
                 AppointmentLabelEditor.Visible = False
                 DetailLabelFifteen.Visible = False
@@ -192,25 +192,25 @@ Partial Public NotInheritable Class FormAppointments
                 End If
 
 
-                OverdueLabel.Top = 0 + ribbonHeight
-                SubjectEdit.Top = 32 + ribbonHeight
-                SubjectLabel.Top = SubjectEdit.Top - captionOffset
-                IconLabel.Top = SubjectLabel.Top - 5
+                DetailLabelTen.Top = 0 + sx
+                SubjectEdit.Top = 32 + sx
+                DetailLabelFour.Top = SubjectEdit.Top - indent
+                IconLabel.Top = DetailLabelFour.Top - 5
                 ' The class picker shares the first row with SubjectEdit here, while in the
                 ' appointment layout it sits one row lower.
-                ClassComboBox.Top = 32 + ribbonHeight
-                ClassLabel.Top = ClassComboBox.Top - captionOffset
-                StartDateEdit.Top = 71 + ribbonHeight
-                StartDateLabel.Top = StartDateEdit.Top - captionOffset
-                StartTimeCombo.Top = 71 + ribbonHeight
-                StartTimeLabel.Top = StartTimeCombo.Top - captionOffset
+                ClassComboBox.Top = 32 + sx
+                DetailLabelOne.Top = ClassComboBox.Top - indent
+                StartDateEdit.Top = 71 + sx
+                DetailLabelTwo.Top = StartDateEdit.Top - indent
+                StartTimeCombo.Top = 71 + sx
+                StartTimeLabel.Top = StartTimeCombo.Top - indent
 
                 ' The all-day check and the due-date check occupy the same spot on the second row;
                 ' only one of them is visible for a given kind.
                 If _appointmentController.Kind <> MyAppointmentFormController.AppointmentKind.Task Then
-                    AllDayCheck.Top = 71 + ribbonHeight
+                    AllDayCheck.Top = 71 + sx
                 Else
-                    HasDueDateCheck.Top = 71 + ribbonHeight
+                    HasDueDateCheck.Top = 71 + sx
                 End If
 
                 ' Applies the same visibility split as above and also places the third-row
@@ -223,21 +223,21 @@ Partial Public NotInheritable Class FormAppointments
                     TaskDoneLabel.Visible = False
                     CheckEditTaskDone.Visible = False
                     EndDateEdit.Visible = True
-                    EndDateLabel.Visible = True
+                    DetailLabelEighteen.Visible = True
                     EndTimeCombo.Visible = True
-                    EndTimeLabel.Visible = True
+                    DetailLabelNineteen.Visible = True
 
-                    EndDateEdit.Top = 110 + ribbonHeight
-                    EndDateLabel.Top = EndDateEdit.Top - captionOffset
-                    EndTimeCombo.Top = 110 + ribbonHeight
-                    EndTimeLabel.Top = EndTimeCombo.Top - captionOffset
+                    EndDateEdit.Top = 110 + sx
+                    DetailLabelEighteen.Top = EndDateEdit.Top - indent
+                    EndTimeCombo.Top = 110 + sx
+                    DetailLabelNineteen.Top = EndTimeCombo.Top - indent
 
                 Else
 
                     EndDateEdit.Visible = False
-                    EndDateLabel.Visible = False
+                    DetailLabelEighteen.Visible = False
                     EndTimeCombo.Visible = False
-                    EndTimeLabel.Visible = False
+                    DetailLabelNineteen.Visible = False
 
                     PriorityLabel.Visible = True
                     PriorityCombo.Visible = True
@@ -246,34 +246,34 @@ Partial Public NotInheritable Class FormAppointments
                     TaskDoneLabel.Visible = True
                     CheckEditTaskDone.Visible = True
 
-                    PriorityCombo.Top = 110 + ribbonHeight
-                    PriorityLabel.Top = PriorityCombo.Top - captionOffset
-                    TaskPercentCombo.Top = 110 + ribbonHeight
-                    TaskPercentLabel.Top = TaskPercentCombo.Top - captionOffset
+                    PriorityCombo.Top = 110 + sx
+                    PriorityLabel.Top = PriorityCombo.Top - indent
+                    TaskPercentCombo.Top = 110 + sx
+                    TaskPercentLabel.Top = TaskPercentCombo.Top - indent
                     ' TaskDoneLabel sits 6 pixels above the 110 row rather than at the usual caption
                     ' offset.
-                    TaskDoneLabel.Top = 104 + ribbonHeight
+                    TaskDoneLabel.Top = 104 + sx
 
-                    CheckEditTaskDone.Top = 110 + ribbonHeight
+                    CheckEditTaskDone.Top = 110 + sx
                 End If
 
 
-                DescriptionEdit.Top = 151 + ribbonHeight
-                DescriptionLabel.Top = DescriptionEdit.Top - captionOffset
+                DescriptionEdit.Top = 151 + sx
+                DescriptionLabel.Top = DescriptionEdit.Top - indent
 
                 ' The class picker has a fixed width and is pinned to the right edge: a client
                 ' width of 900 gives Left 900 - 12 - 175 = 713, and SubjectEdit fills the space up
                 ' to it, 713 - 22 - 12 = 679 wide.
                 ClassComboBox.Width = 175
-                ClassComboBox.Left = ClientSize.Width - edgeGap - ClassComboBox.Width
-                ' ClassLabel moves left with the picker so its caption stays above it.
-                ClassLabel.Top = ClassComboBox.Top - captionOffset
-                ClassLabel.Left = ClassComboBox.Left
-                SubjectEdit.Width = ClassComboBox.Left - subjectClassGap - edgeGap
+                ClassComboBox.Left = ClientSize.Width - labelgap - ClassComboBox.Width
+                ' DetailLabelOne moves left with the picker so its caption stays above it.
+                DetailLabelOne.Top = ClassComboBox.Top - indent
+                DetailLabelOne.Left = ClassComboBox.Left
+                SubjectEdit.Width = ClassComboBox.Left - height2 - labelgap
 
-                DescriptionEdit.Width = ClientSize.Width - edgeGap - edgeGap
-                OverdueLabel.Width = ClientSize.Width
-                DescriptionEdit.Height = ClientSize.Height - edgeGap - DescriptionEdit.Top
+                DescriptionEdit.Width = ClientSize.Width - labelgap - labelgap
+                DetailLabelTen.Width = ClientSize.Width
+                DescriptionEdit.Height = ClientSize.Height - labelgap - DescriptionEdit.Top
 
         End Select
 

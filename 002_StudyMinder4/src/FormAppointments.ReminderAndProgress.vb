@@ -28,114 +28,114 @@ Partial Public NotInheritable Class FormAppointments
             Return
         End If
         SuspendUpdate()
-        Dim i As Integer  ' For loop controls
-        Dim part As String  ' Controls string manipulation later
-        Dim amount, minutes As Double  ' Temporary value
-        Dim leadTime As TimeSpan
-        ' Starts at zero, so input with no number or an unknown unit hands the controller a zero
+        Dim ff As Integer  ' For loop controls
+        Dim si As String  ' Controls string manipulation later
+        Dim temp_double_1, temp_double_2 As Double  ' Temporary value
+        Dim TS_X As TimeSpan
+        ' Starts at zero, so input with no number or an unknown sUnit hands the controller a zero
         ' lead time.
-        leadTime = New TimeSpan(0, 0, 0, 0, 0)
+        TS_X = New TimeSpan(0, 0, 0, 0, 0)
         Try
             If ReminderTimeItem.Enabled Then
-                Dim entry As Object
-                Dim unit As String
+                Dim InS As Object
+                Dim sUnit As String
                 ' An empty EditValue trims to an empty string, so both loops are skipped and the
                 ' number check below fails.
-                entry = Trim(ReminderTimeItem.EditValue)
-                part = ""
+                InS = Trim(ReminderTimeItem.EditValue)
+                si = ""
 
                 ' Get number
-                For i = 1 To Len(entry)
-                    ' Stops at the first non-digit. A decimal part is dropped, and text that
+                For ff = 1 To Len(InS)
+                    ' Stops at the first non-digit. A decimal si is dropped, and text that
                     ' starts with a letter yields no number.
-                    If Mid(entry, i, 1) = "0" Or (Mid(entry, i, 1) >= "1" And Mid(entry, i, 1) <= "9") Then
-                        part = part & Mid(entry, i, 1)
+                    If Mid(InS, ff, 1) = "0" Or (Mid(InS, ff, 1) >= "1" And Mid(InS, ff, 1) <= "9") Then
+                        si = si & Mid(InS, ff, 1)
                     Else : Exit For
                     End If
                 Next
 
                 ' No leading digits means the editor is cleared and the lead time stays zero.
-                If Not IsNumeric(part) Then
-                    entry = Nothing
+                If Not IsNumeric(si) Then
+                    InS = Nothing
                 Else
 
                     ' Validate number
-                    If part > 250000 Then amount = 250000 Else amount = part
+                    If si > 250000 Then temp_double_1 = 250000 Else temp_double_1 = si
 
                     ' Get component
-                    part = ""
+                    si = ""
                     ' Walks back from the end collecting letters until a non-letter. "15 min"
                     ' gives "min".
-                    For i = Len(entry) To 1 Step -1
-                        If (Mid(entry, i, 1) >= "a" And Mid(entry, i, 1) <= "z") Or (Mid(entry, i, 1) >= "A" And Mid(entry, i, 1) <= "Z") Then
-                            part = Mid(entry, i, 1) & part
+                    For ff = Len(InS) To 1 Step -1
+                        If (Mid(InS, ff, 1) >= "a" And Mid(InS, ff, 1) <= "z") Or (Mid(InS, ff, 1) >= "A" And Mid(InS, ff, 1) <= "Z") Then
+                            si = Mid(InS, ff, 1) & si
                         Else : Exit For
                         End If
                     Next
 
-                    part = LCase(part)
-                    ' Only the first letter picks the unit, so "m", "min" and "mins" all mean
-                    ' minutes. Anything else jumps to StoreResult with the text cleared.
-                    If Strings.Left(part, 1) = "m" Then
-                        unit = "minute"
-                    ElseIf Strings.Left(part, 1) = "h" Then
-                        unit = "hour"
-                    ElseIf Strings.Left(part, 1) = "d" Then
-                        unit = "day"
-                    ElseIf Strings.Left(part, 1) = "w" Then
-                        unit = "week"
-                    Else : entry = Nothing
-                        GoTo StoreResult
+                    si = LCase(si)
+                    ' Only the first letter picks the sUnit, so "m", "min" and "mins" all mean
+                    ' temp_double_2. Anything else jumps to A0 with the text cleared.
+                    If Strings.Left(si, 1) = "m" Then
+                        sUnit = "minute"
+                    ElseIf Strings.Left(si, 1) = "h" Then
+                        sUnit = "hour"
+                    ElseIf Strings.Left(si, 1) = "d" Then
+                        sUnit = "day"
+                    ElseIf Strings.Left(si, 1) = "w" Then
+                        sUnit = "week"
+                    Else : InS = Nothing
+                        GoTo A0
                     End If
 
                     ' Pluralize
-                    If Not amount = 1 Then
-                        ' Any count other than 1 gets a plural unit, such as "2 hours". The checks
+                    If Not temp_double_1 = 1 Then
+                        ' Any count other than 1 gets a plural sUnit, such as "2 hours". The checks
                         ' below still see the same first letter.
-                        unit = unit & "s"
+                        sUnit = sUnit & "s"
                     End If
 
                     ' Validate component
-                    If Strings.Left(unit, 1) = "m" Then
-                        ' Minutes are capped only by the general 250000 limit above.
-                        amount = Int(amount)
-                        leadTime = New TimeSpan(0, 0, amount, 0, 0)
-                    ElseIf Strings.Left(unit, 1) = "h" Then
-                        ' Hours are capped at 4320 and converted to minutes: 3 hours gives 180.
-                        If amount > 4320 Then amount = 4320
-                        minutes = Int(amount * 60)
-                        leadTime = New TimeSpan(0, 0, minutes, 0, 0)
-                    ElseIf Strings.Left(unit, 1) = "d" Then
+                    If Strings.Left(sUnit, 1) = "m" Then
+                        ' temp_double_2 are capped only by the general 250000 limit above.
+                        temp_double_1 = Int(temp_double_1)
+                        TS_X = New TimeSpan(0, 0, temp_double_1, 0, 0)
+                    ElseIf Strings.Left(sUnit, 1) = "h" Then
+                        ' Hours are capped at 4320 and converted to temp_double_2: 3 hours gives 180.
+                        If temp_double_1 > 4320 Then temp_double_1 = 4320
+                        temp_double_2 = Int(temp_double_1 * 60)
+                        TS_X = New TimeSpan(0, 0, temp_double_2, 0, 0)
+                    ElseIf Strings.Left(sUnit, 1) = "d" Then
                         ' Days are capped at 180. Example: 2 days gives 2 × 24 × 60 = 2880
-                        ' minutes.
-                        If amount > 180 Then amount = 180
-                        minutes = amount * 24
-                        minutes = Int(minutes * 60)
-                        leadTime = New TimeSpan(0, 0, minutes, 0, 0)
-                    ElseIf Strings.Left(unit, 1) = "w" Then
+                        ' temp_double_2.
+                        If temp_double_1 > 180 Then temp_double_1 = 180
+                        temp_double_2 = temp_double_1 * 24
+                        temp_double_2 = Int(temp_double_2 * 60)
+                        TS_X = New TimeSpan(0, 0, temp_double_2, 0, 0)
+                    ElseIf Strings.Left(sUnit, 1) = "w" Then
                         ' Weeks are capped at 26. Example: 1 week gives 7 × 24 × 60 = 10080
-                        ' minutes.
-                        If amount > 26 Then amount = 26
-                        minutes = amount * 7
-                        minutes = minutes * 24
-                        minutes = Int(minutes * 60)
-                        leadTime = New TimeSpan(0, 0, minutes, 0, 0)
+                        ' temp_double_2.
+                        If temp_double_1 > 26 Then temp_double_1 = 26
+                        temp_double_2 = temp_double_1 * 7
+                        temp_double_2 = temp_double_2 * 24
+                        temp_double_2 = Int(temp_double_2 * 60)
+                        TS_X = New TimeSpan(0, 0, temp_double_2, 0, 0)
                     End If
 
-                    entry = Format(amount, ScheduleFmtNo)
-                    If Strings.Right(entry, 1) = "0" Then entry = Strings.Left(entry, Len(entry) - 1)
+                    InS = Format(temp_double_1, ScheduleFmtNo)
+                    If Strings.Right(InS, 1) = "0" Then InS = Strings.Left(InS, Len(InS) - 1)
                     ' If formatting yields nothing, the editor is cleared instead of showing a
-                    ' bare unit.
-                    If entry <> "" Then
-                        entry = entry & " " & unit
-                    Else : entry = Nothing
+                    ' bare sUnit.
+                    If InS <> "" Then
+                        InS = InS & " " & sUnit
+                    Else : InS = Nothing
                     End If
 
                 End If
-' Reached both after parsing and from the unknown-unit jump. It always stores the text and the
+' Reached both after parsing and from the unknown-sUnit jump. It always stores the text and the
 ' span together and marks the form dirty.
-StoreResult:             ReminderTimeItem.EditValue = entry
-                _appointmentController.ReminderTimeBeforeStart = leadTime
+A0:             ReminderTimeItem.EditValue = InS
+                _appointmentController.ReminderTimeBeforeStart = TS_X
                 _isDirty = True
             End If
         Catch
@@ -191,14 +191,14 @@ StoreResult:             ReminderTimeItem.EditValue = entry
             ' Writing EditValue raises AssignmentPercentCombo events. _isUpdating, set just above, makes
             ' CommitPercent ignore them.
             AssignmentPercentCombo.EditValue = "0"
-            AssignmentPercentLabel.ForeColor = Color.Green
+            DetailLabelTwelve.ForeColor = Color.Green
             AssignmentDoneCheck.BackColor = Color.Green
-            AssignmentDoneLabel.BackColor = Color.Green
+            DetailLabelSeventeen.BackColor = Color.Green
         Else
             AssignmentPercentCombo.EditValue = Nothing
-            AssignmentPercentLabel.ForeColor = ColorTranslator.FromHtml("#FFFFFF")
+            DetailLabelTwelve.ForeColor = ColorTranslator.FromHtml("#FFFFFF")
             AssignmentDoneCheck.BackColor = ColorTranslator.FromHtml("#FFFFFF")
-            AssignmentDoneLabel.BackColor = ColorTranslator.FromHtml("#FFFFFF")
+            DetailLabelSeventeen.BackColor = ColorTranslator.FromHtml("#FFFFFF")
         End If
         UpdateTimeLeft()
         _isUpdating = False
@@ -241,44 +241,44 @@ StoreResult:             ReminderTimeItem.EditValue = entry
         End If
 
         ' General
-        Dim i As Integer  ' For loop controls
-        Dim value As Object
+        Dim bb As Integer  ' For loop controls
+        Dim sa As Object
 
-        value = AssignmentPercentCombo.EditValue
-        ' Strips the tab this method appends on write, so a committed value can be committed again
+        sa = AssignmentPercentCombo.EditValue
+        ' Strips the tab this method appends on write, so a committed sa can be committed again
         ' unchanged.
-        value = Replace(value, vbTab, "")
-        If Len(value) > 3 Then value = "0"
+        sa = Replace(sa, vbTab, "")
+        If Len(sa) > 3 Then sa = "0"
 
         ' Make sure only digits are entered
-        For i = 1 To Len(value)
-            If Asc(Mid(value, i, 1)) < 48 Or Asc(Mid(value, i, 1)) > 57 Then
-                value = "0"
+        For bb = 1 To Len(sa)
+            If Asc(Mid(sa, bb, 1)) < 48 Or Asc(Mid(sa, bb, 1)) > 57 Then
+                sa = "0"
                 Exit For
             End If
         Next
 
-        ' An empty or missing value falls back to "0".
-        If value = "" Or Not IsNumeric(value) Then value = "0"
-        If CInt(value) > 100 Or CInt(value) < 0 Then value = "0"
+        ' An empty or missing sa falls back to "0".
+        If sa = "" Or Not IsNumeric(sa) Then sa = "0"
+        If CInt(sa) > 100 Or CInt(sa) < 0 Then sa = "0"
 
         _isUpdating = True
-        AssignmentPercentCombo.EditValue = value & vbTab
+        AssignmentPercentCombo.EditValue = sa & vbTab
 
-        ' The committed value is compared without the tab, which the editor's value now carries.
-        If value = "0" Then
+        ' The committed sa is compared without the tab, which the editor's sa now carries.
+        If sa = "0" Then
             ' The CheckedChanged event this raises returns early, because _isUpdating is already
             ' True.
             AssignmentDoneCheck.Checked = True
-            AssignmentPercentLabel.ForeColor = Color.Green
+            DetailLabelTwelve.ForeColor = Color.Green
             AssignmentDoneCheck.BackColor = Color.Green
-            AssignmentDoneLabel.BackColor = Color.Green
+            DetailLabelSeventeen.BackColor = Color.Green
 
         Else
             AssignmentDoneCheck.Checked = False
-            AssignmentPercentLabel.ForeColor = ColorTranslator.FromHtml("#FFFFFF")
+            DetailLabelTwelve.ForeColor = ColorTranslator.FromHtml("#FFFFFF")
             AssignmentDoneCheck.BackColor = ColorTranslator.FromHtml("#FFFFFF")
-            AssignmentDoneLabel.BackColor = ColorTranslator.FromHtml("#FFFFFF")
+            DetailLabelSeventeen.BackColor = ColorTranslator.FromHtml("#FFFFFF")
         End If
 
         UpdateTimeLeft()
@@ -311,55 +311,55 @@ StoreResult:             ReminderTimeItem.EditValue = entry
         End If
 
         ' General
-        Dim i As Integer  ' For loop controls
-        Dim value As Object, parts() As String
+        Dim bb As Integer  ' For loop controls
+        Dim sa As Object, c() As String
 
-        value = DurationComboBox.EditValue
+        sa = DurationComboBox.EditValue
         ' Empty text, or text longer than eight characters, is rejected as "0".
-        If value = "" Or Len(value) > 8 Then value = "0"
+        If sa = "" Or Len(sa) > 8 Then sa = "0"
 
         ' Allow only digits, colons and spaces
-        For i = 1 To Len(value)
+        For bb = 1 To Len(sa)
             ' Character code 58 is the colon, so only digits, colons and spaces pass.
-            If Not Mid(value, i, 1) = " " And (Asc(Mid(value, i, 1)) < 48 Or Asc(Mid(value, i, 1)) > 58) Then
-                value = "0"
+            If Not Mid(sa, bb, 1) = " " And (Asc(Mid(sa, bb, 1)) < 48 Or Asc(Mid(sa, bb, 1)) > 58) Then
+                sa = "0"
                 Exit For
             End If
         Next
 
         ' Separate hours and minutes
-        parts = Split(value, ":", 2)
-        ' Without a colon there are no separate hours and minutes, so the whole value becomes "0".
-        If UBound(parts) < 1 Then
-            value = "0"
+        c = Split(sa, ":", 2)
+        ' Without a colon there are no separate hours and minutes, so the whole sa becomes "0".
+        If UBound(c) < 1 Then
+            sa = "0"
 
         Else
 
             ' Trim
-            parts(0) = Trim(parts(0))
-            parts(1) = Trim(parts(1))
+            c(0) = Trim(c(0))
+            c(1) = Trim(c(1))
 
             ' Two digit hour
-            If parts(0) = "" Or Not IsNumeric(parts(0)) Then parts(0) = "0"
+            If c(0) = "" Or Not IsNumeric(c(0)) Then c(0) = "0"
             ' The string is compared as a number, so "120" hours is clamped to 99.
-            If parts(0) > 99 Then parts(0) = 99
+            If c(0) > 99 Then c(0) = 99
 
             ' Two digit minute
-            If parts(1) = "" Or Not IsNumeric(parts(1)) Then parts(1) = "00"
-            If parts(1) > 59 Then parts(1) = "59"
+            If c(1) = "" Or Not IsNumeric(c(1)) Then c(1) = "00"
+            If c(1) > 59 Then c(1) = "59"
 
             ' A zero duration is raised to one minute, so "0:00" becomes "00:01".
-            If parts(0) = 0 And parts(1) = 0 Then parts(1) = "1"
+            If c(0) = 0 And c(1) = 0 Then c(1) = "1"
 
             ' Combine
-            value = Strings.Right("0" & parts(0), 2) & ":" & Strings.Right("0" & parts(1), 2)
+            sa = Strings.Right("0" & c(0), 2) & ":" & Strings.Right("0" & c(1), 2)
 
         End If
 
         ' Guards against the SelectedIndexChanged, Spin or Validating events that the write below
         ' may raise.
         _isUpdating = True
-        DurationComboBox.EditValue = value
+        DurationComboBox.EditValue = sa
         UpdateTimeLeft()
         _isUpdating = False
 

@@ -85,7 +85,7 @@ Partial Public NotInheritable Class FormAppointments
         ' Blank input is allowed. It skips both the write-back and the message, but still reaches
         ' UpdateGrade.
         If itemval = "" Then
-            GoTo Finish
+            GoTo bitklar
         ElseIf Not IsNumeric(itemval) Then
             itemval = ""
             _ValueOutOfRange = True
@@ -104,10 +104,10 @@ Partial Public NotInheritable Class FormAppointments
             MsgBox(_MessageToUser, _MsgBoxStyle, _Title)
             ' On rejection the user is told, and focus returns to the cleared editor.
             PointsEarnedEdit.Focus()
-            GoTo Finish
+            GoTo bitklar
         End If
 
-Finish:
+bitklar:
 
         UpdateGrade()
 
@@ -147,7 +147,7 @@ Finish:
         Dim itemval As Object = Trim(PointsPossibleEdit.EditValue)
 
         If itemval = "" Then
-            GoTo Finish
+            GoTo bitklar
         ElseIf Not IsNumeric(itemval) Then
             itemval = ""
             _ValueOutOfRange = True
@@ -163,10 +163,10 @@ Finish:
         If _ValueOutOfRange Then
             MsgBox(_MessageToUser, _MsgBoxStyle, _Title)
             PointsPossibleEdit.Focus()
-            GoTo Finish
+            GoTo bitklar
         End If
 
-Finish:
+bitklar:
 
         UpdateGrade()
 
@@ -185,28 +185,28 @@ Finish:
 
         ' Five-level labels. They reappear at positions 1, 4, 7, 10 and 12 of the thirteen-level
         ' list below.
-        Dim _FiveLevelGrades() As String = _
+        Dim _GradeSystem() As String = _
             {ResourceStrings.GetString(24167), ResourceStrings.GetString(35910), ResourceStrings.GetString(35913), ResourceStrings.GetString(26365), ResourceStrings.GetString(35916)}
-        Dim _ThirteenLevelGrades() As String = _
+        Dim _GradeArr() As String = _
             {ResourceStrings.GetString(35919), ResourceStrings.GetString(24167), ResourceStrings.GetString(35924), ResourceStrings.GetString(35929), ResourceStrings.GetString(35910), ResourceStrings.GetString(35934), ResourceStrings.GetString(35939), ResourceStrings.GetString(35913), ResourceStrings.GetString(35944), ResourceStrings.GetString(35949), ResourceStrings.GetString(26365), ResourceStrings.GetString(35954), ResourceStrings.GetString(35916)}
 
         If IsNumeric(PointsEarnedEdit.EditValue) And IsNumeric(PointsPossibleEdit.EditValue) Then
             ' The string value is converted to Boolean, so a possible-points value of 0 takes the
             ' Else branch and no division by zero occurs.
             If PointsPossibleEdit.EditValue Then
-                Dim selectedClass As New ClassSelection
+                Dim b As New ClassSelection
                 ' For example, 45 earned out of 50 possible gives 90.
                 Dim _Result = PointsEarnedEdit.EditValue / PointsPossibleEdit.EditValue * 100
                 ' Uses the same resource suffix that UpdateTimeLeft strips from AssignmentPercentCombo.
                 GradePercentEdit.EditValue = Format(_Result, ResourceStrings.GetString(35959)) & ResourceStrings.GetString(35657)
-                selectedClass.ClassId = ClassComboBox.Value
+                b.ClassId = ClassComboBox.Value
 
                 Dim db As New DataClassStudyMinderDataContext(AppConfig.Settings.studyminder_dataConnectionString)
                 ' Reads the Notes of the class whose ID matches the chosen combo value. The data
                 ' context is disposed as soon as the value is copied, or when the query fails.
                 Dim _NotesStr As String = Nothing
                 Try
-                    Dim cls = (From c In db.Classes Where c.ID = selectedClass.ClassId Select c).FirstOrDefault
+                    Dim cls = (From c In db.Classes Where c.ID = b.ClassId Select c).FirstOrDefault
                     If cls IsNot Nothing Then
                         _NotesStr = cls.Notes
                     End If
@@ -222,67 +222,67 @@ Finish:
                 Dim _GradingStr = Split(_NotesStr, ResourceStrings.GetString(35969))
                 ' Only the first segment of the notes is used. It is split into threshold strings,
                 ' which are compared with the Double result through implicit conversion.
-                Dim _GradeThresholds() As String = Split(_GradingStr(0), ResourceStrings.GetString(35972))
+                Dim _GradePercentage() As String = Split(_GradingStr(0), ResourceStrings.GetString(35972))
 
                 ' Seven or more thresholds select the thirteen-level scale, which reads thresholds
                 ' 0 to 11. Fewer thresholds select the five-level scale, which reads 0 to 3.
                 ' Thresholds must run from highest to lowest, because the first one met wins. For
-                ' example, with 90, 80, 70 and 60, a result of 85 gives _FiveLevelGrades(1).
-                If UBound(_GradeThresholds) > 5 Then
-                    If _Result >= _GradeThresholds(0) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(0)
-                    ElseIf _Result >= _GradeThresholds(1) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(1)
-                    ElseIf _Result >= _GradeThresholds(2) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(2)
-                    ElseIf _Result >= _GradeThresholds(3) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(3)
-                    ElseIf _Result >= _GradeThresholds(4) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(4)
-                    ElseIf _Result >= _GradeThresholds(5) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(5)
-                    ElseIf _Result >= _GradeThresholds(6) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(6)
-                    ElseIf _Result >= _GradeThresholds(7) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(7)
-                    ElseIf _Result >= _GradeThresholds(8) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(8)
-                    ElseIf _Result >= _GradeThresholds(9) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(9)
-                    ElseIf _Result >= _GradeThresholds(10) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(10)
-                    ElseIf _Result >= _GradeThresholds(11) Then
-                        GradeEdit.EditValue = _ThirteenLevelGrades(11)
+                ' example, with 90, 80, 70 and 60, a result of 85 gives _GradeSystem(1).
+                If UBound(_GradePercentage) > 5 Then
+                    If _Result >= _GradePercentage(0) Then
+                        GradeEdit.EditValue = _GradeArr(0)
+                    ElseIf _Result >= _GradePercentage(1) Then
+                        GradeEdit.EditValue = _GradeArr(1)
+                    ElseIf _Result >= _GradePercentage(2) Then
+                        GradeEdit.EditValue = _GradeArr(2)
+                    ElseIf _Result >= _GradePercentage(3) Then
+                        GradeEdit.EditValue = _GradeArr(3)
+                    ElseIf _Result >= _GradePercentage(4) Then
+                        GradeEdit.EditValue = _GradeArr(4)
+                    ElseIf _Result >= _GradePercentage(5) Then
+                        GradeEdit.EditValue = _GradeArr(5)
+                    ElseIf _Result >= _GradePercentage(6) Then
+                        GradeEdit.EditValue = _GradeArr(6)
+                    ElseIf _Result >= _GradePercentage(7) Then
+                        GradeEdit.EditValue = _GradeArr(7)
+                    ElseIf _Result >= _GradePercentage(8) Then
+                        GradeEdit.EditValue = _GradeArr(8)
+                    ElseIf _Result >= _GradePercentage(9) Then
+                        GradeEdit.EditValue = _GradeArr(9)
+                    ElseIf _Result >= _GradePercentage(10) Then
+                        GradeEdit.EditValue = _GradeArr(10)
+                    ElseIf _Result >= _GradePercentage(11) Then
+                        GradeEdit.EditValue = _GradeArr(11)
                     Else
-                        GradeEdit.EditValue = _ThirteenLevelGrades(12)
+                        GradeEdit.EditValue = _GradeArr(12)
                     End If
                 Else
-                    If _Result >= _GradeThresholds(0) Then
-                        GradeEdit.EditValue = _FiveLevelGrades(0)
-                    ElseIf _Result >= _GradeThresholds(1) Then
-                        GradeEdit.EditValue = _FiveLevelGrades(1)
-                    ElseIf _Result >= _GradeThresholds(2) Then
-                        GradeEdit.EditValue = _FiveLevelGrades(2)
-                    ElseIf _Result >= _GradeThresholds(3) Then
-                        GradeEdit.EditValue = _FiveLevelGrades(3)
+                    If _Result >= _GradePercentage(0) Then
+                        GradeEdit.EditValue = _GradeSystem(0)
+                    ElseIf _Result >= _GradePercentage(1) Then
+                        GradeEdit.EditValue = _GradeSystem(1)
+                    ElseIf _Result >= _GradePercentage(2) Then
+                        GradeEdit.EditValue = _GradeSystem(2)
+                    ElseIf _Result >= _GradePercentage(3) Then
+                        GradeEdit.EditValue = _GradeSystem(3)
                     Else
-                        GradeEdit.EditValue = _FiveLevelGrades(4)
+                        GradeEdit.EditValue = _GradeSystem(4)
                     End If
                 End If
-                ' Once a grade is shown, both detail labels take PointsEarnedLabel's colour.
-                GradeLabel.ForeColor = PointsEarnedLabel.ForeColor
-                GradePercentLabel.ForeColor = PointsEarnedLabel.ForeColor
+                ' Once a grade is shown, both detail labels take DetailLabelFourteen's colour.
+                DetailLabelNine.ForeColor = DetailLabelFourteen.ForeColor
+                DetailLabelThirteen.ForeColor = DetailLabelFourteen.ForeColor
             Else
                 GradePercentEdit.EditValue = ""
                 GradeEdit.EditValue = ""
-                GradePercentLabel.ForeColor = Color.DarkGray
-                GradeLabel.ForeColor = Color.DarkGray
+                DetailLabelThirteen.ForeColor = Color.DarkGray
+                DetailLabelNine.ForeColor = Color.DarkGray
             End If
         Else
             GradePercentEdit.EditValue = ""
             GradeEdit.EditValue = ""
-            GradePercentLabel.ForeColor = Color.DarkGray
-            GradeLabel.ForeColor = Color.DarkGray
+            DetailLabelThirteen.ForeColor = Color.DarkGray
+            DetailLabelNine.ForeColor = Color.DarkGray
         End If
 
     End Sub

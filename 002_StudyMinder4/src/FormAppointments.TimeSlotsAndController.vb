@@ -5,11 +5,11 @@ Partial Public NotInheritable Class FormAppointments
 
     ''' <summary>
     ''' Rebuilds EndTimeCombo's items as 96 entries, four per hour across 24 hours, each 15 minutes
-    ''' after the one before, starting at StartTimeCombo's time. With withOffsets True, each entry also gets
-    ''' resource 37152 and an offset label after the time. With withOffsets False it holds only the time and
+    ''' after the one before, starting at StartTimeCombo's time. With any True, each entry also gets
+    ''' resource 37152 and an offset label after the time. With any False it holds only the time and
     ''' its marker. Example: a start of 9:10 gives 9:10, 9:25, 9:40, 9:55, then 10:10 and so on.
     ''' </summary>
-    Private Sub PopulateTimeSlots(ByVal withOffsets As Boolean)
+    Private Sub PopulateTimeSlots(ByVal any As Boolean)
         ' StartTimeCombo.EditValue must convert to a Date. CDate throws otherwise, and that happens
         ' before the old items are cleared.
         Dim localHour = CDate(StartTimeCombo.EditValue).Hour
@@ -106,7 +106,7 @@ Partial Public NotInheritable Class FormAppointments
                         End If
                         ' Every offset label begins with resource 37074, which is what lets
                         ' CommitTimeSlot split the label off again.
-                        If (withOffsets) Then
+                        If (any) Then
                             .Add(CStr(internalHour) & ResourceStrings.GetString(35660) & internalString & ResourceStrings.GetString(35639) & internalInput & ResourceStrings.GetString(37152) & offsetString)
                         Else
                             .Add(CStr(internalHour) & ResourceStrings.GetString(35660) & internalString & ResourceStrings.GetString(35639) & internalInput)

@@ -187,9 +187,9 @@ Partial Public NotInheritable Class FormAppointments
     End Sub
 
     ''' <summary>
-    ''' Shows or hides OverdueLabel as a past-due warning for the current item. The warning text
+    ''' Shows or hides DetailLabelTen as a past-due warning for the current item. The warning text
     ''' is wrapped between two resource strings, and its colours are swapped relative to
-    ''' SubjectLabel so it stands out.
+    ''' DetailLabelFour so it stands out.
     ''' </summary>
     Private Sub UpdateOverdueLabel()
         Dim text As String
@@ -204,22 +204,22 @@ Partial Public NotInheritable Class FormAppointments
         End If
         ' A Kind 4 item without a due date is never flagged, whatever its end time.
         If _appointmentController.Kind = TaskKindType.Personal_Tasks And HasDueDateCheck.Checked = False Then
-            OverdueLabel.Visible = False
+            DetailLabelTen.Visible = False
         Else
             ' The difference is positive once the controller's End lies before the current time.
             ' For example, an End of 10:00 checked at 10:30 gives 30, so the label shows. An End
             ' of 11:00 checked at 10:30 gives a negative value, so the label is hidden.
             Dim diff As Double = DateDiff(DateInterval.Minute, _appointmentController.End, Now)
             If diff > 0 Then
-                OverdueLabel.Visible = True
-                ' The label's background takes SubjectLabel's text colour, and its text takes
+                DetailLabelTen.Visible = True
+                ' The label's background takes DetailLabelFour's text colour, and its text takes
                 ' the inverse of that colour. The result reads as an inverted-colour badge beside
                 ' the normal labels.
-                OverdueLabel.BackColor = SubjectLabel.ForeColor
-                OverdueLabel.ForeColor = InvertForeColor(SubjectLabel.ForeColor)
-                OverdueLabel.Text = App.ResourceStrings.GetString(35441) + text + App.ResourceStrings.GetString(35460)
+                DetailLabelTen.BackColor = DetailLabelFour.ForeColor
+                DetailLabelTen.ForeColor = InvertForeColor(DetailLabelFour.ForeColor)
+                DetailLabelTen.Text = App.ResourceStrings.GetString(35441) + text + App.ResourceStrings.GetString(35460)
             Else
-                OverdueLabel.Visible = False
+                DetailLabelTen.Visible = False
             End If
         End If
 

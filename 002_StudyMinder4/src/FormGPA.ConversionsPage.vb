@@ -68,10 +68,10 @@ Partial Public NotInheritable Class FormGPA
     ''' whether to load the newly picked course or restore the previous one.
     ''' </summary>
     Private Sub ConfirmSelectionChange()
-        ' _conversionsUpdating marks a change this form made in code. The handler raised by that change clears
+        ' _isDirty marks a change this form made in code. The handler raised by that change clears
         ' the flag and returns, so it does not prompt or reload a second time.
-        If _conversionsUpdating Then
-            _conversionsUpdating = False
+        If _isDirty Then
+            _isDirty = False
             Exit Sub
         End If
         ' Any spin editor edit sets ConversionsChanged, so unsaved values trigger a Yes/No/Cancel
@@ -82,10 +82,10 @@ Partial Public NotInheritable Class FormGPA
             ' accepted here. Setting SelectedIndex re-enters this method, and the raised flag
             ' turns that call into a no-op.
             If msgresult <> Windows.Forms.DialogResult.Yes Then
-                _conversionsUpdating = True
+                _isDirty = True
                 ConversionsClassComboBox.SelectedIndex = _conversionsComboIndex
                 ' Clears the flag here as well, whether or not the revert raised the event.
-                _conversionsUpdating = False
+                _isDirty = False
                 Exit Sub
             End If
         End If
@@ -100,11 +100,11 @@ Partial Public NotInheritable Class FormGPA
     End Sub
     ''' <summary>
     ''' Fires when the scale checkbox changes, whether the user clicked it or code set it. Changes
-    ''' made in code are skipped through _conversionsUpdating.
+    ''' made in code are skipped through _isDirty.
     ''' </summary>
-    Private Sub OnConversionsPlusMinusChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ConversionsPlusMinusCheck.CheckedChanged
-        If _conversionsUpdating Then
-            _conversionsUpdating = False
+    Private Sub OnConversionsPlusMinusChanged(ByVal sender As Object, ByVal e As EventArgs) Handles IncludeWeightedCheck.CheckedChanged
+        If _isDirty Then
+            _isDirty = False
             Exit Sub
         End If
         ApplyConversionsPlusMinus()
@@ -191,16 +191,16 @@ Partial Public NotInheritable Class FormGPA
     Private Sub ApplyConversionsPlusMinus()
         If ConversionsChanged Then
             Dim msgresult = MessageBox.Show(App.ResourceStrings.GetString(50647), App.ResourceStrings.GetString(50867), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
-            ' On refusal the checkbox is flipped back to its previous state under the _conversionsUpdating
+            ' On refusal the checkbox is flipped back to its previous state under the _isDirty
             ' guard, so the nested CheckedChanged returns at once and nothing is reloaded.
             If msgresult <> Windows.Forms.DialogResult.Yes Then
-                _conversionsUpdating = True
-                If ConversionsPlusMinusCheck.Checked Then
-                    ConversionsPlusMinusCheck.Checked = False
+                _isDirty = True
+                If IncludeWeightedCheck.Checked Then
+                    IncludeWeightedCheck.Checked = False
                 Else
-                    ConversionsPlusMinusCheck.Checked = True
+                    IncludeWeightedCheck.Checked = True
                 End If
-                _conversionsUpdating = False
+                _isDirty = False
                 Exit Sub
             End If
         End If
@@ -209,24 +209,24 @@ Partial Public NotInheritable Class FormGPA
         ' matches, nothing is loaded and _conversionsClassIndex keeps its old value.
         For i = 1 To ClassNames.Count
             If ConversionsClassComboBox.Text = ClassNames(i) Then
-                Dim scaleText, scaleParts() As String
+                Dim fVar, fContent() As String
                 _conversionsClassIndex = i
                 ' Courses without stored grade data fall back to strNoGPAvalue from the session
                 ' options.
                 If App.MyShortcuts.AppSession.AppOptions.HasGradeData(CStr(GradeTexts(_conversionsClassIndex))) Then
-                    scaleText = CStr(GradeTexts(_conversionsClassIndex))
+                    fVar = CStr(GradeTexts(_conversionsClassIndex))
                 Else
-                    scaleText = App.MyShortcuts.AppSession.AppOptions.strNoGPAvalue
+                    fVar = App.MyShortcuts.AppSession.AppOptions.strNoGPAvalue
                 End If
                 ' Only the segment before the first 35969 separator is used. It is split again on
                 ' the 35972 separator into one entry per grade value.
-                scaleParts = Split(scaleText, App.ResourceStrings.GetString(35969))
-                Dim cutoffs() As String = Split(scaleParts(0), App.ResourceStrings.GetString(35972))
+                fContent = Split(fVar, App.ResourceStrings.GetString(35969))
+                Dim fStudent() As String = Split(fContent(0), App.ResourceStrings.GetString(35972))
                 ' Worked example with the box ticked: thirteen stored values give UBound 12, so
                 ' the stored extended set is reloaded. Five values give UBound 4, so
                 ' ShowFullGradeSet is called instead.
-                If ConversionsPlusMinusCheck.Checked Then
-                    If UBound(cutoffs, 1) > 5 Then
+                If IncludeWeightedCheck.Checked Then
+                    If UBound(fStudent, 1) > 5 Then
                         ShowClassCutoffs()
                     Else
                         ShowFullGradeSet()
@@ -234,7 +234,7 @@ Partial Public NotInheritable Class FormGPA
                 Else
                     ' With the box unticked, a stored set of at most six values (UBound below 6)
                     ' is reloaded as it is, while a longer one goes to ShowShortGradeSet.
-                    If UBound(cutoffs, 1) < 6 Then
+                    If UBound(fStudent, 1) < 6 Then
                         ShowClassCutoffs()
                     Else
                         ShowShortGradeSet()
@@ -261,52 +261,52 @@ Partial Public NotInheritable Class FormGPA
     ''' </summary>
     Private Sub ShowClassCutoffs()
         'Figure out what kind of format
-        Dim scaleText, scaleParts() As String
+        Dim fVar, fContent() As String
         If App.MyShortcuts.AppSession.AppOptions.HasGradeData(CStr(GradeTexts(_conversionsClassIndex))) Then
-            scaleText = CStr(GradeTexts(_conversionsClassIndex))
+            fVar = CStr(GradeTexts(_conversionsClassIndex))
         Else
-            scaleText = App.MyShortcuts.AppSession.AppOptions.strNoGPAvalue
+            fVar = App.MyShortcuts.AppSession.AppOptions.strNoGPAvalue
         End If
-        scaleParts = Split(scaleText, App.ResourceStrings.GetString(35969))
-        Dim cutoffs() As String = Split(scaleParts(0), App.ResourceStrings.GetString(35972))
+        fContent = Split(fVar, App.ResourceStrings.GetString(35969))
+        Dim fStudent() As String = Split(fContent(0), App.ResourceStrings.GetString(35972))
         ' An upper bound above 5 means seven or more values and selects the extended layout; this
-        ' branch reads cutoffs(0) through cutoffs(12).
-        If UBound(cutoffs, 1) > 5 Then
-            ' The checkbox is set under the _conversionsUpdating guard, so OnConversionsPlusMinusChanged neither
+        ' branch reads fStudent(0) through fStudent(12).
+        If UBound(fStudent, 1) > 5 Then
+            ' The checkbox is set under the _isDirty guard, so OnConversionsPlusMinusChanged neither
             ' prompts nor calls back into this method.
-            _conversionsUpdating = True
-            ConversionsPlusMinusCheck.Checked = True
-            _conversionsUpdating = False
+            _isDirty = True
+            IncludeWeightedCheck.Checked = True
+            _isDirty = False
             ' Each label is a resource prefix plus the letter from LongGradeLetters at the same
             ' position as the value placed in the editor beside it. Each string field is assigned
             ' straight to Value, relying on VB's conversion to a number.
             CutoffLabel1.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(0)
-            CutoffSpin1.Value = cutoffs(0)
+            CutoffSpin1.Value = fStudent(0)
             CutoffLabel2.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(1)
-            CutoffSpin2.Value = cutoffs(1)
+            CutoffSpin2.Value = fStudent(1)
             CutoffLabel3.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(2)
-            CutoffSpin3.Value = cutoffs(2)
+            CutoffSpin3.Value = fStudent(2)
             CutoffLabel4.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(3)
-            CutoffSpin4.Value = cutoffs(3)
+            CutoffSpin4.Value = fStudent(3)
             CutoffLabel5.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(4)
-            CutoffSpin5.Value = cutoffs(4)
+            CutoffSpin5.Value = fStudent(4)
 
             CutoffLabel6.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(5)
-            CutoffSpin6.Value = cutoffs(5)
+            CutoffSpin6.Value = fStudent(5)
             CutoffLabel7.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(6)
-            CutoffSpin7.Value = cutoffs(6)
+            CutoffSpin7.Value = fStudent(6)
             CutoffLabel8.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(7)
-            CutoffSpin8.Value = cutoffs(7)
+            CutoffSpin8.Value = fStudent(7)
             CutoffLabel9.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(8)
-            CutoffSpin9.Value = cutoffs(8)
+            CutoffSpin9.Value = fStudent(8)
             CutoffLabel10.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(9)
-            CutoffSpin10.Value = cutoffs(9)
+            CutoffSpin10.Value = fStudent(9)
             CutoffLabel11.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(10)
-            CutoffSpin11.Value = cutoffs(10)
+            CutoffSpin11.Value = fStudent(10)
             CutoffLabel12.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(11)
-            CutoffSpin12.Value = cutoffs(11)
+            CutoffSpin12.Value = fStudent(11)
             CutoffLabel13.Text = App.ResourceStrings.GetString(50892) & LongGradeLetters(12)
-            CutoffSpin13.Value = cutoffs(12)
+            CutoffSpin13.Value = fStudent(12)
 
             ' The eight extended-scale label and editor pairs are shown only in this branch.
             CutoffLabel6.Visible = True
@@ -327,21 +327,21 @@ Partial Public NotInheritable Class FormGPA
             CutoffSpin13.Visible = True
 
         Else
-            ' Short layout: only cutoffs(0) to cutoffs(4) are read, with labels taken from
+            ' Short layout: only fStudent(0) to fStudent(4) are read, with labels taken from
             ' ShortGradeLetters.
-            _conversionsUpdating = True
-            ConversionsPlusMinusCheck.Checked = False
-            _conversionsUpdating = False
+            _isDirty = True
+            IncludeWeightedCheck.Checked = False
+            _isDirty = False
             CutoffLabel1.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(0)
-            CutoffSpin1.Value = cutoffs(0)
+            CutoffSpin1.Value = fStudent(0)
             CutoffLabel2.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(1)
-            CutoffSpin2.Value = cutoffs(1)
+            CutoffSpin2.Value = fStudent(1)
             CutoffLabel3.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(2)
-            CutoffSpin3.Value = cutoffs(2)
+            CutoffSpin3.Value = fStudent(2)
             CutoffLabel4.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(3)
-            CutoffSpin4.Value = cutoffs(3)
+            CutoffSpin4.Value = fStudent(3)
             CutoffLabel5.Text = App.ResourceStrings.GetString(50892) & ShortGradeLetters(4)
-            CutoffSpin5.Value = cutoffs(4)
+            CutoffSpin5.Value = fStudent(4)
 
             ' Hides the extended pairs; their editors keep whatever values they last held.
             CutoffLabel6.Visible = False

@@ -22,10 +22,10 @@ Partial Class FormGPA
     Friend WithEvents WeightsTabPage As DevExpress.XtraTab.XtraTabPage
     Friend WithEvents ScaleLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents ConversionsClassComboBox As DevExpress.XtraEditors.ComboBoxEdit
-    Friend WithEvents ConversionsPlusMinusCheck As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents IncludeWeightedCheck As DevExpress.XtraEditors.CheckEdit
     Friend WithEvents YearLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents WeightsClassComboBox As DevExpress.XtraEditors.ComboBoxEdit
-    Friend WithEvents WeightsPlusMinusCheck As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents DetailedCheck As DevExpress.XtraEditors.CheckEdit
     Friend WithEvents AverageLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents CumulativeLabel As DevExpress.XtraEditors.LabelControl
     Friend WithEvents GradePointLabel13 As DevExpress.XtraEditors.LabelControl

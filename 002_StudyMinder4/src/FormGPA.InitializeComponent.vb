@@ -21,7 +21,7 @@ Partial Public NotInheritable Class FormGPA
         Me.GpaLabel = New DevExpress.XtraEditors.LabelControl()
         Me.AverageBox = New DevExpress.XtraEditors.TextEdit()
         Me.ConversionsClassComboBox = New DevExpress.XtraEditors.ComboBoxEdit()
-        Me.ConversionsPlusMinusCheck = New DevExpress.XtraEditors.CheckEdit()
+        Me.IncludeWeightedCheck = New DevExpress.XtraEditors.CheckEdit()
         Me.ConversionsHelpLabel = New DevExpress.XtraEditors.LabelControl()
         Me.CutoffLabel1 = New DevExpress.XtraEditors.LabelControl()
         Me.CutoffSpin1 = New DevExpress.XtraEditors.SpinEdit()
@@ -52,7 +52,7 @@ Partial Public NotInheritable Class FormGPA
         Me.SaveConversionsButton = New DevExpress.XtraEditors.SimpleButton()
         Me.ConversionsDefaultsButton = New DevExpress.XtraEditors.SimpleButton()
         Me.WeightsClassComboBox = New DevExpress.XtraEditors.ComboBoxEdit()
-        Me.WeightsPlusMinusCheck = New DevExpress.XtraEditors.CheckEdit()
+        Me.DetailedCheck = New DevExpress.XtraEditors.CheckEdit()
         Me.WeightsHelpLabel = New DevExpress.XtraEditors.LabelControl()
         Me.GradePointLabel1 = New DevExpress.XtraEditors.LabelControl()
         Me.GradePointSpin1 = New DevExpress.XtraEditors.SpinEdit()
@@ -143,7 +143,7 @@ Partial Public NotInheritable Class FormGPA
         'ConversionsTabPage
         '
         Me.ConversionsTabPage.Controls.Add(Me.ConversionsClassComboBox)
-        Me.ConversionsTabPage.Controls.Add(Me.ConversionsPlusMinusCheck)
+        Me.ConversionsTabPage.Controls.Add(Me.IncludeWeightedCheck)
         Me.ConversionsTabPage.Controls.Add(Me.ConversionsHelpLabel)
         Me.ConversionsTabPage.Controls.Add(Me.CutoffLabel1)
         Me.ConversionsTabPage.Controls.Add(Me.CutoffSpin1)
@@ -179,10 +179,10 @@ Partial Public NotInheritable Class FormGPA
         Me.ConversionsClassComboBox.Name = "CourseComboBox"
         Me.ConversionsClassComboBox.Size = New System.Drawing.Size(200, 20)
         Me.ConversionsClassComboBox.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
-        Me.ConversionsPlusMinusCheck.Location = New System.Drawing.Point(225, 12)
-        Me.ConversionsPlusMinusCheck.Name = "IncludeWeightedCheck"
-        Me.ConversionsPlusMinusCheck.Size = New System.Drawing.Size(180, 20)
-        Me.ConversionsPlusMinusCheck.Text = "Plus and minus grades"
+        Me.IncludeWeightedCheck.Location = New System.Drawing.Point(225, 12)
+        Me.IncludeWeightedCheck.Name = "IncludeWeightedCheck"
+        Me.IncludeWeightedCheck.Size = New System.Drawing.Size(180, 20)
+        Me.IncludeWeightedCheck.Text = "Plus and minus grades"
         Me.ConversionsHelpLabel.Location = New System.Drawing.Point(440, 12)
         Me.ConversionsHelpLabel.Name = "HintLabel"
         Me.ConversionsHelpLabel.Size = New System.Drawing.Size(20, 13)
@@ -277,7 +277,7 @@ Partial Public NotInheritable Class FormGPA
         'WeightsTabPage
         '
         Me.WeightsTabPage.Controls.Add(Me.WeightsClassComboBox)
-        Me.WeightsTabPage.Controls.Add(Me.WeightsPlusMinusCheck)
+        Me.WeightsTabPage.Controls.Add(Me.DetailedCheck)
         Me.WeightsTabPage.Controls.Add(Me.WeightsHelpLabel)
         Me.WeightsTabPage.Controls.Add(Me.GradePointLabel1)
         Me.WeightsTabPage.Controls.Add(Me.GradePointSpin1)
@@ -313,10 +313,10 @@ Partial Public NotInheritable Class FormGPA
         Me.WeightsClassComboBox.Name = "CourseCodeComboBox"
         Me.WeightsClassComboBox.Size = New System.Drawing.Size(200, 20)
         Me.WeightsClassComboBox.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
-        Me.WeightsPlusMinusCheck.Location = New System.Drawing.Point(225, 12)
-        Me.WeightsPlusMinusCheck.Name = "DetailedCheck"
-        Me.WeightsPlusMinusCheck.Size = New System.Drawing.Size(180, 20)
-        Me.WeightsPlusMinusCheck.Text = "Plus and minus grades"
+        Me.DetailedCheck.Location = New System.Drawing.Point(225, 12)
+        Me.DetailedCheck.Name = "DetailedCheck"
+        Me.DetailedCheck.Size = New System.Drawing.Size(180, 20)
+        Me.DetailedCheck.Text = "Plus and minus grades"
         Me.WeightsHelpLabel.Location = New System.Drawing.Point(440, 12)
         Me.WeightsHelpLabel.Name = "InfoLabel"
         Me.WeightsHelpLabel.Size = New System.Drawing.Size(20, 13)

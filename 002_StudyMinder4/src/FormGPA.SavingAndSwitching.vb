@@ -39,7 +39,7 @@ Partial Public NotInheritable Class FormGPA
                 ' The checkbox chooses the layout: thirteen values when checked, five when not.
                 ' The save handler reads the same checkbox, so it writes as many values as are
                 ' shown.
-                If ConversionsPlusMinusCheck.Checked Then 'thirteen values (plus and minus grades)
+                If IncludeWeightedCheck.Checked Then 'thirteen values (plus and minus grades)
                     ShowFullGradeSet()
                 Else
                     ShowShortGradeSet() 'five values
@@ -60,26 +60,26 @@ Partial Public NotInheritable Class FormGPA
     ''' </summary>
     Private Sub ShowShortGradeSet()
 
-        'displays the marks for a truegrades
-        Dim recordParts(), marks() As String
-        Dim record As String = "studiesmark"
+        'displays the str6 for a truegrades
+        Dim str4(), str6() As String
+        Dim strX As String = "studiesmark"
         ' Keeps only the part before the first "||". For example, "80##75##90##60##85||notes.txt"
-        ' gives "80##75##90##60##85", and the split on "##" then gives marks(0) = "80" through
-        ' marks(4) = "85".
-        recordParts = Split(record, "||")
-        marks = Split(recordParts(0), "##")
+        ' gives "80##75##90##60##85", and the split on "##" then gives str6(0) = "80" through
+        ' str6(4) = "85".
+        str4 = Split(strX, "||")
+        str6 = Split(str4(0), "##")
 
         'first set
         CutoffLabel1.Text = "groupname0" & ShortGradeLetters(0)
-        CutoffSpin1.Value = CDec(marks(0))
+        CutoffSpin1.Value = CDec(str6(0))
         CutoffLabel2.Text = "groupname0" & ShortGradeLetters(1)
-        CutoffSpin2.Value = CDec(marks(1))
+        CutoffSpin2.Value = CDec(str6(1))
         CutoffLabel3.Text = "groupname0" & ShortGradeLetters(2)
-        CutoffSpin3.Value = CDec(marks(2))
+        CutoffSpin3.Value = CDec(str6(2))
         CutoffLabel4.Text = "groupname0" & ShortGradeLetters(3)
-        CutoffSpin4.Value = CDec(marks(3))
+        CutoffSpin4.Value = CDec(str6(3))
         CutoffLabel5.Text = "groupname0" & ShortGradeLetters(4)
-        CutoffSpin5.Value = CDec(marks(4))
+        CutoffSpin5.Value = CDec(str6(4))
 
         'second set - not used
         CutoffLabel6.Visible = False
@@ -107,41 +107,41 @@ Partial Public NotInheritable Class FormGPA
     ''' </summary>
     Private Sub ShowFullGradeSet()
 
-        'displays the marks for a subject's theoretical grades
-        Dim recordParts(), marks() As String
-        Dim record As String = "theoryproposedmark"
-        recordParts = Split(record, "||")
-        marks = Split(recordParts(0), "##")
+        'displays the str6 for a subject's theoretical grades
+        Dim str4(), str6() As String
+        Dim strX As String = "theoryproposedmark"
+        str4 = Split(strX, "||")
+        str6 = Split(str4(0), "##")
 
         'first set
         CutoffLabel1.Text = "groupname0" & LongGradeLetters(0)
-        CutoffSpin1.Value = CDec(marks(0))
+        CutoffSpin1.Value = CDec(str6(0))
         CutoffLabel2.Text = "groupname0" & LongGradeLetters(1)
-        CutoffSpin2.Value = CDec(marks(1))
+        CutoffSpin2.Value = CDec(str6(1))
         CutoffLabel3.Text = "groupname0" & LongGradeLetters(2)
-        CutoffSpin3.Value = CDec(marks(2))
+        CutoffSpin3.Value = CDec(str6(2))
         CutoffLabel4.Text = "groupname0" & LongGradeLetters(3)
-        CutoffSpin4.Value = CDec(marks(3))
+        CutoffSpin4.Value = CDec(str6(3))
         CutoffLabel5.Text = "groupname0" & LongGradeLetters(4)
-        CutoffSpin5.Value = CDec(marks(4))
+        CutoffSpin5.Value = CDec(str6(4))
 
         'second set
         CutoffLabel6.Text = "groupname0" & LongGradeLetters(5)
-        CutoffSpin6.Value = CDec(marks(5))
+        CutoffSpin6.Value = CDec(str6(5))
         CutoffLabel7.Text = "groupname0" & LongGradeLetters(6)
-        CutoffSpin7.Value = CDec(marks(6))
+        CutoffSpin7.Value = CDec(str6(6))
         CutoffLabel8.Text = "groupname0" & LongGradeLetters(7)
-        CutoffSpin8.Value = CDec(marks(7))
+        CutoffSpin8.Value = CDec(str6(7))
         CutoffLabel9.Text = "groupname0" & LongGradeLetters(8)
-        CutoffSpin9.Value = CDec(marks(8))
+        CutoffSpin9.Value = CDec(str6(8))
         CutoffLabel10.Text = "groupname0" & LongGradeLetters(9)
-        CutoffSpin10.Value = CDec(marks(9))
+        CutoffSpin10.Value = CDec(str6(9))
         CutoffLabel11.Text = "groupname0" & LongGradeLetters(10)
-        CutoffSpin11.Value = CDec(marks(10))
+        CutoffSpin11.Value = CDec(str6(10))
         CutoffLabel12.Text = "groupname0" & LongGradeLetters(11)
-        CutoffSpin12.Value = CDec(marks(11))
+        CutoffSpin12.Value = CDec(str6(11))
         CutoffLabel13.Text = "groupname0" & LongGradeLetters(12)
-        CutoffSpin13.Value = CDec(marks(12))
+        CutoffSpin13.Value = CDec(str6(12))
         ' Makes visible the second set that ShowShortGradeSet hides, so switching between the
         ' layouts always leaves the right editors showing.
         CutoffLabel6.Visible = True
@@ -171,35 +171,35 @@ Partial Public NotInheritable Class FormGPA
 
         'rebuild the cutoff part of the class's Notes from the editors and save it
         Dim gradeClass As [Class]
-        Dim newScale, pointsPart As String
-        Dim oldScaleParts(), oldScale As String
-        newScale = ""
-        pointsPart = ""
+        Dim achievestring, filename As String
+        Dim subelements(), strY As String
+        achievestring = ""
+        filename = ""
         ' Falls back to AppOptions.DefaultGradeText when the course has no stored text. Either way
         ' the text must contain "|", because element 1 after the split is kept as the grade-point part.
-        If AppOptions.HasValue(GradeTexts(_conversionsClassIndex)) Then oldScale = GradeTexts(_conversionsClassIndex) Else oldScale = AppOptions.DefaultGradeText
-        oldScaleParts = Split(oldScale, "|")
-        pointsPart = oldScaleParts(1)
+        If AppOptions.HasValue(GradeTexts(_conversionsClassIndex)) Then strY = GradeTexts(_conversionsClassIndex) Else strY = AppOptions.DefaultGradeText
+        subelements = Split(strY, "|")
+        filename = subelements(1)
         'Now save the achievements
-        newScale = newScale & CutoffSpin1.Value & "," 'will contain each of the chievements for this one
-        newScale = newScale & CutoffSpin2.Value & ","
-        newScale = newScale & CutoffSpin3.Value & ","
-        newScale = newScale & CutoffSpin4.Value & ","
-        newScale = newScale & CutoffSpin5.Value & ","
-        If ConversionsPlusMinusCheck.Checked = True Then 'thirteen values (plus and minus grades)
-            newScale = newScale & CutoffSpin6.Value & ","
-            newScale = newScale & CutoffSpin7.Value & ","
-            newScale = newScale & CutoffSpin8.Value & ","
-            newScale = newScale & CutoffSpin9.Value & ","
-            newScale = newScale & CutoffSpin10.Value & ","
-            newScale = newScale & CutoffSpin11.Value & ","
-            newScale = newScale & CutoffSpin12.Value & ","
-            newScale = newScale & CutoffSpin13.Value & ","
+        achievestring = achievestring & CutoffSpin1.Value & "," 'will contain each of the chievements for this one
+        achievestring = achievestring & CutoffSpin2.Value & ","
+        achievestring = achievestring & CutoffSpin3.Value & ","
+        achievestring = achievestring & CutoffSpin4.Value & ","
+        achievestring = achievestring & CutoffSpin5.Value & ","
+        If IncludeWeightedCheck.Checked = True Then 'thirteen values (plus and minus grades)
+            achievestring = achievestring & CutoffSpin6.Value & ","
+            achievestring = achievestring & CutoffSpin7.Value & ","
+            achievestring = achievestring & CutoffSpin8.Value & ","
+            achievestring = achievestring & CutoffSpin9.Value & ","
+            achievestring = achievestring & CutoffSpin10.Value & ","
+            achievestring = achievestring & CutoffSpin11.Value & ","
+            achievestring = achievestring & CutoffSpin12.Value & ","
+            achievestring = achievestring & CutoffSpin13.Value & ","
         End If
-        newScale = Microsoft.VisualBasic.Left(newScale, Len(newScale) - 1) 'removes the last character
-        newScale = newScale & "|" & pointsPart
+        achievestring = Microsoft.VisualBasic.Left(achievestring, Len(achievestring) - 1) 'removes the last character
+        achievestring = achievestring & "|" & filename
         'and save the collection of achievements first
-        GradeTexts.Add(newScale, , , _conversionsClassIndex) 'and replaces the updated achievement collection into the correct spot in the collection
+        GradeTexts.Add(achievestring, , , _conversionsClassIndex) 'and replaces the updated achievement collection into the correct spot in the collection
         GradeTexts.Remove(_conversionsClassIndex) 'removes the un-updated item
 
         'Then save them in the Notes column of the Classes table
@@ -248,8 +248,8 @@ Partial Public NotInheritable Class FormGPA
 
         ' code to change achievement information for each subject - to set the correct achievements for each year in each subject
         'the gpa for that subject follows
-        If _weightsUpdating = True Then 'in response to a programmatic change to the combo box index value
-            _weightsUpdating = False
+        If _isUpdating = True Then 'in response to a programmatic change to the combo box index value
+            _isUpdating = False
             Exit Sub
         End If
 
@@ -270,9 +270,9 @@ Partial Public NotInheritable Class FormGPA
                 If _weightsClassIndex > 0 Then OnSaveWeightsClick(SaveWeightsButton, EventArgs.Empty)
             Else
                 'they've chosen to not save, so overwrite the current page back to where it was before clicking
-                _weightsUpdating = True
+                _isUpdating = True
                 WeightsClassComboBox.SelectedIndex = _weightsComboIndex 'resets the referer back to its original value
-                _weightsUpdating = False
+                _isUpdating = False
                 Exit Sub
             End If
         End If
@@ -291,12 +291,12 @@ Partial Public NotInheritable Class FormGPA
 
     ''' <summary>
     ''' Reloads the current course when the grade mode is toggled by the user, and marks it changed.
-    ''' A programmatic toggle made with _weightsUpdating set is skipped once.
+    ''' A programmatic toggle made with _isUpdating set is skipped once.
     ''' </summary>
-    Private Sub OnWeightsPlusMinusChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WeightsPlusMinusCheck.CheckedChanged
+    Private Sub OnWeightsPlusMinusChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailedCheck.CheckedChanged
 
-        If _weightsUpdating = True Then 'in response to a programmatic change to the combo box index value
-            _weightsUpdating = False
+        If _isUpdating = True Then 'in response to a programmatic change to the combo box index value
+            _isUpdating = False
             Exit Sub
         End If
         ApplyWeightsPlusMinus()

@@ -32,7 +32,7 @@ Partial Public NotInheritable Class FormGPA
     End Sub
 
     ''' <summary>
-    ''' Reloads the selected course's scale to suit the current state of WeightsPlusMinusCheck. It picks one
+    ''' Reloads the selected course's scale to suit the current state of DetailedCheck. It picks one
     ''' of four loads by whether the check is set and whether the stored scale is detailed.
     ''' </summary>
     Private Sub ApplyWeightsPlusMinus()
@@ -43,22 +43,22 @@ Partial Public NotInheritable Class FormGPA
 
             ' Really want to lose all of those edits?
             Dim c_answer As DialogResult = MessageBox.Show(App.ResourceStrings.GetString(50647), App.ResourceStrings.GetString(50867), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
-            ' Any answer but Yes, including Cancel, flips WeightsPlusMinusCheck to its opposite state and
+            ' Any answer but Yes, including Cancel, flips DetailedCheck to its opposite state and
             ' leaves the shown grades as they are.
             If c_answer <> Windows.Forms.DialogResult.Yes Then
 
                 ' Update our flag.
-                _weightsUpdating = True
+                _isUpdating = True
 
                 ' Toggle our check back.
-                If WeightsPlusMinusCheck.Checked = True Then
-                    WeightsPlusMinusCheck.Checked = False
+                If DetailedCheck.Checked = True Then
+                    DetailedCheck.Checked = False
                 Else
-                    WeightsPlusMinusCheck.Checked = True
+                    DetailedCheck.Checked = True
                 End If
 
                 ' Update our flag.
-                _weightsUpdating = False
+                _isUpdating = False
 
                 Exit Sub
 
@@ -81,16 +81,16 @@ Partial Public NotInheritable Class FormGPA
                 End If
                 ' The description is cut on one resource separator, and the part after the first
                 ' separator is cut again on a second separator into grade values. A description
-                ' without the first separator has no c_parts(1).
-                Dim c_parts As String() = Split(c_describe, App.ResourceStrings.GetString(35969))
-                Dim c_grades As String() = Split(c_parts(1), App.ResourceStrings.GetString(35972))
+                ' without the first separator has no c_hours(1).
+                Dim c_hours As String() = Split(c_describe, App.ResourceStrings.GetString(35969))
+                Dim c_grades As String() = Split(c_hours(1), App.ResourceStrings.GetString(35972))
 
                 ' A UBound above 5 means seven or more values, which counts as a detailed scale.
                 ' For example, 13 values give UBound 12 (detailed) and 5 values give UBound 4
                 ' (short). When the check is set and the stored scale is detailed,
                 ' ShowClassGradePoints shows it; when the stored scale is short, LoadFullDefaultGradePoints runs
                 ' instead.
-                If WeightsPlusMinusCheck.Checked Then
+                If DetailedCheck.Checked Then
                     If UBound(c_grades) > 5 Then
                         ShowClassGradePoints()
                     Else
@@ -112,7 +112,7 @@ Partial Public NotInheritable Class FormGPA
     End Sub
 
     ''' <summary>
-    ''' Loads the matched course without any prompt. ShowClassGradePoints then sets WeightsPlusMinusCheck from
+    ''' Loads the matched course without any prompt. ShowClassGradePoints then sets DetailedCheck from
     ''' the stored value count.
     ''' </summary>
     Private Sub LoadWeightsClass()
@@ -129,7 +129,7 @@ Partial Public NotInheritable Class FormGPA
 
     ''' <summary>
     ''' Parses the course's description the same way ApplyWeightsPlusMinus does. The layout comes from
-    ''' the value count, not from WeightsPlusMinusCheck, and the method ends by setting WeightsChanged; after a
+    ''' the value count, not from DetailedCheck, and the method ends by setting WeightsChanged; after a
     ''' plain load ApplyClassSelection clears it again, so the next switch or reset does not ask.
     ''' </summary>
     Private Sub ShowClassGradePoints()
@@ -140,8 +140,8 @@ Partial Public NotInheritable Class FormGPA
         Else
             c_describe = App.MyShortcuts.AppSession.AppOptions.cm_default_grade_describe
         End If
-        Dim c_parts As String() = Split(c_describe, App.ResourceStrings.GetString(35969))
-        Dim c_grades As String() = Split(c_parts(1), App.ResourceStrings.GetString(35972))
+        Dim c_hours As String() = Split(c_describe, App.ResourceStrings.GetString(35969))
+        Dim c_grades As String() = Split(c_hours(1), App.ResourceStrings.GetString(35972))
 
         ' The detailed layout reads values 0 through 12, so a detailed description needs at least
         ' 13 values. CDec converts each value with the current culture and throws on text that is
@@ -149,13 +149,13 @@ Partial Public NotInheritable Class FormGPA
         If UBound(c_grades) > 5 Then
 
             ' Update our flag.
-            _weightsUpdating = True
+            _isUpdating = True
 
             ' Show the detailed grades.
-            WeightsPlusMinusCheck.Checked = True
+            DetailedCheck.Checked = True
 
             ' Update our flag.
-            _weightsUpdating = False
+            _isUpdating = False
 
             ' Each label takes the letter at the same index plus a shared suffix, and value n goes
             ' to the spin set right after label n.
@@ -207,13 +207,13 @@ Partial Public NotInheritable Class FormGPA
         Else
 
             ' Update our flag.
-            _weightsUpdating = True
+            _isUpdating = True
 
             ' Show the short grades.
-            WeightsPlusMinusCheck.Checked = False
+            DetailedCheck.Checked = False
 
             ' Update our flag.
-            _weightsUpdating = False
+            _isUpdating = False
 
             ' The short layout fills values 0 to 4 only; any further values in the description are
             ' ignored.
@@ -255,7 +255,7 @@ Partial Public NotInheritable Class FormGPA
 
     ''' <summary>
     ''' Handles WeightsDefaultsButton.Click. After confirmation, which uses its own
-    ''' caption, it replaces the matched course's shown scale: LoadFullDefaultGradePoints runs when WeightsPlusMinusCheck is
+    ''' caption, it replaces the matched course's shown scale: LoadFullDefaultGradePoints runs when DetailedCheck is
     ''' set, and the default short scale loads otherwise.
     ''' </summary>
     Private Sub OnWeightsDefaultsClick(ByVal c_sender As Object, ByVal c_e As System.EventArgs) Handles WeightsDefaultsButton.Click
@@ -276,7 +276,7 @@ Partial Public NotInheritable Class FormGPA
         For i As Integer = 1 To ClassNames.Count
             If WeightsClassComboBox.Text = ClassNames(i) Then
                 _weightsClassIndex = i
-                If WeightsPlusMinusCheck.Checked Then
+                If DetailedCheck.Checked Then
                     LoadFullDefaultGradePoints()
                 Else
                     LoadShortDefaultGradePoints()
@@ -294,15 +294,15 @@ Partial Public NotInheritable Class FormGPA
 
     ''' <summary>
     ''' Parses the default scale from resource 51151 with the same two separators and always fills
-    ''' the short layout from its first five values. It changes neither WeightsPlusMinusCheck nor
+    ''' the short layout from its first five values. It changes neither DetailedCheck nor
     ''' WeightsChanged and leaves those to its callers.
     ''' </summary>
     Private Sub LoadShortDefaultGradePoints()
 
         Dim c_grades As String()
-        Dim c_parts As String()
-        c_parts = Split(App.ResourceStrings.GetString(51151), App.ResourceStrings.GetString(35969))
-        c_grades = Split(c_parts(1), App.ResourceStrings.GetString(35972))
+        Dim c_grades_in_use As String()
+        c_grades_in_use = Split(App.ResourceStrings.GetString(51151), App.ResourceStrings.GetString(35969))
+        c_grades = Split(c_grades_in_use(1), App.ResourceStrings.GetString(35972))
 
         GradePointLabel1.Text = ShortGradeLetters(0) & App.ResourceStrings.GetString(51146)
         GradePointSpin1.Value = CDec(c_grades(0))

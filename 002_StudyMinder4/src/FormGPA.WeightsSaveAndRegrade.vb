@@ -10,37 +10,37 @@ Partial Public NotInheritable Class FormGPA
     ''' </summary>
     Private Sub LoadFullDefaultGradePoints()
         ' Only the segment after the first ";" is used, and it must hold at least thirteen
-        ' comma-separated values, or indexing points fails.
-        Dim parts() As String = Split(App.ResourceStrings.GetString(51220), ";")
-        Dim points() As String = Split(parts(1), ",")
+        ' comma-separated values, or indexing str fails.
+        Dim tmp() As String = Split(App.ResourceStrings.GetString(51220), ";")
+        Dim str() As String = Split(tmp(1), ",")
         GradePointLabel1.Text = LongGradeLetters(0) & " Grade"
         ' The spinners are paired with labels by position, not by name, so each spinner's value
         ' lines up with the LongGradeLetters entry on the label beside it.
-        GradePointSpin1.Value = points(0)
+        GradePointSpin1.Value = str(0)
         GradePointLabel2.Text = LongGradeLetters(1) & " Grade"
-        GradePointSpin2.Value = points(1)
+        GradePointSpin2.Value = str(1)
         GradePointLabel3.Text = LongGradeLetters(2) & " Grade"
-        GradePointSpin3.Value = points(2)
+        GradePointSpin3.Value = str(2)
         GradePointLabel4.Text = LongGradeLetters(3) & " Grade"
-        GradePointSpin4.Value = points(3)
+        GradePointSpin4.Value = str(3)
         GradePointLabel5.Text = LongGradeLetters(4) & " Grade"
-        GradePointSpin5.Value = points(4)
+        GradePointSpin5.Value = str(4)
         GradePointLabel6.Text = LongGradeLetters(5) & " Grade"
-        GradePointSpin6.Value = points(5)
+        GradePointSpin6.Value = str(5)
         GradePointLabel7.Text = LongGradeLetters(6) & " Grade"
-        GradePointSpin7.Value = points(6)
+        GradePointSpin7.Value = str(6)
         GradePointLabel8.Text = LongGradeLetters(7) & " Grade"
-        GradePointSpin8.Value = points(7)
+        GradePointSpin8.Value = str(7)
         GradePointLabel9.Text = LongGradeLetters(8) & " Grade"
-        GradePointSpin9.Value = points(8)
+        GradePointSpin9.Value = str(8)
         GradePointLabel10.Text = LongGradeLetters(9) & " Grade"
-        GradePointSpin10.Value = points(9)
+        GradePointSpin10.Value = str(9)
         GradePointLabel11.Text = LongGradeLetters(10) & " Grade"
-        GradePointSpin11.Value = points(10)
+        GradePointSpin11.Value = str(10)
         GradePointLabel12.Text = LongGradeLetters(11) & " Grade"
-        GradePointSpin12.Value = points(11)
+        GradePointSpin12.Value = str(11)
         GradePointLabel13.Text = LongGradeLetters(12) & " Grade"
-        GradePointSpin13.Value = points(12)
+        GradePointSpin13.Value = str(12)
         ' The first four levels are never hidden here; only the detailed levels are made visible.
         GradePointLabel6.Visible = True
         GradePointSpin6.Visible = True
@@ -66,24 +66,24 @@ Partial Public NotInheritable Class FormGPA
     ''' </summary>
     Private Sub OnSaveWeightsClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveWeightsButton.Click
         Dim Notes As String = ""
-        Dim cutoffsPart As String = ""
-        Dim oldScale As String
-        Dim oldScaleParts() As String
+        Dim HeaderSTR As String = ""
+        Dim NotesSTR As String
+        Dim tmp_array() As String
 
         'Use the helper function to decide which Notes string to write into the database
         If AppOptions.IsValidGradeScaleToSave(GradeTexts(_weightsClassIndex)) Then
-            oldScale = GradeTexts(_weightsClassIndex)
+            NotesSTR = GradeTexts(_weightsClassIndex)
         Else
-            oldScale = AppOptions.DefaultGradeScaleToSave
+            NotesSTR = AppOptions.DefaultGradeScaleToSave
 
         End If
 
         'Keep the cutoff part of the Notes (before "|") and replace the grade points after it
         'Then processes it and appends values as they are being formatted 
         'Until all the values for all levels are processed
-        oldScaleParts = Split(oldScale, "|")
+        tmp_array = Split(NotesSTR, "|")
         ' Everything before the first "|" (the cutoffs) is kept unchanged.
-        cutoffsPart = oldScaleParts(0)
+        HeaderSTR = tmp_array(0)
 
         'Get the values from the spinners
         Notes = Notes & GradePointSpin1.Value & ","
@@ -93,7 +93,7 @@ Partial Public NotInheritable Class FormGPA
         Notes = Notes & GradePointSpin5.Value & ","
         ' Unchecked, only five cutoffs are written, which ApplyLetterGrades grades with the short
         ' letters; checked, all thirteen are written for the long letters.
-        If WeightsPlusMinusCheck.Checked Then
+        If DetailedCheck.Checked Then
             Notes = Notes & GradePointSpin6.Value & ","
             Notes = Notes & GradePointSpin7.Value & ","
             Notes = Notes & GradePointSpin8.Value & ","
@@ -105,7 +105,7 @@ Partial Public NotInheritable Class FormGPA
         End If
         ' Drops the trailing comma left by the last value appended.
         Notes = Strings.Left(Notes, Len(Notes) - 1)
-        Notes = cutoffsPart & "|" & Notes
+        Notes = HeaderSTR & "|" & Notes
 
         'Replace the Class notes field with the new GPA settings
         GradeTexts.Add(Notes, After:=_weightsClassIndex)
@@ -114,11 +114,11 @@ Partial Public NotInheritable Class FormGPA
         'Update the database
         Dim db As New DataClassStudyMinderDataContext(My.Settings.studyminder_dataConnectionString)
         ' Finds the row by the ID stored at the same position in ClassIds.
-        Dim classQuery = From c In db.Classes
+        Dim MyClassDS = From c In db.Classes
                 Where c.ID = CInt(ClassIds(_weightsClassIndex))
                 Select c
-        Dim classRow = classQuery.SingleOrDefault()
-        classRow.Notes = GradeTexts(_weightsClassIndex)
+        Dim Row1 = MyClassDS.SingleOrDefault()
+        Row1.Notes = GradeTexts(_weightsClassIndex)
         db.SubmitChanges()
         db.Dispose()
         WeightsChanged = False
@@ -134,10 +134,10 @@ Partial Public NotInheritable Class FormGPA
     Private Sub ApplyLetterGrades()
         Dim x As Integer
         Dim y As Integer
-        Dim percent As Double
-        Dim letter As String
-        Dim scaleParts() As String
-        Dim cutoffs() As String
+        Dim z As Double
+        Dim GPAStr As String
+        Dim temp_array() As String
+        Dim temp_array1() As String
 
         Dim matches As AppointmentBaseCollection = AppOptions.SchedulerStorage2.GetAppointments(Now.Date.AddDays(-180), Now.Date.AddDays(180)).FindAll(AddressOf IsGradeAppointment)
 
@@ -151,87 +151,87 @@ Partial Public NotInheritable Class FormGPA
                     If ClassIds(y) = matches(x).CustomFields("Class ID") Then
                         ' Format with "##0" rounds the percentage to a whole number; for example,
                         ' Score 45 and MaxScore 50 give 90.
-                        percent = Format((CDbl(matches(x).CustomFields("Score")) / CDbl(matches(x).CustomFields("MaxScore"))) * 100, "##0")
-                        scaleParts = Split(GradeTexts(y), "|")
+                        z = Format((CDbl(matches(x).CustomFields("Score")) / CDbl(matches(x).CustomFields("MaxScore"))) * 100, "##0")
+                        temp_array = Split(GradeTexts(y), "|")
                         ' The segment before the first "|" is split on commas, and the comparisons
                         ' below convert each text cutoff to a number.
-                        cutoffs = Split(scaleParts(0), ",")
+                        temp_array1 = Split(temp_array(0), ",")
 
                         ' More than six values (UBound above 5) chooses the thirteen-level long
                         ' letters; otherwise there are five levels with short letters.
-                        If UBound(cutoffs) > 5 Then
+                        If UBound(temp_array1) > 5 Then
 
-                            ' Cutoffs are tried from highest to lowest, and the first one the
-                            ' percentage reaches picks the letter; a score below all of them falls
-                            ' to the last letter.
-                            If percent >= cutoffs(0) Then
-                                letter = LongGradeLetters(0)
+                            ' temp_array1 are tried from highest to lowest, and the first one the
+                            ' percentage reaches picks the GPAStr; a score below all of them falls
+                            ' to the last GPAStr.
+                            If z >= temp_array1(0) Then
+                                GPAStr = LongGradeLetters(0)
 
-                            ElseIf percent >= cutoffs(1) Then
-                                letter = LongGradeLetters(1)
+                            ElseIf z >= temp_array1(1) Then
+                                GPAStr = LongGradeLetters(1)
 
-                            ElseIf percent >= cutoffs(2) Then
-                                letter = LongGradeLetters(2)
+                            ElseIf z >= temp_array1(2) Then
+                                GPAStr = LongGradeLetters(2)
 
-                            ElseIf percent >= cutoffs(3) Then
-                                letter = LongGradeLetters(3)
+                            ElseIf z >= temp_array1(3) Then
+                                GPAStr = LongGradeLetters(3)
 
-                            ElseIf percent >= cutoffs(4) Then
-                                letter = LongGradeLetters(4)
+                            ElseIf z >= temp_array1(4) Then
+                                GPAStr = LongGradeLetters(4)
 
-                            ElseIf percent >= cutoffs(5) Then
-                                letter = LongGradeLetters(5)
+                            ElseIf z >= temp_array1(5) Then
+                                GPAStr = LongGradeLetters(5)
 
-                            ElseIf percent >= cutoffs(6) Then
-                                letter = LongGradeLetters(6)
+                            ElseIf z >= temp_array1(6) Then
+                                GPAStr = LongGradeLetters(6)
 
-                            ElseIf percent >= cutoffs(7) Then
-                                letter = LongGradeLetters(7)
+                            ElseIf z >= temp_array1(7) Then
+                                GPAStr = LongGradeLetters(7)
 
-                            ElseIf percent >= cutoffs(8) Then
-                                letter = LongGradeLetters(8)
+                            ElseIf z >= temp_array1(8) Then
+                                GPAStr = LongGradeLetters(8)
 
-                            ElseIf percent >= cutoffs(9) Then
-                                letter = LongGradeLetters(9)
+                            ElseIf z >= temp_array1(9) Then
+                                GPAStr = LongGradeLetters(9)
 
-                            ElseIf percent >= cutoffs(10) Then
-                                letter = LongGradeLetters(10)
+                            ElseIf z >= temp_array1(10) Then
+                                GPAStr = LongGradeLetters(10)
 
-                            ElseIf percent >= cutoffs(11) Then
-                                letter = LongGradeLetters(11)
+                            ElseIf z >= temp_array1(11) Then
+                                GPAStr = LongGradeLetters(11)
 
                             Else
-                                letter = LongGradeLetters(12)
+                                GPAStr = LongGradeLetters(12)
 
                             End If
                         Else
-                            ' For example, with cutoffs 90,80,70,60 a percentage of 85 fails 90,
+                            ' For example, with temp_array1 90,80,70,60 a percentage of 85 fails 90,
                             ' reaches 80, and takes ShortGradeLetters(1).
-                            If percent >= cutoffs(0) Then
-                                letter = ShortGradeLetters(0)
+                            If z >= temp_array1(0) Then
+                                GPAStr = ShortGradeLetters(0)
 
-                            ElseIf percent >= cutoffs(1) Then
-                                letter = ShortGradeLetters(1)
+                            ElseIf z >= temp_array1(1) Then
+                                GPAStr = ShortGradeLetters(1)
 
-                            ElseIf percent >= cutoffs(2) Then
-                                letter = ShortGradeLetters(2)
+                            ElseIf z >= temp_array1(2) Then
+                                GPAStr = ShortGradeLetters(2)
 
-                            ElseIf percent >= cutoffs(3) Then
-                                letter = ShortGradeLetters(3)
+                            ElseIf z >= temp_array1(3) Then
+                                GPAStr = ShortGradeLetters(3)
 
                             Else
-                                letter = ShortGradeLetters(4)
+                                GPAStr = ShortGradeLetters(4)
 
                             End If
 
                         End If
 
 
-                        ' PercentageScore is rewritten only when the letter changes, so a new
-                        ' percentage that keeps the same letter is not stored.
-                        If letter <> matches(x).CustomFields("LetterGrade") Then
-                            matches(x).CustomFields("PercentageScore") = CStr(percent) & "%"
-                            matches(x).CustomFields("LetterGrade") = letter
+                        ' PercentageScore is rewritten only when the GPAStr changes, so a new
+                        ' percentage that keeps the same GPAStr is not stored.
+                        If GPAStr <> matches(x).CustomFields("LetterGrade") Then
+                            matches(x).CustomFields("PercentageScore") = CStr(z) & "%"
+                            matches(x).CustomFields("LetterGrade") = GPAStr
                         End If
                     End If
                 Next

@@ -151,9 +151,9 @@ Partial Public NotInheritable Class FormGPA
     ''' any path that sets one must also clear it where that is required.
     ''' </summary>
     Private ConversionsChanged As Boolean = False
-    Private _conversionsUpdating As Boolean = False
+    Private _isDirty As Boolean = False
     Private WeightsChanged As Boolean = False
-    Private _weightsUpdating As Boolean = False
+    Private _isUpdating As Boolean = False
     Private _conversionsSaved As Boolean = False
 
     ''' <summary>

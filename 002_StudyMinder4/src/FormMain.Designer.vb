@@ -7,52 +7,52 @@ Partial NotInheritable Class FormMain
     Friend WithEvents NewStudyTimeButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents NewClassButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents MainGrid As DevExpress.XtraGrid.GridControl
-    Friend WithEvents AssignmentsGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents MainGridView2 As DevExpress.XtraGrid.Views.Grid.GridView
     Friend WithEvents DataColumn01 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn02 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn03 As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentDateColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn04 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn05 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn06 As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentSubjectColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn07 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn08 As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentLabelColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn09 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn10 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn11 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn12 As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentClassColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn13 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn14 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn15 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn16 As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentEstTimeColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentPercentCompleteColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentDoneColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentScoreColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentTotalColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentGradeColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn17 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn18 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn19 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn20 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn21 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn22 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn23 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn24 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn25 As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentTimeLeftColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AssignmentGradePercentColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents ClassComboRepository As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
-    Friend WithEvents ColorSwatchImages As DevExpress.Utils.ImageCollection
+    Friend WithEvents DataColumn26 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn27 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ImageComboRepository01 As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents ImageCollection01 As DevExpress.Utils.ImageCollection
     Friend WithEvents ComboRepository01 As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
     Friend WithEvents ComboRepository02 As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
     Friend WithEvents ComboRepository03 As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
     Friend WithEvents DateRepository As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
-    Friend WithEvents StatusComboRepository As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
-    Friend WithEvents StatusSwatchImages As DevExpress.Utils.ImageCollection
+    Friend WithEvents ImageComboRepository02 As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents ImageCollection02 As DevExpress.Utils.ImageCollection
     Friend WithEvents ImageComboRepository03 As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
     Friend WithEvents DataColumn28 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DataColumn29 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents ImageCollection03 As DevExpress.Utils.ImageCollection
-    Friend WithEvents AssignmentEditImages As DevExpress.Utils.ImageCollection
-    Friend WithEvents AssignmentEditColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents EditColumnComboRepository As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents ImageCollection04 As DevExpress.Utils.ImageCollection
+    Friend WithEvents DataColumn30 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ImageComboRepository04 As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
     Friend WithEvents TextRepository01 As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
     Friend WithEvents TextRepository02 As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
-    Friend WithEvents AssignmentTimeColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DataColumn31 As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents TimeRepository As DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit
     Friend WithEvents TasksGridView As DevExpress.XtraGrid.Views.Grid.GridView
 End Class

@@ -43,8 +43,8 @@ Partial Public NotInheritable Class FormMain
     ''' <summary>
     ''' The appointments of the chosen list period, and those of them shown as list rows.
     ''' </summary>
-    Private _periodAppointments As New DevExpress.XtraScheduler.AppointmentBaseCollection
-    Private _listAppointments As New DevExpress.XtraScheduler.AppointmentBaseCollection
+    Private _appointmentCache As New DevExpress.XtraScheduler.AppointmentBaseCollection
+    Private _taskCache As New DevExpress.XtraScheduler.AppointmentBaseCollection
 #End Region
 
 #Region "Extra members for the Setup Menu"

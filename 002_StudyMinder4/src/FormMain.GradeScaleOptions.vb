@@ -4,7 +4,7 @@ Partial Public NotInheritable Class FormMain
     Inherits DevExpress.XtraEditors.XtraForm
 
     ' GPA dialog
-    Private Sub ShowGPADialog(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles GpaButton.ItemClick
+    Private Sub ShowGPADialog(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RibbonButtonSixth.ItemClick
         ' The dialog reads the classes of the current term.
         MyShortcuts.Forms.FormGPA.SelectedTermName = CurrentTermName
         MyShortcuts.Forms.FormGPA.ShowDialog()

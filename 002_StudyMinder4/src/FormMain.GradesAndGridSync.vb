@@ -25,23 +25,23 @@ Partial Public Class FormMain
     ''' that the texts begin with. Example: notes "7,5,3,2,1|1,1,1,1,1" and percent text "4%" give 4;
     ''' 4 is below 7 and 5 but reaches 3, so index 2 of the five-entry list is returned.
     ''' </summary>
-    Private Function ResolveGrade(ByVal percentText As String, ByVal intClassID As Integer) As Object
+    Private Function ResolveGrade(ByVal strDateText As String, ByVal intClassID As Integer) As Object
 
         Dim objClass As [Class] 'this is the class we are working with for which we want to get the notes out of
 
-        Dim gradeScaleText As String
-        Dim gradeScaleParts() As String
-        Dim gradeThresholds() As String
+        Dim strAssessNotes As String
+        Dim strAssessNotesArr() As String
+        Dim strDailyAssessNotesArr() As String
 
         ' Each threshold is paired by position with one of these labels, and the extra final entry
         ' is the fallback when no threshold is reached. The shorter list's strings appear again in
         ' the longer one, at positions 0, 3, 6, 9 and 12.
-        Dim fiveGradeLabels() As String = {App.ResourceStrings.GetString(24167), App.ResourceStrings.GetString(35910), App.ResourceStrings.GetString(35913), App.ResourceStrings.GetString(26365), App.ResourceStrings.GetString(35916)}
-        Dim thirteenGradeLabels() As String = {App.ResourceStrings.GetString(35919), App.ResourceStrings.GetString(24167), App.ResourceStrings.GetString(35924), App.ResourceStrings.GetString(35929), App.ResourceStrings.GetString(35910), App.ResourceStrings.GetString(35934), App.ResourceStrings.GetString(35939), App.ResourceStrings.GetString(35913), App.ResourceStrings.GetString(35944), App.ResourceStrings.GetString(35949), App.ResourceStrings.GetString(26365), App.ResourceStrings.GetString(35954), App.ResourceStrings.GetString(35916)}
+        Dim constAssessmentFiveTimesRed() As String = {App.ResourceStrings.GetString(24167), App.ResourceStrings.GetString(35910), App.ResourceStrings.GetString(35913), App.ResourceStrings.GetString(26365), App.ResourceStrings.GetString(35916)}
+        Dim constAssessmentFourteenTimesRed() As String = {App.ResourceStrings.GetString(35919), App.ResourceStrings.GetString(24167), App.ResourceStrings.GetString(35924), App.ResourceStrings.GetString(35929), App.ResourceStrings.GetString(35910), App.ResourceStrings.GetString(35934), App.ResourceStrings.GetString(35939), App.ResourceStrings.GetString(35913), App.ResourceStrings.GetString(35944), App.ResourceStrings.GetString(35949), App.ResourceStrings.GetString(26365), App.ResourceStrings.GetString(35954), App.ResourceStrings.GetString(35916)}
 
         ' The text must hold at least one character, because Left is given a length one less than
         ' the input's.
-        percentText = Strings.Left(percentText, Len(percentText) - 1)
+        strDateText = Strings.Left(strDateText, Len(strDateText) - 1)
 
         ' The context is opened only to read one class's notes and is disposed straight
         ' afterwards, so only the notes string is kept.
@@ -51,70 +51,70 @@ Partial Public Class FormMain
                     Select tblClass).FirstOrDefault
         ' FirstOrDefault yields Nothing when no class has this ID; such a class has no notes, and
         ' the fallback below is used.
-        If objClass IsNot Nothing Then gradeScaleText = objClass.Notes
+        If objClass IsNot Nothing Then strAssessNotes = objClass.Notes
         db.Dispose()
 
-        If IsValidNotes(gradeScaleText) = False Then
+        If IsValidNotes(strAssessNotes) = False Then
             ' The fallback notes are used as they are, without going through IsValidNotes again.
-            gradeScaleText = LastSelectedClass
+            strAssessNotes = LastSelectedClass
 
         End If
 
         ' Only the part before the "|" is read here; the second group is never used in this
         ' function.
-        gradeScaleParts = Split(gradeScaleText, "|")
+        strAssessNotesArr = Split(strAssessNotes, "|")
 
         ' Now split out the thresholds: the percentage each grade starts at
-        gradeThresholds = Split(gradeScaleParts(0), ",")
+        strDailyAssessNotesArr = Split(strAssessNotesArr(0), ",")
 
         ' Now decide which string to send back
-        If UBound(gradeThresholds) > 5 Then
+        If UBound(strDailyAssessNotesArr) > 5 Then
             ' Thirteen thresholds - so send back a string from the longer list
-            If Val(percentText) >= Val(gradeThresholds(0)) Then
+            If Val(strDateText) >= Val(strDailyAssessNotesArr(0)) Then
                 ' The percentage reaches the first threshold, so return the first grade
-                Return thirteenGradeLabels(0)
-            ElseIf Val(percentText) >= Val(gradeThresholds(1)) Then
+                Return constAssessmentFourteenTimesRed(0)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(1)) Then
                 ' Each branch is reached only when every earlier threshold was missed, so the
                 ' thresholds are expected to run from largest to smallest.
-                Return thirteenGradeLabels(1)
-            ElseIf Val(percentText) >= Val(gradeThresholds(2)) Then
-                Return thirteenGradeLabels(2)
-            ElseIf Val(percentText) >= Val(gradeThresholds(3)) Then
-                Return thirteenGradeLabels(3)
-            ElseIf Val(percentText) >= Val(gradeThresholds(4)) Then
-                Return thirteenGradeLabels(4)
-            ElseIf Val(percentText) >= Val(gradeThresholds(5)) Then
-                Return thirteenGradeLabels(5)
-            ElseIf Val(percentText) >= Val(gradeThresholds(6)) Then
-                Return thirteenGradeLabels(6)
-            ElseIf Val(percentText) >= Val(gradeThresholds(7)) Then
-                Return thirteenGradeLabels(7)
-            ElseIf Val(percentText) >= Val(gradeThresholds(8)) Then
-                Return thirteenGradeLabels(8)
-            ElseIf Val(percentText) >= Val(gradeThresholds(9)) Then
-                Return thirteenGradeLabels(9)
-            ElseIf Val(percentText) >= Val(gradeThresholds(10)) Then
-                Return thirteenGradeLabels(10)
-            ElseIf Val(percentText) >= Val(gradeThresholds(11)) Then
-                Return thirteenGradeLabels(11)
+                Return constAssessmentFourteenTimesRed(1)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(2)) Then
+                Return constAssessmentFourteenTimesRed(2)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(3)) Then
+                Return constAssessmentFourteenTimesRed(3)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(4)) Then
+                Return constAssessmentFourteenTimesRed(4)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(5)) Then
+                Return constAssessmentFourteenTimesRed(5)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(6)) Then
+                Return constAssessmentFourteenTimesRed(6)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(7)) Then
+                Return constAssessmentFourteenTimesRed(7)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(8)) Then
+                Return constAssessmentFourteenTimesRed(8)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(9)) Then
+                Return constAssessmentFourteenTimesRed(9)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(10)) Then
+                Return constAssessmentFourteenTimesRed(10)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(11)) Then
+                Return constAssessmentFourteenTimesRed(11)
             Else
                 ' None of the twelve thresholds at indices 0 to 11 was reached, so the last label
                 ' is returned. A thirteenth value in the notes is never compared.
-                Return thirteenGradeLabels(12)
+                Return constAssessmentFourteenTimesRed(12)
             End If
         Else
             ' A five-entry group uses indices 0 to 3 as thresholds, and index 4 of the label list
             ' covers every smaller date.
-            If Val(percentText) >= Val(gradeThresholds(0)) Then
-                Return fiveGradeLabels(0)
-            ElseIf Val(percentText) >= Val(gradeThresholds(1)) Then
-                Return fiveGradeLabels(1)
-            ElseIf Val(percentText) >= Val(gradeThresholds(2)) Then
-                Return fiveGradeLabels(2)
-            ElseIf Val(percentText) >= Val(gradeThresholds(3)) Then
-                Return fiveGradeLabels(3)
+            If Val(strDateText) >= Val(strDailyAssessNotesArr(0)) Then
+                Return constAssessmentFiveTimesRed(0)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(1)) Then
+                Return constAssessmentFiveTimesRed(1)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(2)) Then
+                Return constAssessmentFiveTimesRed(2)
+            ElseIf Val(strDateText) >= Val(strDailyAssessNotesArr(3)) Then
+                Return constAssessmentFiveTimesRed(3)
             Else
-                Return fiveGradeLabels(4)
+                Return constAssessmentFiveTimesRed(4)
             End If
 
         End If
@@ -197,7 +197,7 @@ Partial Public Class FormMain
     ''' set, and the flag is then cleared. The alert timer is switched off first and is not switched
     ''' back on here.
     ''' </summary>
-    Private Sub OnRowObjectChanged(ByVal sender As Object, ByVal e As RowObjectEventArgs) Handles AssignmentsGridView.RowUpdated
+    Private Sub OnRowObjectChanged(ByVal sender As Object, ByVal e As RowObjectEventArgs) Handles MainGridView2.RowUpdated
         My.Forms.FormReminders.UpdateTimer.Enabled = False
         If _appointmentsChanged Then
             AlertedAppointments.Clear()
@@ -245,12 +245,12 @@ Partial Public Class FormMain
     ''' Pending binding-source edits are ended first so the grid row matches the storage's data
     ''' before the search. When no appointment is found for the focused row, nothing is opened.
     ''' </summary>
-    Private Sub OnEditAppointmentClicked(ByVal sender As Object, ByVal e As EventArgs) Handles AssignmentsGridView.DoubleClick
+    Private Sub OnEditAppointmentClicked(ByVal sender As Object, ByVal e As EventArgs) Handles MainGridView2.DoubleClick
         AppointmentsBindingSource.EndEdit()
         Dim apt As Appointment
         Dim row As DataRow
-        Dim intRowHandle As Integer = AssignmentsGridView.FocusedRowHandle
-        row = AssignmentsGridView.GetDataRow(intRowHandle)
+        Dim intRowHandle As Integer = MainGridView2.FocusedRowHandle
+        row = MainGridView2.GetDataRow(intRowHandle)
         apt = Me.FindAppointmentForRow(Storage, row)
         If apt IsNot Nothing Then
             Scheduler.SelectedAppointments.Clear()

@@ -34,26 +34,26 @@ Partial Public NotInheritable Class FormMain
         ElseIf e.Column.Caption = ResourceStrings.GetString(25508) Then
             _isRefreshing = True
             Dim CurrentRow As DataRow = TasksGridView.GetDataRow(TasksGridView.FocusedRowHandle)
-            Dim isDone As Boolean, percentComplete As String
+            Dim TN As Boolean, TC As String
 
             ' Fields 1841 and 1872 are kept in step. This branch normalizes the text in 1841 and
             ' then sets the flag in 1872 from it. The next branch does the reverse.
-            percentComplete = CStr(CurrentRow(ResourceStrings.GetString(1841)))
-            isDone = CBool(CurrentRow(ResourceStrings.GetString(1872)))
+            TC = CStr(CurrentRow(ResourceStrings.GetString(1841)))
+            TN = CBool(CurrentRow(ResourceStrings.GetString(1872)))
 
-            percentComplete = CStr(NormalizePercent(percentComplete))
+            TC = CStr(NormalizePercent(TC))
 
-            CurrentRow(ResourceStrings.GetString(1841)) = percentComplete
+            CurrentRow(ResourceStrings.GetString(1841)) = TC
 
 
             ' The flag becomes True only when the normalized text equals the resource string 25499
             ' exactly. Any other value, including a normalized fallback value, clears it.
-            If percentComplete = ResourceStrings.GetString(25499) Then
+            If TC = ResourceStrings.GetString(25499) Then
                 CurrentRow(ResourceStrings.GetString(1872)) = True
-                isDone = True
+                TN = True
             Else
                 CurrentRow(ResourceStrings.GetString(1872)) = False
-                isDone = False
+                TN = False
             End If
 
 
@@ -63,20 +63,20 @@ Partial Public NotInheritable Class FormMain
         ElseIf e.Column.Caption = ResourceStrings.GetString(1872) Then
             _isRefreshing = True
             Dim CurrentRow As DataRow = TasksGridView.GetDataRow(TasksGridView.FocusedRowHandle)
-            Dim isDone As Boolean, percentComplete As String
+            Dim TN As Boolean, TC As String
 
 
-            percentComplete = CStr(CurrentRow(ResourceStrings.GetString(1841)))
-            isDone = CBool(CurrentRow(ResourceStrings.GetString(1872)))
+            TC = CStr(CurrentRow(ResourceStrings.GetString(1841)))
+            TN = CBool(CurrentRow(ResourceStrings.GetString(1872)))
 
             ' Ticking the flag forces field 1841 to the resource string 25499. Clearing it forces
             ' 25417, so the two columns never disagree after an edit.
-            If isDone = True Then
+            If TN = True Then
                 CurrentRow(ResourceStrings.GetString(1841)) = ResourceStrings.GetString(25499)
-                percentComplete = ResourceStrings.GetString(25499)
+                TC = ResourceStrings.GetString(25499)
             Else
                 CurrentRow(ResourceStrings.GetString(1841)) = ResourceStrings.GetString(25417)
-                percentComplete = ResourceStrings.GetString(25417)
+                TC = ResourceStrings.GetString(25417)
             End If
 
             _isRefreshing = False
@@ -109,14 +109,14 @@ Partial Public NotInheritable Class FormMain
                 e.Handled = False
                 Exit Sub
             End If
-            Dim isDateSet1 As Boolean = CBool(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex1, ResourceStrings.GetString(1881)))
-            Dim isDateSet2 As Boolean = CBool(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex2, ResourceStrings.GetString(1881)))
+            Dim IsNull1 As Boolean = CBool(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex1, ResourceStrings.GetString(1881)))
+            Dim IsNull2 As Boolean = CBool(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex2, ResourceStrings.GetString(1881)))
             ' Two rows whose field 1881 is False compare equal, so their hidden values in 1520 do
             ' not order them among themselves.
-            If (Not isDateSet1) And (Not isDateSet2) Then
+            If (Not IsNull1) And (Not IsNull2) Then
                 e.Result = 0
                 e.Handled = True
-            ElseIf (Not isDateSet1) Then
+            ElseIf (Not IsNull1) Then
                 ' The sign is flipped with SortOrder, so rows whose flag is False stay at the same
                 ' end whether the column is sorted ascending or descending.
                 If e.SortOrder = DevExpress.Data.ColumnSortOrder.Ascending Then
@@ -125,7 +125,7 @@ Partial Public NotInheritable Class FormMain
                     e.Result = -1
                 End If
                 e.Handled = True
-            ElseIf (Not isDateSet2) Then
+            ElseIf (Not IsNull2) Then
                 If e.SortOrder = DevExpress.Data.ColumnSortOrder.Ascending Then
                     e.Result = -1
                 Else
@@ -142,14 +142,14 @@ Partial Public NotInheritable Class FormMain
 
     End Sub
 
-    Private Sub OnAssignmentCommandChanging(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles AssignmentsGridView.CellValueChanging
+    Private Sub OnAssignmentCommandChanging(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles MainGridView2.CellValueChanging
         If e.Column.Caption = ResourceStrings.GetString(24242) Then
 
             ' Commits any pending edit in the binding source before the focused row is read and
             ' matched to an appointment.
             AppointmentsBindingSource.EndEdit()
-            Dim rowNumber As Integer = AssignmentsGridView.FocusedRowHandle
-            Dim currentRow As DataRow = AssignmentsGridView.GetDataRow(rowNumber)
+            Dim rowNumber As Integer = MainGridView2.FocusedRowHandle
+            Dim currentRow As DataRow = MainGridView2.GetDataRow(rowNumber)
 
             Dim ThisAppt As Appointment = FindAppointmentForRow(Storage, currentRow)
 

@@ -27,7 +27,7 @@ Partial Public NotInheritable Class FormMain
         Dim myClasses As IQueryable(Of [Class])
 
         'assemble classes comboboxes
-        Select Case MainGrid.MainView.Equals(AssignmentsGridView)
+        Select Case MainGrid.MainView.Equals(MainGridView2)
             Case True
                 Dim myDC As New DataClassStudyMinderDataContext(AppConfig.Settings.studyminder_dataConnectionString)
                 myClasses = From items In myDC.Classes
@@ -38,12 +38,12 @@ Partial Public NotInheritable Class FormMain
                 myItem = 0
 
                 '-create classes color images
-                ColorSwatchImages.Clear()
+                ImageCollection01.Clear()
                 '-create classes keyvalues 
                 ClassList.Clear()
 
                 '-get classes image combo box for mainview
-                With ClassComboRepository
+                With ImageComboRepository01
                     '-clear classes imagecombobox
                     .Items.Clear()
                     For Each row In myClasses
@@ -59,13 +59,13 @@ Partial Public NotInheritable Class FormMain
                         .Items.Add(New ImageComboBoxItem(row.ClassName.ToString, row.ID, myItem))
                         ClassList.Add(row.ID)
                         '-add color box to classes image combo box values
-                        ColorSwatchImages.AddImage(myBitmap)
+                        ImageCollection01.AddImage(myBitmap)
                         '-iterate counter
                         myItem += 1
                         '-dispose objects coz my machine is slow
                         myBrush.Dispose()
                     Next
-                    .SmallImages = ColorSwatchImages
+                    .SmallImages = ImageCollection01
                 End With
                 '-dispose datacontext
                 myDC.Dispose()
@@ -74,10 +74,10 @@ Partial Public NotInheritable Class FormMain
                 Select Case MainGrid.MainView.Equals(TasksGridView)
                     Case True
                         '-create classes color images
-                        ColorSwatchImages.Clear()
+                        ImageCollection01.Clear()
 
                         '-get labels image combo box for mainview
-                        With LabelComboRepository
+                        With StatusImageComboBox
                             '-clear labels imagecombobox
                             .Items.Clear()
                             '-draw first (empty) icon
@@ -226,7 +226,7 @@ Partial Public NotInheritable Class FormMain
                             '-add label to DB ID Keyvalue pair
                             .Items.Add(New ImageComboBoxItem(AppConfig.Settings.CustomLabel20, 20, 20))
                             '-set combo box images to globalclasses list so they get updated
-                            .SmallImages = ColorSwatchImages
+                            .SmallImages = ImageCollection01
                             '-dispose objects
                             myBrush.Dispose()
                         End With
@@ -235,8 +235,8 @@ Partial Public NotInheritable Class FormMain
 
         '-get statuses image combo box for mainview
         '-clear status imagecombobox
-        StatusSwatchImages.Clear()
-        With StatusComboRepository
+        ImageCollection02.Clear()
+        With ImageComboRepository02
             .Items.Clear()
             '-add default label status 1
             '-draw default color status
@@ -299,7 +299,7 @@ Partial Public NotInheritable Class FormMain
             AddStatusSwatch(myBrush)
             .Items.Add(New ImageComboBoxItem(AppConfig.Settings.CustomStatus10, 9, 9))
             '-Return statuses images to combo box sources individually so new values get updated
-            .SmallImages = StatusSwatchImages
+            .SmallImages = ImageCollection02
             '-dispose objects
             myBrush.Dispose()
         End With
@@ -315,26 +315,26 @@ Partial Public NotInheritable Class FormMain
             .SmallImages = ImageCollection03
         End With
         '-get resourceid image combo box for mainview
-        Select Case MainGrid.MainView.Equals(AssignmentsGridView)
+        Select Case MainGrid.MainView.Equals(MainGridView2)
             Case True
-                With EditColumnComboRepository
+                With ImageComboRepository04
                     '-clear resourceid imagecombobox
                     .Items.Clear()
                     .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(52923), 0, 0))
                     Dim myItemTasks As Integer = .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(70977), 1, 1))
                     Dim myItemEvents As Integer = .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(5483), 2, 2))
-                    .SmallImages = AssignmentEditImages
+                    .SmallImages = ImageCollection04
                 End With
             Case False
                 Select Case MainGrid.MainView.Equals(TasksGridView)
                     Case True
-                        With EditColumnComboRepository
+                        With ImageComboRepository04
                             '-clear resourceid imagecombobox
                             .Items.Clear()
                             .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(52923), 0, 0))
                             Dim myItemTasks As Integer = .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(70977), 1, 1))
                             Dim myItemEvents As Integer = .Items.Add(New ImageComboBoxItem(ResourceStrings.GetString(5483), 2, 2))
-                            .SmallImages = TaskEditImages
+                            .SmallImages = IconCollection
                         End With
                 End Select
         End Select
@@ -354,7 +354,7 @@ Partial Public NotInheritable Class FormMain
         myGraphic.FillRectangle(brush, myRectangle)
         myGraphic.Dispose()
         brush.Dispose()
-        StatusSwatchImages.AddImage(myBitmap)
+        ImageCollection02.AddImage(myBitmap)
     End Sub
 #End Region
 
@@ -371,33 +371,33 @@ Partial Public NotInheritable Class FormMain
         myGraphic.FillRectangle(brush, myRectangle)
         myGraphic.Dispose()
         brush.Dispose()
-        ColorSwatchImages.AddImage(myBitmap)
+        ImageCollection01.AddImage(myBitmap)
     End Sub
 #End Region
 
 #Region "Private Sub SwitchToAssignmentsView"
-    Private Sub SwitchToAssignmentsView(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles AssignmentsCheckItem.ItemClick
-        CalendarCategory.Visible = False
+    Private Sub SwitchToAssignmentsView(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles RibbonCheckFirst.ItemClick
+        MainCategory.Visible = False
         StatusItem.Caption = ResourceStrings.GetString(70996)
         _pendingCommand = ResourceStrings.GetString(57245)
-        CalendarCheckItem.Checked = False
-        TasksCheckItem.Checked = False
+        RibbonCheckSecond.Checked = False
+        RibbonCheckThird.Checked = False
         ListCheckItem.Checked = False
-        AssignmentsCheckItem.Checked = True
+        RibbonCheckFirst.Checked = True
         NewClassButton.Enabled = False
         NewStudyTimeButton.Enabled = False
         NewEventButton.Enabled = False
         NewTaskButton.Enabled = False
         NewAssignmentButton.Enabled = True
-        MainGrid.MainView = AssignmentsGridView
+        MainGrid.MainView = MainGridView2
         PopulateComboItems()
-        TodayDateLabel.Visible = False
-        TermCaptionLabel.Visible = False
-        TermNameLabel.Visible = False
-        DaysLeftCaptionLabel.Visible = False
-        DaysLeftLabel.Visible = False
-        PeriodCaptionLabel.Visible = False
-        PeriodComboBox.Visible = False
+        DetailLabelSecond.Visible = False
+        DetailLabelSeventh.Visible = False
+        DetailLabelFourth.Visible = False
+        DetailLabelSixth.Visible = False
+        DetailLabelThird.Visible = False
+        DetailLabelFifth.Visible = False
+        SelectionComboBox.Visible = False
         Scheduler.Visible = False
         Scheduler.SendToBack()
         ListGrid.Visible = False

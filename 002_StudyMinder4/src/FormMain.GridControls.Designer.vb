@@ -30,9 +30,9 @@ Partial Class FormMain
     Friend WithEvents RoomColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents InstructorColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents LocationColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents TaskEditImages As DevExpress.Utils.ImageCollection
+    Friend WithEvents IconCollection As DevExpress.Utils.ImageCollection
     Friend WithEvents PriorityComboBox As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
-    Friend WithEvents LabelComboRepository As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents StatusImageComboBox As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
     Friend WithEvents ColorLabelColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DeadlineDateEditor As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
     Friend WithEvents ReviewCountColumn As DevExpress.XtraGrid.Columns.GridColumn
@@ -52,7 +52,7 @@ Partial Class FormMain
     Friend WithEvents StartDateEditor As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
     Friend WithEvents EndTimeEditor As DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit
     Friend WithEvents ListGrid As DevExpress.XtraGrid.GridControl
-    Friend WithEvents ListGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents CustomDataGridView As DevExpress.XtraGrid.Views.Grid.GridView
     Friend WithEvents ListIconColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents CategoryImageComboBox As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
     Friend WithEvents ListLabelColumn As DevExpress.XtraGrid.Columns.GridColumn

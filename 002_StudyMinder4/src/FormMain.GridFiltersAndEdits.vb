@@ -28,14 +28,14 @@ Partial Public Class FormMain
     ''' CurrentTermId, its GetString(1779) value is above zero and no class with that ID is marked
     ''' Deleted; setting e.Handled makes the grid use e.Visible in place of its own filter result.
     ''' </summary>
-    Private Sub FilterMainRows(sender As Object, e As DevExpress.XtraGrid.Views.Base.RowFilterEventArgs) Handles AssignmentsGridView.CustomRowFilter
+    Private Sub FilterMainRows(sender As Object, e As DevExpress.XtraGrid.Views.Base.RowFilterEventArgs) Handles MainGridView2.CustomRowFilter
 
         Dim dr2 As DataRow
-        dr2 = AssignmentsGridView.GetDataRow(e.ListSourceRow)
+        dr2 = MainGridView2.GetDataRow(e.ListSourceRow)
 
         If dr2 IsNot Nothing Then
 
-            Dim selectedClass As New FormAppointments.ClassSelection
+            Dim thisGrid As New FormAppointments.ClassSelection
 
             ' Null is tested first, so the numeric comparisons in the following branches only see
             ' real values.
@@ -61,17 +61,17 @@ Partial Public Class FormMain
 
             ' ClassId takes the row's GetString(1779) value, and zero or a negative value hides
             ' the row through the Else branch below.
-            With selectedClass
+            With thisGrid
                 .ClassId = dr2(ResourceStrings.GetString(1779))
             End With
 
-            If selectedClass.ClassId > 0 Then
+            If thisGrid.ClassId > 0 Then
 
                 ' A new data context is created for each row the filter visits, so every candidate
                 ' row costs one query against Classes.
                 Dim db As New DataClassStudyMinderDataContext(AppConfig.Settings.studyminder_dataConnectionString)
                 Dim cRow = From c In db.Classes
-                    Where c.ID = selectedClass.ClassId
+                    Where c.ID = thisGrid.ClassId
                     Select c
 
                 ' If no class has that ID, e.Handled stays False and the grid's default filtering
@@ -124,9 +124,9 @@ Partial Public Class FormMain
     Private Function GetRowCellFlag(cView As DevExpress.XtraGrid.Views.Grid.GridView, rowHandle As Integer) As String
 
         Dim flagColumn As GridColumn = cView.Columns(ResourceStrings.GetString(1881))
-        Dim isDateSet As Boolean = CBool(cView.GetRowCellValue(rowHandle, flagColumn))
+        Dim canSave As Boolean = CBool(cView.GetRowCellValue(rowHandle, flagColumn))
 
-        Return CStr(isDateSet)
+        Return CStr(canSave)
 
     End Function
 
@@ -142,12 +142,12 @@ Partial Public Class FormMain
     End Sub
 
     ''' <summary>
-    ''' Posting the editor commits the value to AssignmentsGridView, whose CellValueChanged event is
+    ''' Posting the editor commits the value to MainGridView2, whose CellValueChanged event is
     ''' handled by OnAssignmentCellValueChanged.
     ''' </summary>
     Private Sub CommitMainEdits(sender As Object, e As EventArgs) Handles CompletedCheckEditor.CheckedChanged
 
-        AssignmentsGridView.PostEditor()
+        MainGridView2.PostEditor()
 
     End Sub
 
@@ -184,7 +184,7 @@ Partial Public Class FormMain
     ''' Dispatches on the edited column's caption, then reads the focused row, validates the input
     ''' and writes derived cells of that row.
     ''' </summary>
-    Private Sub OnAssignmentCellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles AssignmentsGridView.CellValueChanged
+    Private Sub OnAssignmentCellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles MainGridView2.CellValueChanged
 
         If _isRefreshing = True Then
             Return
@@ -194,105 +194,105 @@ Partial Public Class FormMain
 
             ' The GetString(1539) cell is set ten minutes after the GetString(1520) date, so 09:00
             ' becomes 09:10.
-            Dim dr As DataRow = AssignmentsGridView.GetDataRow(AssignmentsGridView.FocusedRowHandle)
+            Dim dr As DataRow = MainGridView2.GetDataRow(MainGridView2.FocusedRowHandle)
             Dim updateDate As Date = dr(ResourceStrings.GetString(1520))
             dr(ResourceStrings.GetString(1539)) = updateDate.AddMinutes(10)
 
         ElseIf e.Column.Caption = ResourceStrings.GetString(51509) Then
 
-            ' The last matching position wins, and labelIndex stays 0 when nothing matches; for example, a
+            ' The last matching position wins, and dp stays 0 when nothing matches; for example, a
             ' value found at position 3 stores 24.
-            Dim classId As Int32 = e.Value
-            Dim labelIndex As Int32 = 0
+            Dim temp As Int32 = e.Value
+            Dim dp As Int32 = 0
             For k As Int32 = 1 To ClassList.Count
-                If ClassList(k) = classId Then
-                    labelIndex = k + 21
+                If ClassList(k) = temp Then
+                    dp = k + 21
                 End If
             Next
 
-            AssignmentsGridView.SetRowCellValue(e.RowHandle, AssignmentsGridView.Columns(ResourceStrings.GetString(1635)), labelIndex)
+            MainGridView2.SetRowCellValue(e.RowHandle, MainGridView2.Columns(ResourceStrings.GetString(1635)), dp)
 
         ElseIf e.Column.Caption = ResourceStrings.GetString(1896) Then
 
-            Dim dr As DataRow = AssignmentsGridView.GetDataRow(AssignmentsGridView.FocusedRowHandle)
-            Dim score As String = dr(ResourceStrings.GetString(1896))
+            Dim dr As DataRow = MainGridView2.GetDataRow(MainGridView2.FocusedRowHandle)
+            Dim upg As String = dr(ResourceStrings.GetString(1896))
 
             ' Empty input is kept, while non-numeric text, negative numbers or text longer than
             ' five characters clear the cell, so "-3" and "123456" both become "".
-            If Not score = "" Then
-                If Not IsNumeric(score) Then
+            If Not upg = "" Then
+                If Not IsNumeric(upg) Then
                     dr(ResourceStrings.GetString(1896)) = ""
-                    score = ""
+                    upg = ""
                 Else
-                    If score < 0 Then
+                    If upg < 0 Then
                         dr(ResourceStrings.GetString(1896)) = ""
-                        score = ""
-                    ElseIf Len(score) > 5 Then
+                        upg = ""
+                    ElseIf Len(upg) > 5 Then
                         dr(ResourceStrings.GetString(1896)) = ""
-                        score = ""
+                        upg = ""
                     End If
                 End If
             End If
 
             ' ResolveGrade runs only when ComputePercentage returns non-empty text;
             ' otherwise both derived cells are set to "".
-            Dim gradePercent As String = ComputePercentage(score, dr(ResourceStrings.GetString(1907)))
+            Dim u As String = ComputePercentage(upg, dr(ResourceStrings.GetString(1907)))
 
-            Dim grade As String = ""
+            Dim v As String = ""
 
-            If Not gradePercent = "" Then
-                grade = ResolveGrade(gradePercent, dr(ResourceStrings.GetString(1779)))
+            If Not u = "" Then
+                v = ResolveGrade(u, dr(ResourceStrings.GetString(1779)))
             End If
 
-            dr(ResourceStrings.GetString(1975)) = gradePercent
-            dr(ResourceStrings.GetString(1918)) = grade
+            dr(ResourceStrings.GetString(1975)) = u
+            dr(ResourceStrings.GetString(1918)) = v
 
         ElseIf e.Column.Caption = ResourceStrings.GetString(1907) Then
 
-            Dim dr As DataRow = AssignmentsGridView.GetDataRow(AssignmentsGridView.FocusedRowHandle)
-            Dim total As String = dr(ResourceStrings.GetString(1907))
+            Dim dr As DataRow = MainGridView2.GetDataRow(MainGridView2.FocusedRowHandle)
+            Dim upg As String = dr(ResourceStrings.GetString(1907))
 
             ' Same checks as the GetString(1896) branch, except that values below 1 are rejected,
             ' so "0" is cleared while "1" is kept.
-            If Not total = "" Then
-                If Not IsNumeric(total) Then
+            If Not upg = "" Then
+                If Not IsNumeric(upg) Then
                     dr(ResourceStrings.GetString(1907)) = ""
-                    total = ""
+                    upg = ""
                 Else
-                    If total < 1 Then
+                    If upg < 1 Then
                         dr(ResourceStrings.GetString(1907)) = ""
-                        total = ""
-                    ElseIf Len(total) > 5 Then
+                        upg = ""
+                    ElseIf Len(upg) > 5 Then
                         dr(ResourceStrings.GetString(1907)) = ""
-                        total = ""
+                        upg = ""
                     End If
                 End If
             End If
 
             ' ComputePercentage always receives the GetString(1896) value first and the
             ' GetString(1907) value second, in both branches.
-            Dim gradePercent As String = ComputePercentage(dr(ResourceStrings.GetString(1896)), total)
+            Dim u As String = ComputePercentage(dr(ResourceStrings.GetString(1896)), upg)
 
-            Dim grade As String = ""
+            Dim v As String = ""
 
-            If Not gradePercent = "" Then
-                grade = ResolveGrade(gradePercent, dr(ResourceStrings.GetString(1779)))
+            If Not u = "" Then
+                v = ResolveGrade(u, dr(ResourceStrings.GetString(1779)))
             End If
 
-            dr(ResourceStrings.GetString(1975)) = gradePercent
-            dr(ResourceStrings.GetString(1918)) = grade
+            dr(ResourceStrings.GetString(1975)) = u
+            dr(ResourceStrings.GetString(1918)) = v
 
         ElseIf e.Column.Caption = ResourceStrings.GetString(63141) Then
 
-            Dim dr As DataRow = AssignmentsGridView.GetDataRow(AssignmentsGridView.FocusedRowHandle)
-            Dim estimatedTime As String = dr(ResourceStrings.GetString(1826))
-            Dim percentComplete As String = dr(ResourceStrings.GetString(1841))
-            Dim isDone As Boolean = dr(ResourceStrings.GetString(1872))
+            Dim dr As DataRow = MainGridView2.GetDataRow(MainGridView2.FocusedRowHandle)
+            Dim upg As String = dr(ResourceStrings.GetString(1826))
+            Dim upt As String = dr(ResourceStrings.GetString(1841))
+            Dim uptS As Boolean = dr(ResourceStrings.GetString(1872))
 
             ' The result of ComputeAdjustedTime from the row's GetString(1826), GetString(1841)
             ' and GetString(1872) values replaces the GetString(1958) cell.
-            Dim timeLeft As String = ComputeAdjustedTime(estimatedTime, percentComplete, isDone)
-            dr(ResourceStrings.GetString(1958)) = timeLeft
+            Dim dtn As String = ComputeAdjustedTime(upg, upt, uptS)
+            dr(ResourceStrings.GetString(1958)) = dtn
 
         ElseIf e.Column.Caption = ResourceStrings.GetString(25508) Then
 
@@ -300,26 +300,26 @@ Partial Public Class FormMain
             ' otherwise run again and overwrite GetString(1841).
             _isRefreshing = True
 
-            Dim dr As DataRow = AssignmentsGridView.GetDataRow(AssignmentsGridView.FocusedRowHandle)
-            Dim estimatedTime As String = dr(ResourceStrings.GetString(1826))
-            Dim percentComplete As String = dr(ResourceStrings.GetString(1841))
-            Dim isDone As Boolean = dr(ResourceStrings.GetString(1872))
+            Dim dr As DataRow = MainGridView2.GetDataRow(MainGridView2.FocusedRowHandle)
+            Dim upg As String = dr(ResourceStrings.GetString(1826))
+            Dim upt As String = dr(ResourceStrings.GetString(1841))
+            Dim uptS As Boolean = dr(ResourceStrings.GetString(1872))
 
-            percentComplete = NormalizePercent(percentComplete)
-            dr(ResourceStrings.GetString(1841)) = percentComplete
+            upt = NormalizePercent(upt)
+            dr(ResourceStrings.GetString(1841)) = upt
 
             ' The Boolean column becomes True only when the normalized value equals
             ' GetString(25499), which keeps the two columns in step.
-            If percentComplete = ResourceStrings.GetString(25499) Then
+            If upt = ResourceStrings.GetString(25499) Then
                 dr(ResourceStrings.GetString(1872)) = True
-                isDone = True
+                uptS = True
             Else
                 dr(ResourceStrings.GetString(1872)) = False
-                isDone = False
+                uptS = False
             End If
 
-            Dim timeLeft As String = ComputeAdjustedTime(estimatedTime, percentComplete, isDone)
-            dr(ResourceStrings.GetString(1958)) = timeLeft
+            Dim dtn As String = ComputeAdjustedTime(upg, upt, uptS)
+            dr(ResourceStrings.GetString(1958)) = dtn
 
             _isRefreshing = False
 
@@ -327,23 +327,23 @@ Partial Public Class FormMain
 
             _isRefreshing = True
 
-            Dim dr As DataRow = AssignmentsGridView.GetDataRow(AssignmentsGridView.FocusedRowHandle)
-            Dim estimatedTime As String = dr(ResourceStrings.GetString(1826))
-            Dim percentComplete As String = dr(ResourceStrings.GetString(1841))
-            Dim isDone As Boolean = dr(ResourceStrings.GetString(1872))
+            Dim dr As DataRow = MainGridView2.GetDataRow(MainGridView2.FocusedRowHandle)
+            Dim upg As String = dr(ResourceStrings.GetString(1826))
+            Dim upt As String = dr(ResourceStrings.GetString(1841))
+            Dim uptS As Boolean = dr(ResourceStrings.GetString(1872))
 
             ' In the reverse direction, the Boolean chooses the text written back:
             ' GetString(25499) for True and GetString(25417) for False.
-            If isDone Then
+            If uptS Then
                 dr(ResourceStrings.GetString(1841)) = ResourceStrings.GetString(25499)
-                percentComplete = ResourceStrings.GetString(25499)
+                upt = ResourceStrings.GetString(25499)
             Else
                 dr(ResourceStrings.GetString(1841)) = ResourceStrings.GetString(25417)
-                percentComplete = ResourceStrings.GetString(25417)
+                upt = ResourceStrings.GetString(25417)
             End If
 
-            Dim timeLeft As String = ComputeAdjustedTime(estimatedTime, percentComplete, isDone)
-            dr(ResourceStrings.GetString(1958)) = timeLeft
+            Dim dtn As String = ComputeAdjustedTime(upg, upt, uptS)
+            dr(ResourceStrings.GetString(1958)) = dtn
 
             _isRefreshing = False
 

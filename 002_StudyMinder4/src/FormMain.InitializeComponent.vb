@@ -5,9 +5,9 @@ Partial Public NotInheritable Class FormMain
 
     ''' <summary>
     ''' The designer part in its plainest working form: the controls the code uses. The storage and
-    ''' the grids are bound to the Schedule table of Database under the names the code reads. Ribbon: the Home page, and the calendar page in CalendarCategory. Left: the
+    ''' the grids are bound to the Schedule table of Database under the names the code reads. Ribbon: the Home page, and the calendar page in MainCategory. Left: the
     ''' navigation bar (calendar, study time, alerts, stopwatch, quote). Right: ContentPanel with the
-    ''' scheduler, MainGrid (assignments in AssignmentsGridView, tasks in TasksGridView) and the list
+    ''' scheduler, MainGrid (assignments in MainGridView2, tasks in TasksGridView) and the list
     ''' (ListGrid) with its labels and period box. Images are blank placeholders.
     ''' </summary>
     <System.Diagnostics.DebuggerStepThrough()> _
@@ -16,31 +16,31 @@ Partial Public NotInheritable Class FormMain
         Me.Database = New StudyMinder4.studyminderdataDataSet()
         Me.MainBindingSource = New System.Windows.Forms.BindingSource(Me._components)
         Me.AppointmentsBindingSource = New System.Windows.Forms.BindingSource(Me._components)
-        Me.SchedulerResourcesBindingSource = New System.Windows.Forms.BindingSource(Me._components)
+        Me.SubjectsBindingSource = New System.Windows.Forms.BindingSource(Me._components)
         Me.ScheduleAdapter = New StudyMinder4.studyminderdataDataSetTableAdapters.ScheduleTableAdapter()
         Me.ResourcesAdapter = New StudyMinder4.studyminderdataDataSetTableAdapters.ResourcesTableAdapter()
         Me.Storage = New DevExpress.XtraScheduler.SchedulerStorage(Me._components)
         Me.Scheduler = New DevExpress.XtraScheduler.SchedulerControl()
         Me.Navigator = New DevExpress.XtraScheduler.DateNavigator()
         Me.AppointmentImages = New DevExpress.Utils.ImageCollection()
-        Me.ColorSwatchImages = New DevExpress.Utils.ImageCollection()
-        Me.StatusSwatchImages = New DevExpress.Utils.ImageCollection()
+        Me.ImageCollection01 = New DevExpress.Utils.ImageCollection()
+        Me.ImageCollection02 = New DevExpress.Utils.ImageCollection()
         Me.ImageCollection03 = New DevExpress.Utils.ImageCollection()
-        Me.AssignmentEditImages = New DevExpress.Utils.ImageCollection()
-        Me.TaskEditImages = New DevExpress.Utils.ImageCollection()
+        Me.ImageCollection04 = New DevExpress.Utils.ImageCollection()
+        Me.IconCollection = New DevExpress.Utils.ImageCollection()
         Me.MainRibbon = New DevExpress.XtraBars.Ribbon.RibbonControl()
         Me.HomePage = New DevExpress.XtraBars.Ribbon.RibbonPage()
         Me.ViewGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
         Me.AppointmentGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
         Me.ToolsGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
         Me.PrintGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
-        Me.CalendarCategory = New DevExpress.XtraBars.Ribbon.RibbonPageCategory()
-        Me.CalendarPage = New DevExpress.XtraBars.Ribbon.RibbonPage()
+        Me.MainCategory = New DevExpress.XtraBars.Ribbon.RibbonPageCategory()
+        Me.HomePage2 = New DevExpress.XtraBars.Ribbon.RibbonPage()
         Me.NavigateGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
         Me.ViewsGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
-        Me.AssignmentsCheckItem = New DevExpress.XtraBars.BarCheckItem()
-        Me.CalendarCheckItem = New DevExpress.XtraBars.BarCheckItem()
-        Me.TasksCheckItem = New DevExpress.XtraBars.BarCheckItem()
+        Me.RibbonCheckFirst = New DevExpress.XtraBars.BarCheckItem()
+        Me.RibbonCheckSecond = New DevExpress.XtraBars.BarCheckItem()
+        Me.RibbonCheckThird = New DevExpress.XtraBars.BarCheckItem()
         Me.ListCheckItem = New DevExpress.XtraBars.BarCheckItem()
         Me.NewAssignmentButton = New DevExpress.XtraBars.BarButtonItem()
         Me.NewStudyTimeButton = New DevExpress.XtraBars.BarButtonItem()
@@ -51,7 +51,7 @@ Partial Public NotInheritable Class FormMain
         Me.PrimaryButton = New DevExpress.XtraBars.BarButtonItem()
         Me.OptionsButton = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonReminders = New DevExpress.XtraBars.BarButtonItem()
-        Me.GpaButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.RibbonButtonSixth = New DevExpress.XtraBars.BarButtonItem()
         Me.DataFolderButton = New DevExpress.XtraBars.BarButtonItem()
         Me.SkinGalleryItem = New DevExpress.XtraBars.RibbonGalleryBarItem()
         Me.PrintButton = New DevExpress.XtraBars.BarButtonItem()
@@ -80,52 +80,52 @@ Partial Public NotInheritable Class FormMain
         Me.CurrentTimeItem = New DevExpress.XtraBars.BarStaticItem()
         Me.SkinPopupMenu = New DevExpress.XtraBars.PopupMenu()
         Me.MainNavBar = New DevExpress.XtraNavBar.NavBarControl()
-        Me.CalendarNavGroup = New DevExpress.XtraNavBar.NavBarGroup()
-        Me.StudyTimeNavGroup = New DevExpress.XtraNavBar.NavBarGroup()
-        Me.AlertsNavGroup = New DevExpress.XtraNavBar.NavBarGroup()
-        Me.StopwatchNavGroup = New DevExpress.XtraNavBar.NavBarGroup()
+        Me.NavGroupFirst = New DevExpress.XtraNavBar.NavBarGroup()
+        Me.NavGroupSecond = New DevExpress.XtraNavBar.NavBarGroup()
+        Me.NavGroupThird = New DevExpress.XtraNavBar.NavBarGroup()
+        Me.NavGroupFourth = New DevExpress.XtraNavBar.NavBarGroup()
         Me.QuoteNavGroup = New DevExpress.XtraNavBar.NavBarGroup()
-        Me.CalendarNavContainer = New DevExpress.XtraNavBar.NavBarGroupControlContainer()
-        Me.StudyTimeNavContainer = New DevExpress.XtraNavBar.NavBarGroupControlContainer()
-        Me.StopwatchNavContainer = New DevExpress.XtraNavBar.NavBarGroupControlContainer()
+        Me.NavGroupFirstContainer = New DevExpress.XtraNavBar.NavBarGroupControlContainer()
+        Me.NavGroupSecondContainer = New DevExpress.XtraNavBar.NavBarGroupControlContainer()
+        Me.NavGroupFourthContainer = New DevExpress.XtraNavBar.NavBarGroupControlContainer()
         Me.QuoteNavContainer = New DevExpress.XtraNavBar.NavBarGroupControlContainer()
-        Me.MoreMonthsLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.FewerMonthsLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.HoverLabelFirst = New DevExpress.XtraEditors.LabelControl()
+        Me.HoverLabelSecond = New DevExpress.XtraEditors.LabelControl()
         Me.SuggestedTimeEdit = New DevExpress.XtraEditors.TextEdit()
         Me.MinimumTimeEdit = New DevExpress.XtraEditors.TextEdit()
         Me.TotalTimeLeftEdit = New DevExpress.XtraEditors.TextEdit()
         Me.OpenAssignmentsEdit = New DevExpress.XtraEditors.TextEdit()
-        Me.StopwatchTimeLabel = New System.Windows.Forms.Label()
-        Me.StopwatchSecondsButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.StopwatchResetButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.StopwatchStartButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.InfoLabelFourth = New System.Windows.Forms.Label()
+        Me.ActionButtonFourth = New DevExpress.XtraEditors.SimpleButton()
+        Me.ActionButtonFifth = New DevExpress.XtraEditors.SimpleButton()
+        Me.ActionButtonSixth = New DevExpress.XtraEditors.SimpleButton()
         Me.QuoteMemo = New DevExpress.XtraEditors.MemoEdit()
         Me.PreviousQuoteLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.NextQuoteLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.HoverLabelThird = New DevExpress.XtraEditors.LabelControl()
         Me.AboutLabel = New DevExpress.XtraEditors.LabelControl()
         Me.RegistrationLabel = New DevExpress.XtraEditors.LabelControl()
         Me.UpgradeLabel = New DevExpress.XtraEditors.LabelControl()
         Me.PurchaseLabel = New DevExpress.XtraEditors.LabelControl()
         Me.ContentPanel = New DevExpress.XtraEditors.PanelControl()
         Me.MainGrid = New DevExpress.XtraGrid.GridControl()
-        Me.AssignmentsGridView = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.MainGridView2 = New DevExpress.XtraGrid.Views.Grid.GridView()
         Me.TasksGridView = New DevExpress.XtraGrid.Views.Grid.GridView()
         Me.ListGrid = New DevExpress.XtraGrid.GridControl()
-        Me.ListGridView = New DevExpress.XtraGrid.Views.Grid.GridView()
-        Me.AssignmentSubjectColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentClassColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentDateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentTimeColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentEstTimeColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentPercentCompleteColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentDoneColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentTimeLeftColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentScoreColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentTotalColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentGradePercentColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentGradeColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentLabelColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AssignmentEditColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.CustomDataGridView = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.DataColumn07 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn13 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn04 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn31 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn17 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn18 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn19 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn26 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn20 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn21 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn27 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn22 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn09 = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DataColumn30 = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.SubjectColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.PriorityColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.ReminderColumn = New DevExpress.XtraGrid.Columns.GridColumn()
@@ -142,23 +142,23 @@ Partial Public NotInheritable Class FormMain
         Me.ListDoneColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.ListDoneDataColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.ListIdColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.ClassComboRepository = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
-        Me.StatusComboRepository = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
+        Me.ImageComboRepository01 = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
+        Me.ImageComboRepository02 = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
         Me.ImageComboRepository03 = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
-        Me.EditColumnComboRepository = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
-        Me.LabelComboRepository = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
+        Me.ImageComboRepository04 = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
+        Me.StatusImageComboBox = New DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox()
         Me.DateRepository = New DevExpress.XtraEditors.Repository.RepositoryItemDateEdit()
         Me.TimeRepository = New DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit()
         Me.CompletedCheckEditor = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
         Me.ReminderCheckEditor = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
         Me.TaskDoneCheckEditor = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
-        Me.TodayDateLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.DaysLeftLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.TermNameLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.PeriodCaptionLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.DaysLeftCaptionLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.TermCaptionLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.PeriodComboBox = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.DetailLabelSecond = New DevExpress.XtraEditors.LabelControl()
+        Me.DetailLabelThird = New DevExpress.XtraEditors.LabelControl()
+        Me.DetailLabelFourth = New DevExpress.XtraEditors.LabelControl()
+        Me.DetailLabelFifth = New DevExpress.XtraEditors.LabelControl()
+        Me.DetailLabelSixth = New DevExpress.XtraEditors.LabelControl()
+        Me.DetailLabelSeventh = New DevExpress.XtraEditors.LabelControl()
+        Me.SelectionComboBox = New DevExpress.XtraEditors.ComboBoxEdit()
         Me.ClockTimer = New System.Windows.Forms.Timer(Me._components)
         Me.StopwatchTimer = New System.Windows.Forms.Timer(Me._components)
         Me.TermPromptTimer = New System.Windows.Forms.Timer(Me._components)
@@ -170,8 +170,8 @@ Partial Public NotInheritable Class FormMain
         Me.MainBindingSource.DataSource = Me.Database
         Me.AppointmentsBindingSource.DataMember = ResourceStrings.GetString(23961)
         Me.AppointmentsBindingSource.DataSource = Me.MainBindingSource
-        Me.SchedulerResourcesBindingSource.DataMember = "Resources"
-        Me.SchedulerResourcesBindingSource.DataSource = Me.Database
+        Me.SubjectsBindingSource.DataMember = "Resources"
+        Me.SubjectsBindingSource.DataSource = Me.Database
         Me.ScheduleAdapter.ClearBeforeFill = True
         Me.ResourcesAdapter.ClearBeforeFill = True
         '
@@ -215,18 +215,18 @@ Partial Public NotInheritable Class FormMain
         Me.Storage.Appointments.Mappings.Status = "Status"
         Me.Storage.Appointments.Mappings.Subject = "Subject"
         Me.Storage.Appointments.Mappings.Type = "Type"
-        Me.Storage.Resources.DataSource = Me.SchedulerResourcesBindingSource
+        Me.Storage.Resources.DataSource = Me.SubjectsBindingSource
         Me.Scheduler.Name = "Scheduler"
         Me.Scheduler.Storage = Me.Storage
         Me.Navigator.Name = "Navigator"
         Me.Navigator.SchedulerControl = Me.Scheduler
         Me.Navigator.SetBounds(0, 0, 220, 176)
         '
-        'Ribbon: Home page, and the calendar page that CalendarCategory shows with the scheduler
+        'Ribbon: Home page, and the calendar page that MainCategory shows with the scheduler
         '
-        Me.AssignmentsCheckItem.Caption = "Assignments"
-        Me.CalendarCheckItem.Caption = "Calendar"
-        Me.TasksCheckItem.Caption = "Tasks"
+        Me.RibbonCheckFirst.Caption = "Assignments"
+        Me.RibbonCheckSecond.Caption = "Calendar"
+        Me.RibbonCheckThird.Caption = "Tasks"
         Me.ListCheckItem.Caption = "List"
         Me.NewAssignmentButton.Caption = "New Assignment"
         Me.NewStudyTimeButton.Caption = "New Study Time"
@@ -237,7 +237,7 @@ Partial Public NotInheritable Class FormMain
         Me.PrimaryButton.Caption = "Labels"
         Me.OptionsButton.Caption = "Options"
         Me.BarButtonReminders.Caption = "Reminders"
-        Me.GpaButton.Caption = "GPA"
+        Me.RibbonButtonSixth.Caption = "GPA"
         Me.DataFolderButton.Caption = "Data Folder"
         Me.SkinGalleryItem.Caption = "Skins"
         Me.PrintButton.Caption = "Print"
@@ -257,9 +257,9 @@ Partial Public NotInheritable Class FormMain
         Me.HelpMenuItem.ItemLinks.Add(Me.HelpFileButton)
         Me.HelpMenuItem.ItemLinks.Add(Me.VideoHelpButton)
         Me.ViewGroup.ItemLinks.Add(Me.FileMenuItem)
-        Me.ViewGroup.ItemLinks.Add(Me.AssignmentsCheckItem)
-        Me.ViewGroup.ItemLinks.Add(Me.CalendarCheckItem)
-        Me.ViewGroup.ItemLinks.Add(Me.TasksCheckItem)
+        Me.ViewGroup.ItemLinks.Add(Me.RibbonCheckFirst)
+        Me.ViewGroup.ItemLinks.Add(Me.RibbonCheckSecond)
+        Me.ViewGroup.ItemLinks.Add(Me.RibbonCheckThird)
         Me.ViewGroup.ItemLinks.Add(Me.ListCheckItem)
         Me.ViewGroup.ItemLinks.Add(Me.BarButtonReminders)
         Me.AppointmentGroup.ItemLinks.Add(Me.NewAssignmentButton)
@@ -270,7 +270,7 @@ Partial Public NotInheritable Class FormMain
         Me.ToolsGroup.ItemLinks.Add(Me.TermsButton)
         Me.ToolsGroup.ItemLinks.Add(Me.PrimaryButton)
         Me.ToolsGroup.ItemLinks.Add(Me.OptionsButton)
-        Me.ToolsGroup.ItemLinks.Add(Me.GpaButton)
+        Me.ToolsGroup.ItemLinks.Add(Me.RibbonButtonSixth)
         Me.ToolsGroup.ItemLinks.Add(Me.DataFolderButton)
         Me.ToolsGroup.ItemLinks.Add(Me.SkinGalleryItem)
         Me.PrintGroup.ItemLinks.Add(Me.PrintButton)
@@ -316,54 +316,54 @@ Partial Public NotInheritable Class FormMain
         Me.ViewsGroup.ItemLinks.Add(Me.WeekViewItem)
         Me.ViewsGroup.ItemLinks.Add(Me.MonthViewItem)
         Me.ViewsGroup.ItemLinks.Add(Me.TimelineViewItem)
-        Me.CalendarPage.Text = "Calendar"
-        Me.CalendarPage.Groups.Add(Me.NavigateGroup)
-        Me.CalendarPage.Groups.Add(Me.ViewsGroup)
-        Me.CalendarCategory.Pages.Add(Me.CalendarPage)
+        Me.HomePage2.Text = "Calendar"
+        Me.HomePage2.Groups.Add(Me.NavigateGroup)
+        Me.HomePage2.Groups.Add(Me.ViewsGroup)
+        Me.MainCategory.Pages.Add(Me.HomePage2)
         Me.MainRibbon.Name = "MainRibbon"
         Me.MainRibbon.Pages.Add(Me.HomePage)
-        Me.MainRibbon.PageCategories.Add(Me.CalendarCategory)
+        Me.MainRibbon.PageCategories.Add(Me.MainCategory)
         Me.StatusStrip.ItemLinks.Add(Me.StatusItem)
         Me.StatusStrip.ItemLinks.Add(Me.CurrentDateItem)
         Me.StatusStrip.ItemLinks.Add(Me.CurrentTimeItem)
         '
         'Navigation bar: calendar, study time, alerts, stopwatch and quote groups
         '
-        Me.MoreMonthsLabel.Text = "More months"
-        Me.MoreMonthsLabel.SetBounds(8, 179, 90, 16)
-        Me.FewerMonthsLabel.Text = "Fewer months"
-        Me.FewerMonthsLabel.SetBounds(110, 179, 90, 16)
-        Me.FewerMonthsLabel.Visible = False
-        Me.CalendarNavContainer.Height = 200
-        Me.CalendarNavContainer.Controls.Add(Me.Navigator)
-        Me.CalendarNavContainer.Controls.Add(Me.MoreMonthsLabel)
-        Me.CalendarNavContainer.Controls.Add(Me.FewerMonthsLabel)
+        Me.HoverLabelFirst.Text = "More months"
+        Me.HoverLabelFirst.SetBounds(8, 179, 90, 16)
+        Me.HoverLabelSecond.Text = "Fewer months"
+        Me.HoverLabelSecond.SetBounds(110, 179, 90, 16)
+        Me.HoverLabelSecond.Visible = False
+        Me.NavGroupFirstContainer.Height = 200
+        Me.NavGroupFirstContainer.Controls.Add(Me.Navigator)
+        Me.NavGroupFirstContainer.Controls.Add(Me.HoverLabelFirst)
+        Me.NavGroupFirstContainer.Controls.Add(Me.HoverLabelSecond)
         Me.SuggestedTimeEdit.SetBounds(8, 4, 100, 20)
         Me.MinimumTimeEdit.SetBounds(8, 28, 100, 20)
         Me.TotalTimeLeftEdit.SetBounds(8, 52, 100, 20)
         Me.OpenAssignmentsEdit.SetBounds(8, 76, 100, 20)
-        Me.StudyTimeNavContainer.Height = 100
-        Me.StudyTimeNavContainer.Controls.Add(Me.SuggestedTimeEdit)
-        Me.StudyTimeNavContainer.Controls.Add(Me.MinimumTimeEdit)
-        Me.StudyTimeNavContainer.Controls.Add(Me.TotalTimeLeftEdit)
-        Me.StudyTimeNavContainer.Controls.Add(Me.OpenAssignmentsEdit)
-        Me.StopwatchTimeLabel.SetBounds(8, 4, 200, 24)
-        Me.StopwatchStartButton.Text = ResourceStrings.GetString(67773)
-        Me.StopwatchStartButton.SetBounds(8, 32, 64, 23)
-        Me.StopwatchResetButton.Text = "Reset"
-        Me.StopwatchResetButton.SetBounds(76, 32, 64, 23)
-        Me.StopwatchSecondsButton.Text = "Seconds"
-        Me.StopwatchSecondsButton.SetBounds(144, 32, 64, 23)
-        Me.StopwatchNavContainer.Height = 60
-        Me.StopwatchNavContainer.Controls.Add(Me.StopwatchTimeLabel)
-        Me.StopwatchNavContainer.Controls.Add(Me.StopwatchStartButton)
-        Me.StopwatchNavContainer.Controls.Add(Me.StopwatchResetButton)
-        Me.StopwatchNavContainer.Controls.Add(Me.StopwatchSecondsButton)
+        Me.NavGroupSecondContainer.Height = 100
+        Me.NavGroupSecondContainer.Controls.Add(Me.SuggestedTimeEdit)
+        Me.NavGroupSecondContainer.Controls.Add(Me.MinimumTimeEdit)
+        Me.NavGroupSecondContainer.Controls.Add(Me.TotalTimeLeftEdit)
+        Me.NavGroupSecondContainer.Controls.Add(Me.OpenAssignmentsEdit)
+        Me.InfoLabelFourth.SetBounds(8, 4, 200, 24)
+        Me.ActionButtonSixth.Text = ResourceStrings.GetString(67773)
+        Me.ActionButtonSixth.SetBounds(8, 32, 64, 23)
+        Me.ActionButtonFifth.Text = "Reset"
+        Me.ActionButtonFifth.SetBounds(76, 32, 64, 23)
+        Me.ActionButtonFourth.Text = "Seconds"
+        Me.ActionButtonFourth.SetBounds(144, 32, 64, 23)
+        Me.NavGroupFourthContainer.Height = 60
+        Me.NavGroupFourthContainer.Controls.Add(Me.InfoLabelFourth)
+        Me.NavGroupFourthContainer.Controls.Add(Me.ActionButtonSixth)
+        Me.NavGroupFourthContainer.Controls.Add(Me.ActionButtonFifth)
+        Me.NavGroupFourthContainer.Controls.Add(Me.ActionButtonFourth)
         Me.QuoteMemo.SetBounds(8, 4, 200, 80)
         Me.PreviousQuoteLabel.Text = "<"
         Me.PreviousQuoteLabel.SetBounds(8, 88, 16, 16)
-        Me.NextQuoteLabel.Text = ">"
-        Me.NextQuoteLabel.SetBounds(192, 88, 16, 16)
+        Me.HoverLabelThird.Text = ">"
+        Me.HoverLabelThird.SetBounds(192, 88, 16, 16)
         Me.AboutLabel.Text = "About"
         Me.AboutLabel.SetBounds(8, 110, 90, 16)
         Me.RegistrationLabel.Text = "Registration"
@@ -375,93 +375,93 @@ Partial Public NotInheritable Class FormMain
         Me.QuoteNavContainer.Height = 150
         Me.QuoteNavContainer.Controls.Add(Me.QuoteMemo)
         Me.QuoteNavContainer.Controls.Add(Me.PreviousQuoteLabel)
-        Me.QuoteNavContainer.Controls.Add(Me.NextQuoteLabel)
+        Me.QuoteNavContainer.Controls.Add(Me.HoverLabelThird)
         Me.QuoteNavContainer.Controls.Add(Me.AboutLabel)
         Me.QuoteNavContainer.Controls.Add(Me.RegistrationLabel)
         Me.QuoteNavContainer.Controls.Add(Me.UpgradeLabel)
         Me.QuoteNavContainer.Controls.Add(Me.PurchaseLabel)
-        Me.CalendarNavGroup.Caption = "Calendar"
-        Me.CalendarNavGroup.ControlContainer = Me.CalendarNavContainer
-        Me.StudyTimeNavGroup.Caption = "Study Time"
-        Me.StudyTimeNavGroup.ControlContainer = Me.StudyTimeNavContainer
-        Me.AlertsNavGroup.Caption = "Alerts"
-        Me.StopwatchNavGroup.Caption = "Stopwatch"
-        Me.StopwatchNavGroup.ControlContainer = Me.StopwatchNavContainer
+        Me.NavGroupFirst.Caption = "Calendar"
+        Me.NavGroupFirst.ControlContainer = Me.NavGroupFirstContainer
+        Me.NavGroupSecond.Caption = "Study Time"
+        Me.NavGroupSecond.ControlContainer = Me.NavGroupSecondContainer
+        Me.NavGroupThird.Caption = "Alerts"
+        Me.NavGroupFourth.Caption = "Stopwatch"
+        Me.NavGroupFourth.ControlContainer = Me.NavGroupFourthContainer
         Me.QuoteNavGroup.Caption = "Quote"
         Me.QuoteNavGroup.ControlContainer = Me.QuoteNavContainer
         Me.MainNavBar.Name = "MainNavBar"
         Me.MainNavBar.Dock = System.Windows.Forms.DockStyle.Left
         Me.MainNavBar.Width = 230
-        Me.MainNavBar.Groups.Add(Me.CalendarNavGroup)
-        Me.MainNavBar.Groups.Add(Me.StudyTimeNavGroup)
-        Me.MainNavBar.Groups.Add(Me.AlertsNavGroup)
-        Me.MainNavBar.Groups.Add(Me.StopwatchNavGroup)
+        Me.MainNavBar.Groups.Add(Me.NavGroupFirst)
+        Me.MainNavBar.Groups.Add(Me.NavGroupSecond)
+        Me.MainNavBar.Groups.Add(Me.NavGroupThird)
+        Me.MainNavBar.Groups.Add(Me.NavGroupFourth)
         Me.MainNavBar.Groups.Add(Me.QuoteNavGroup)
         '
-        'MainGrid: assignments (AssignmentsGridView) and tasks (TasksGridView) of the Schedule table
+        'MainGrid: assignments (MainGridView2) and tasks (TasksGridView) of the Schedule table
         '
-        Me.AssignmentSubjectColumn.Name = "DataColumn07"
-        Me.AssignmentSubjectColumn.Visible = True
-        Me.AssignmentSubjectColumn.Caption = "Subject"
-        Me.AssignmentSubjectColumn.FieldName = "Subject"
-        Me.AssignmentClassColumn.Name = "DataColumn13"
-        Me.AssignmentClassColumn.Visible = True
-        Me.AssignmentClassColumn.Caption = ResourceStrings.GetString(51509)
-        Me.AssignmentClassColumn.FieldName = ResourceStrings.GetString(1779)
-        Me.AssignmentClassColumn.ColumnEdit = Me.ClassComboRepository
-        Me.AssignmentDateColumn.Name = "DataColumn04"
-        Me.AssignmentDateColumn.Visible = True
-        Me.AssignmentDateColumn.Caption = ResourceStrings.GetString(26572)
-        Me.AssignmentDateColumn.FieldName = ResourceStrings.GetString(1520)
-        Me.AssignmentDateColumn.ColumnEdit = Me.DateRepository
-        Me.AssignmentTimeColumn.Name = "DataColumn31"
-        Me.AssignmentTimeColumn.Visible = True
-        Me.AssignmentTimeColumn.Caption = ResourceStrings.GetString(35194)
-        Me.AssignmentTimeColumn.FieldName = ResourceStrings.GetString(1520)
-        Me.AssignmentTimeColumn.ColumnEdit = Me.TimeRepository
-        Me.AssignmentEstTimeColumn.Name = "DataColumn17"
-        Me.AssignmentEstTimeColumn.Visible = True
-        Me.AssignmentEstTimeColumn.Caption = ResourceStrings.GetString(63141)
-        Me.AssignmentEstTimeColumn.FieldName = ResourceStrings.GetString(1826)
-        Me.AssignmentPercentCompleteColumn.Name = "DataColumn18"
-        Me.AssignmentPercentCompleteColumn.Visible = True
-        Me.AssignmentPercentCompleteColumn.Caption = ResourceStrings.GetString(25508)
-        Me.AssignmentPercentCompleteColumn.FieldName = ResourceStrings.GetString(1841)
-        Me.AssignmentDoneColumn.Name = "DataColumn19"
-        Me.AssignmentDoneColumn.Visible = True
-        Me.AssignmentDoneColumn.Caption = ResourceStrings.GetString(1872)
-        Me.AssignmentDoneColumn.FieldName = ResourceStrings.GetString(1872)
-        Me.AssignmentDoneColumn.ColumnEdit = Me.CompletedCheckEditor
-        Me.AssignmentTimeLeftColumn.Name = "DataColumn26"
-        Me.AssignmentTimeLeftColumn.Visible = True
-        Me.AssignmentTimeLeftColumn.Caption = "Time Left"
-        Me.AssignmentTimeLeftColumn.FieldName = ResourceStrings.GetString(1958)
-        Me.AssignmentScoreColumn.Name = "DataColumn20"
-        Me.AssignmentScoreColumn.Visible = True
-        Me.AssignmentScoreColumn.Caption = ResourceStrings.GetString(1896)
-        Me.AssignmentScoreColumn.FieldName = ResourceStrings.GetString(1896)
-        Me.AssignmentTotalColumn.Name = "DataColumn21"
-        Me.AssignmentTotalColumn.Visible = True
-        Me.AssignmentTotalColumn.Caption = ResourceStrings.GetString(1907)
-        Me.AssignmentTotalColumn.FieldName = ResourceStrings.GetString(1907)
-        Me.AssignmentGradePercentColumn.Name = "DataColumn27"
-        Me.AssignmentGradePercentColumn.Visible = True
-        Me.AssignmentGradePercentColumn.Caption = "Percent"
-        Me.AssignmentGradePercentColumn.FieldName = ResourceStrings.GetString(1975)
-        Me.AssignmentGradeColumn.Name = "DataColumn22"
-        Me.AssignmentGradeColumn.Visible = True
-        Me.AssignmentGradeColumn.Caption = "Grade"
-        Me.AssignmentGradeColumn.FieldName = ResourceStrings.GetString(1918)
-        Me.AssignmentLabelColumn.Name = "DataColumn09"
-        Me.AssignmentLabelColumn.FieldName = ResourceStrings.GetString(1635)
-        Me.AssignmentEditColumn.Name = "DataColumn30"
-        Me.AssignmentEditColumn.Visible = True
-        Me.AssignmentEditColumn.Caption = ResourceStrings.GetString(24242)
-        Me.AssignmentEditColumn.FieldName = "Edit"
-        Me.AssignmentEditColumn.UnboundType = DevExpress.Data.UnboundColumnType.Integer
-        Me.AssignmentEditColumn.ColumnEdit = Me.EditColumnComboRepository
-        Me.AssignmentsGridView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.AssignmentSubjectColumn, Me.AssignmentClassColumn, Me.AssignmentDateColumn, Me.AssignmentTimeColumn, Me.AssignmentEstTimeColumn, Me.AssignmentPercentCompleteColumn, Me.AssignmentDoneColumn, Me.AssignmentTimeLeftColumn, Me.AssignmentScoreColumn, Me.AssignmentTotalColumn, Me.AssignmentGradePercentColumn, Me.AssignmentGradeColumn, Me.AssignmentLabelColumn, Me.AssignmentEditColumn})
-        Me.AssignmentsGridView.Name = "MainGridView2"
+        Me.DataColumn07.Name = "DataColumn07"
+        Me.DataColumn07.Visible = True
+        Me.DataColumn07.Caption = "Subject"
+        Me.DataColumn07.FieldName = "Subject"
+        Me.DataColumn13.Name = "DataColumn13"
+        Me.DataColumn13.Visible = True
+        Me.DataColumn13.Caption = ResourceStrings.GetString(51509)
+        Me.DataColumn13.FieldName = ResourceStrings.GetString(1779)
+        Me.DataColumn13.ColumnEdit = Me.ImageComboRepository01
+        Me.DataColumn04.Name = "DataColumn04"
+        Me.DataColumn04.Visible = True
+        Me.DataColumn04.Caption = ResourceStrings.GetString(26572)
+        Me.DataColumn04.FieldName = ResourceStrings.GetString(1520)
+        Me.DataColumn04.ColumnEdit = Me.DateRepository
+        Me.DataColumn31.Name = "DataColumn31"
+        Me.DataColumn31.Visible = True
+        Me.DataColumn31.Caption = ResourceStrings.GetString(35194)
+        Me.DataColumn31.FieldName = ResourceStrings.GetString(1520)
+        Me.DataColumn31.ColumnEdit = Me.TimeRepository
+        Me.DataColumn17.Name = "DataColumn17"
+        Me.DataColumn17.Visible = True
+        Me.DataColumn17.Caption = ResourceStrings.GetString(63141)
+        Me.DataColumn17.FieldName = ResourceStrings.GetString(1826)
+        Me.DataColumn18.Name = "DataColumn18"
+        Me.DataColumn18.Visible = True
+        Me.DataColumn18.Caption = ResourceStrings.GetString(25508)
+        Me.DataColumn18.FieldName = ResourceStrings.GetString(1841)
+        Me.DataColumn19.Name = "DataColumn19"
+        Me.DataColumn19.Visible = True
+        Me.DataColumn19.Caption = ResourceStrings.GetString(1872)
+        Me.DataColumn19.FieldName = ResourceStrings.GetString(1872)
+        Me.DataColumn19.ColumnEdit = Me.CompletedCheckEditor
+        Me.DataColumn26.Name = "DataColumn26"
+        Me.DataColumn26.Visible = True
+        Me.DataColumn26.Caption = "Time Left"
+        Me.DataColumn26.FieldName = ResourceStrings.GetString(1958)
+        Me.DataColumn20.Name = "DataColumn20"
+        Me.DataColumn20.Visible = True
+        Me.DataColumn20.Caption = ResourceStrings.GetString(1896)
+        Me.DataColumn20.FieldName = ResourceStrings.GetString(1896)
+        Me.DataColumn21.Name = "DataColumn21"
+        Me.DataColumn21.Visible = True
+        Me.DataColumn21.Caption = ResourceStrings.GetString(1907)
+        Me.DataColumn21.FieldName = ResourceStrings.GetString(1907)
+        Me.DataColumn27.Name = "DataColumn27"
+        Me.DataColumn27.Visible = True
+        Me.DataColumn27.Caption = "Percent"
+        Me.DataColumn27.FieldName = ResourceStrings.GetString(1975)
+        Me.DataColumn22.Name = "DataColumn22"
+        Me.DataColumn22.Visible = True
+        Me.DataColumn22.Caption = "Grade"
+        Me.DataColumn22.FieldName = ResourceStrings.GetString(1918)
+        Me.DataColumn09.Name = "DataColumn09"
+        Me.DataColumn09.FieldName = ResourceStrings.GetString(1635)
+        Me.DataColumn30.Name = "DataColumn30"
+        Me.DataColumn30.Visible = True
+        Me.DataColumn30.Caption = ResourceStrings.GetString(24242)
+        Me.DataColumn30.FieldName = "Edit"
+        Me.DataColumn30.UnboundType = DevExpress.Data.UnboundColumnType.Integer
+        Me.DataColumn30.ColumnEdit = Me.ImageComboRepository04
+        Me.MainGridView2.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.DataColumn07, Me.DataColumn13, Me.DataColumn04, Me.DataColumn31, Me.DataColumn17, Me.DataColumn18, Me.DataColumn19, Me.DataColumn26, Me.DataColumn20, Me.DataColumn21, Me.DataColumn27, Me.DataColumn22, Me.DataColumn09, Me.DataColumn30})
+        Me.MainGridView2.Name = "MainGridView2"
         Me.SubjectColumn.Name = "SubjectColumn"
         Me.SubjectColumn.Visible = True
         Me.SubjectColumn.Caption = "Subject"
@@ -501,14 +501,14 @@ Partial Public NotInheritable Class FormMain
         Me.TaskEditColumn.Caption = ResourceStrings.GetString(24242)
         Me.TaskEditColumn.FieldName = "Edit"
         Me.TaskEditColumn.UnboundType = DevExpress.Data.UnboundColumnType.Integer
-        Me.TaskEditColumn.ColumnEdit = Me.EditColumnComboRepository
+        Me.TaskEditColumn.ColumnEdit = Me.ImageComboRepository04
         Me.TasksGridView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.SubjectColumn, Me.PriorityColumn, Me.ReminderColumn, Me.DeadlineColumn, Me.StartTimeColumn, Me.ProgressColumn, Me.TaskDoneColumn, Me.TaskEditColumn})
         Me.TasksGridView.Name = "ClassGridView"
         Me.MainGrid.Name = "MainGrid"
         Me.MainGrid.DataSource = Me.AppointmentsBindingSource
-        Me.MainGrid.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.ClassComboRepository, Me.StatusComboRepository, Me.ImageComboRepository03, Me.EditColumnComboRepository, Me.LabelComboRepository, Me.DateRepository, Me.TimeRepository, Me.CompletedCheckEditor, Me.ReminderCheckEditor, Me.TaskDoneCheckEditor})
-        Me.MainGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.AssignmentsGridView, Me.TasksGridView})
-        Me.MainGrid.MainView = Me.AssignmentsGridView
+        Me.MainGrid.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.ImageComboRepository01, Me.ImageComboRepository02, Me.ImageComboRepository03, Me.ImageComboRepository04, Me.StatusImageComboBox, Me.DateRepository, Me.TimeRepository, Me.CompletedCheckEditor, Me.ReminderCheckEditor, Me.TaskDoneCheckEditor})
+        Me.MainGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.MainGridView2, Me.TasksGridView})
+        Me.MainGrid.MainView = Me.MainGridView2
         '
         'ListGrid: the list of the chosen period (GridIBindingListTodayRecord rows)
         '
@@ -548,28 +548,28 @@ Partial Public NotInheritable Class FormMain
         Me.ListDoneDataColumn.FieldName = ResourceStrings.GetString(62146)
         Me.ListIdColumn.Name = "SortOrderColumn"
         Me.ListIdColumn.FieldName = ResourceStrings.GetString(1272)
-        Me.ListGridView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.ListIconColumn, Me.ListLabelColumn, Me.ListDescriptionColumn, Me.ListDateColumn, Me.ListTimeColumn, Me.ListDoneColumn, Me.ListDoneDataColumn, Me.ListIdColumn})
-        Me.ListGridView.Name = "CustomDataGridView"
+        Me.CustomDataGridView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.ListIconColumn, Me.ListLabelColumn, Me.ListDescriptionColumn, Me.ListDateColumn, Me.ListTimeColumn, Me.ListDoneColumn, Me.ListDoneDataColumn, Me.ListIdColumn})
+        Me.CustomDataGridView.Name = "CustomDataGridView"
         Me.ListGrid.Name = "MainGridControl"
-        Me.ListGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.ListGridView})
-        Me.ListGrid.MainView = Me.ListGridView
-        Me.PeriodComboBox.Properties.Items.AddRange(New Object() {"Today and tomorrow", "This week", "Next week", "This month", "Next month"})
-        Me.PeriodComboBox.Width = 150
-        Me.PeriodCaptionLabel.Text = "Show:"
-        Me.DaysLeftCaptionLabel.Text = "Days left:"
-        Me.TermCaptionLabel.Text = "Term:"
+        Me.ListGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.CustomDataGridView})
+        Me.ListGrid.MainView = Me.CustomDataGridView
+        Me.SelectionComboBox.Properties.Items.AddRange(New Object() {"Today and tomorrow", "This week", "Next week", "This month", "Next month"})
+        Me.SelectionComboBox.Width = 150
+        Me.DetailLabelFifth.Text = "Show:"
+        Me.DetailLabelSixth.Text = "Days left:"
+        Me.DetailLabelSeventh.Text = "Term:"
         Me.ContentPanel.Name = "ContentPanel"
         Me.ContentPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ContentPanel.Controls.Add(Me.Scheduler)
         Me.ContentPanel.Controls.Add(Me.MainGrid)
         Me.ContentPanel.Controls.Add(Me.ListGrid)
-        Me.ContentPanel.Controls.Add(Me.TodayDateLabel)
-        Me.ContentPanel.Controls.Add(Me.DaysLeftLabel)
-        Me.ContentPanel.Controls.Add(Me.TermNameLabel)
-        Me.ContentPanel.Controls.Add(Me.PeriodCaptionLabel)
-        Me.ContentPanel.Controls.Add(Me.DaysLeftCaptionLabel)
-        Me.ContentPanel.Controls.Add(Me.TermCaptionLabel)
-        Me.ContentPanel.Controls.Add(Me.PeriodComboBox)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelSecond)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelThird)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelFourth)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelFifth)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelSixth)
+        Me.ContentPanel.Controls.Add(Me.DetailLabelSeventh)
+        Me.ContentPanel.Controls.Add(Me.SelectionComboBox)
         '
         'Timers: clock, stopwatch and term prompt
         '
@@ -584,7 +584,7 @@ Partial Public NotInheritable Class FormMain
         Me.Controls.Add(Me.MainRibbon)
         Me.Controls.Add(Me.StatusStrip)
         Me.Name = "FormMain"
-        Me.PeriodComboBox.SelectedIndex = 0
+        Me.SelectionComboBox.SelectedIndex = 0
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

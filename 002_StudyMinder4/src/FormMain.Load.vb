@@ -27,8 +27,8 @@ Partial Public NotInheritable Class FormMain
     Friend WithEvents MinimumTimeEdit As DevExpress.XtraEditors.TextEdit
     Friend WithEvents TotalTimeLeftEdit As DevExpress.XtraEditors.TextEdit
     Friend WithEvents OpenAssignmentsEdit As DevExpress.XtraEditors.TextEdit
-    Private WithEvents CalendarCategory As DevExpress.XtraBars.Ribbon.RibbonPageCategory
-    Friend WithEvents CalendarPage As DevExpress.XtraBars.Ribbon.RibbonPage
+    Private WithEvents MainCategory As DevExpress.XtraBars.Ribbon.RibbonPageCategory
+    Friend WithEvents HomePage2 As DevExpress.XtraBars.Ribbon.RibbonPage
     Friend WithEvents ReportGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents ProgressRepository As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
     Friend WithEvents ZoomRepository As DevExpress.XtraEditors.Repository.RepositoryItemZoomTrackBar
@@ -93,7 +93,7 @@ Partial Public NotInheritable Class FormMain
         ' RestoreLayoutFromXml applies to the current MainView, so each view is made main before
         ' its file is read; TasksGridView stays main afterwards.
         Try
-            MainGrid.MainView = AssignmentsGridView
+            MainGrid.MainView = MainGridView2
             MainGrid.MainView.RestoreLayoutFromXml(AssignmentsLayoutPath)
             MainGrid.MainView = TasksGridView
             MainGrid.MainView.RestoreLayoutFromXml(TasksLayoutPath)
@@ -141,10 +141,10 @@ Partial Public NotInheritable Class FormMain
         ' reset before the user acts.
         IsDirty = False
 
-        CalendarNavGroup.Expanded = True
-        AlertsNavGroup.Expanded = False
-        StudyTimeNavGroup.Expanded = False
-        StopwatchNavGroup.Expanded = False
+        NavGroupFirst.Expanded = True
+        NavGroupThird.Expanded = False
+        NavGroupSecond.Expanded = False
+        NavGroupFourth.Expanded = False
 
         ShowStoppedState()
 

@@ -5,48 +5,48 @@ Partial Class FormMain
     Friend WithEvents SecondaryActionButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents TertiaryActionButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents MainNavBar As DevExpress.XtraNavBar.NavBarControl
-    Friend WithEvents CalendarNavGroup As DevExpress.XtraNavBar.NavBarGroup
-    Friend WithEvents CalendarNavContainer As DevExpress.XtraNavBar.NavBarGroupControlContainer
-    Friend WithEvents StudyTimeNavGroup As DevExpress.XtraNavBar.NavBarGroup
-    Friend WithEvents StudyTimeNavContainer As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents NavGroupFirst As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents NavGroupFirstContainer As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents NavGroupSecond As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents NavGroupSecondContainer As DevExpress.XtraNavBar.NavBarGroupControlContainer
     Friend WithEvents NavGroupThirdContainer As DevExpress.XtraNavBar.NavBarGroupControlContainer
-    Friend WithEvents AlertsNavGroup As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents NavGroupThird As DevExpress.XtraNavBar.NavBarGroup
     Friend WithEvents ContentPanel As DevExpress.XtraEditors.PanelControl
-    Friend WithEvents MoreMonthsLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents FewerMonthsLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents HoverLabelFirst As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents HoverLabelSecond As DevExpress.XtraEditors.LabelControl
     Friend WithEvents SkinPopupMenu As DevExpress.XtraBars.PopupMenu
     Friend WithEvents RibbonButtonFirst As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents RibbonButtonSecond As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents RibbonButtonThird As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents RibbonButtonFourth As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents RibbonButtonFifth As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents AssignmentsCheckItem As DevExpress.XtraBars.BarCheckItem
-    Friend WithEvents CalendarCheckItem As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents RibbonCheckFirst As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents RibbonCheckSecond As DevExpress.XtraBars.BarCheckItem
     Friend WithEvents SecondaryContextMenu As DevExpress.XtraBars.PopupMenu
-    Friend WithEvents TasksCheckItem As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents RibbonCheckThird As DevExpress.XtraBars.BarCheckItem
     Friend WithEvents InfoLabelFirst As System.Windows.Forms.Label
     Friend WithEvents InfoLabelSecond As System.Windows.Forms.Label
     Friend WithEvents InfoLabelThird As System.Windows.Forms.Label
-    Friend WithEvents StopwatchNavContainer As DevExpress.XtraNavBar.NavBarGroupControlContainer
-    Friend WithEvents StopwatchNavGroup As DevExpress.XtraNavBar.NavBarGroup
-    Friend WithEvents StopwatchSecondsButton As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents StopwatchResetButton As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents StopwatchStartButton As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents StopwatchTimeLabel As System.Windows.Forms.Label
+    Friend WithEvents NavGroupFourthContainer As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents NavGroupFourth As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents ActionButtonFourth As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ActionButtonFifth As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ActionButtonSixth As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents InfoLabelFourth As System.Windows.Forms.Label
     Friend WithEvents InfoLabelFifth As System.Windows.Forms.Label
     Friend WithEvents InfoLabelSixth As System.Windows.Forms.Label
     Friend WithEvents StopwatchTimer As System.Windows.Forms.Timer
     Friend WithEvents InfoLabelSeventh As System.Windows.Forms.Label
     Friend WithEvents DetailLabelFirst As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents GpaButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonButtonSixth As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents RibbonPageGroupMain As DevExpress.XtraBars.Ribbon.RibbonPageGroup
-    Friend WithEvents TodayDateLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents PeriodComboBox As DevExpress.XtraEditors.ComboBoxEdit
-    Friend WithEvents TermNameLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents DaysLeftLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents PeriodCaptionLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents DaysLeftCaptionLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents TermCaptionLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelSecond As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents SelectionComboBox As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents DetailLabelFourth As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelThird As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelFifth As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelSixth As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DetailLabelSeventh As DevExpress.XtraEditors.LabelControl
     Friend WithEvents QuoteMemo As DevExpress.XtraEditors.MemoEdit
-    Friend WithEvents NextQuoteLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents HoverLabelThird As DevExpress.XtraEditors.LabelControl
 End Class

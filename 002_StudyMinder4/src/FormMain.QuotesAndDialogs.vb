@@ -45,8 +45,8 @@ Partial Public NotInheritable Class FormMain
         Dim QuotationsFile As String = Me.QuotesFilePath
         ' Starting index and last-refresh date come from saved settings, so the rotation carries
         ' on from the previous run.
-        _quoteIndex = AppConfig.Settings.QuoteNumber
-        _quoteDate = AppConfig.Settings.QuoteDate
+        _currentIndex = AppConfig.Settings.QuoteNumber
+        _lastRefresh = AppConfig.Settings.QuoteDate
 
         ' plain text file with entries separated by a marker line
         Try
@@ -80,17 +80,17 @@ Partial Public NotInheritable Class FormMain
         End Try
 
         ' advance quotation number on a new day
-        If DateDiff(DateInterval.Day, Now.Date, _quoteDate) <> 0 Then
-            _quoteIndex = _quoteIndex + 1
+        If DateDiff(DateInterval.Day, Now.Date, _lastRefresh) <> 0 Then
+            _currentIndex = _currentIndex + 1
         End If
 
         ' check current number against count
-        If _quoteIndex > _quoteList.Count Or _quoteIndex < 1 Then
-            _quoteIndex = 1
+        If _currentIndex > _quoteList.Count Or _currentIndex < 1 Then
+            _currentIndex = 1
         End If
 
         ' apply daily quotation
-        QuoteMemo.Text = _quoteList.Item(_quoteIndex).ToString()
+        QuoteMemo.Text = _quoteList.Item(_currentIndex).ToString()
         ' Clears any selection so the newly set text is not shown highlighted.
         QuoteMemo.DeselectAll()
     End Sub
@@ -104,10 +104,10 @@ Partial Public NotInheritable Class FormMain
         ' When the hint equals the resource string, nothing changes. Otherwise only the third
         ' group is left expanded.
         If AlertsButton.Hint <> ResourceStrings.GetString(71694) Then
-            CalendarNavGroup.Expanded = False
-            AlertsNavGroup.Expanded = True
-            StudyTimeNavGroup.Expanded = False
-            StopwatchNavGroup.Expanded = False
+            NavGroupFirst.Expanded = False
+            NavGroupThird.Expanded = True
+            NavGroupSecond.Expanded = False
+            NavGroupFourth.Expanded = False
             QuoteNavGroup.Expanded = False
         End If
     End Sub
@@ -192,29 +192,29 @@ Partial Public NotInheritable Class FormMain
     ' Quotation navigation
     Private Sub ShowPreviousQuote(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreviousQuoteLabel.Click
         ' Stepping back from 1 wraps to the last entry. With 3 entries, 1 becomes 3.
-        _quoteIndex = _quoteIndex - 1
-        If _quoteIndex < 1 Then
-            _quoteIndex = _quoteList.Count
+        _currentIndex = _currentIndex - 1
+        If _currentIndex < 1 Then
+            _currentIndex = _quoteList.Count
         End If
-        QuoteMemo.Text = _quoteList.Item(_quoteIndex).ToString()
+        QuoteMemo.Text = _quoteList.Item(_currentIndex).ToString()
         QuoteMemo.DeselectAll()
     End Sub
-    Private Sub ShowNextQuote(ByVal sender As Object, ByVal e As System.EventArgs) Handles NextQuoteLabel.Click
+    Private Sub ShowNextQuote(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelThird.Click
         ' Stepping past the last entry wraps to the first. With 3 entries, 3 becomes 1.
-        _quoteIndex = _quoteIndex + 1
-        If _quoteIndex > _quoteList.Count Then
-            _quoteIndex = 1
+        _currentIndex = _currentIndex + 1
+        If _currentIndex > _quoteList.Count Then
+            _currentIndex = 1
         End If
-        QuoteMemo.Text = _quoteList.Item(_quoteIndex).ToString()
+        QuoteMemo.Text = _quoteList.Item(_currentIndex).ToString()
         QuoteMemo.DeselectAll()
     End Sub
 
     ' Next-quote label highlight
-    Private Sub HighlightNextQuoteLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles NextQuoteLabel.MouseEnter
-        Me.NextQuoteLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.HotFlat
+    Private Sub HighlightNextQuoteLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelThird.MouseEnter
+        Me.HoverLabelThird.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.HotFlat
     End Sub
-    Private Sub ClearNextQuoteHighlight(ByVal sender As Object, ByVal e As System.EventArgs) Handles NextQuoteLabel.MouseLeave
-        Me.NextQuoteLabel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+    Private Sub ClearNextQuoteHighlight(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelThird.MouseLeave
+        Me.HoverLabelThird.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
     End Sub
 
     ' Print preview of the current view

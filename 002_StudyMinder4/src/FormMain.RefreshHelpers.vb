@@ -50,7 +50,7 @@ Partial Public NotInheritable Class FormMain
     ''' </summary>
     Private Sub RefreshMainView()
         If _pendingCommand = ResourceStrings.GetString(70420) Then
-            RefreshAppointmentRows(ListGridView.FocusedRowHandle)
+            RefreshAppointmentRows(CustomDataGridView.FocusedRowHandle)
         Else
             MainGrid.RefreshDataSource()
         End If

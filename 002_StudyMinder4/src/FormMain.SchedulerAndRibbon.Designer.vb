@@ -89,7 +89,7 @@ Partial Public NotInheritable Class FormMain
     ''' </summary>
     Friend WithEvents Database As StudyMinder4.studyminderdataDataSet
     Friend WithEvents AppointmentsBindingSource As System.Windows.Forms.BindingSource
-    Friend WithEvents SchedulerResourcesBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents SubjectsBindingSource As System.Windows.Forms.BindingSource
     ''' <summary>
     ''' Fill loads the resources table of Database from the database, and Update sends its added,
     ''' changed and deleted rows back.

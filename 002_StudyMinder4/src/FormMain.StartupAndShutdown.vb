@@ -323,7 +323,7 @@ Partial Public NotInheritable Class FormMain
         ' SaveLayoutToXml saves whichever view is currently MainView, so each view is switched in
         ' before its layout is written to its own path. The form closes with TasksGridView left as
         ' MainView.
-        MainGrid.MainView = AssignmentsGridView
+        MainGrid.MainView = MainGridView2
         MainGrid.MainView.SaveLayoutToXml(AssignmentsLayoutPath)
 
         MainGrid.MainView = TasksGridView
@@ -345,7 +345,7 @@ Partial Public NotInheritable Class FormMain
         My.Settings.DefaultSkin = DevExpress.LookAndFeel.UserLookAndFeel.Default.SkinName
         My.Settings.ShowTips = IsLoaded
         My.Settings.QuoteDate = Now.Date
-        My.Settings.QuoteNumber = _quoteIndex
+        My.Settings.QuoteNumber = _currentIndex
     End Sub
 
     ''' <summary>
@@ -375,7 +375,7 @@ Partial Public NotInheritable Class FormMain
             RefreshAll()
         Else
             'refresh grid
-            MainGrid.MainView = AssignmentsGridView
+            MainGrid.MainView = MainGridView2
             MainGrid.RefreshDataSource()
 
             LoadScheduleStatistics()

@@ -192,85 +192,85 @@ Partial Public Class FormMain
     ''' 176 pixels. At step 1 nothing changes. Values outside 1 to 4 leave the height unchanged, but
     ''' the layout lines below still run.
     ''' </summary>
-    Private Sub OnShrinkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles FewerMonthsLabel.Click
+    Private Sub OnShrinkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelSecond.Click
         If _monthRowCount = 2 Then
             _monthRowCount = 1
             Navigator.Height = 176
-            FewerMonthsLabel.Visible = False
-            MoreMonthsLabel.Visible = True
+            HoverLabelSecond.Visible = False
+            HoverLabelFirst.Visible = True
         Else
             If _monthRowCount = 3 Then
                 _monthRowCount = 2
                 Navigator.Height = 314
-                FewerMonthsLabel.Visible = True
-                MoreMonthsLabel.Visible = True
+                HoverLabelSecond.Visible = True
+                HoverLabelFirst.Visible = True
             Else
                 If _monthRowCount = 4 Then
                     _monthRowCount = 3
                     Navigator.Height = 446
-                    FewerMonthsLabel.Visible = True
-                    MoreMonthsLabel.Visible = True
+                    HoverLabelSecond.Visible = True
+                    HoverLabelFirst.Visible = True
                 End If
             End If
         End If
         'task timetable groupcontrol height size
-        CalendarNavContainer.Height = Navigator.Height + 24
+        NavGroupFirstContainer.Height = Navigator.Height + 24
         ' Both labels share one position 3 pixels below the navigator, and only their visibility
         ' shows which one appears; for example, at step 2 with Navigator.Top at 10 they sit at
         ' 327.
-        FewerMonthsLabel.Top = Navigator.Top + Navigator.Height + 3
-        MoreMonthsLabel.Top = Navigator.Top + Navigator.Height + 3
+        HoverLabelSecond.Top = Navigator.Top + Navigator.Height + 3
+        HoverLabelFirst.Top = Navigator.Top + Navigator.Height + 3
     End Sub
 
     ''' <summary>
     ''' Mirrors OnShrinkClicked: steps up from 1 to 4 and hides the expand label at step 4, where
     ''' further clicks change nothing.
     ''' </summary>
-    Private Sub OnExpandClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoreMonthsLabel.Click
+    Private Sub OnExpandClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelFirst.Click
         If _monthRowCount = 1 Then
             _monthRowCount = 2
             Navigator.Height = 314
-            FewerMonthsLabel.Visible = True
-            MoreMonthsLabel.Visible = True
+            HoverLabelSecond.Visible = True
+            HoverLabelFirst.Visible = True
         Else
             If _monthRowCount = 2 Then
                 _monthRowCount = 3
                 Navigator.Height = 446
-                FewerMonthsLabel.Visible = True
-                MoreMonthsLabel.Visible = True
+                HoverLabelSecond.Visible = True
+                HoverLabelFirst.Visible = True
             Else
                 If _monthRowCount = 3 Then
                     _monthRowCount = 4
                     Navigator.Height = 578
-                    FewerMonthsLabel.Visible = True
-                    MoreMonthsLabel.Visible = False
+                    HoverLabelSecond.Visible = True
+                    HoverLabelFirst.Visible = False
                 End If
             End If
         End If
         'task timetable groupcontrol height size
-        CalendarNavContainer.Height = Navigator.Height + 24
-        FewerMonthsLabel.Top = Navigator.Top + Navigator.Height + 3
-        MoreMonthsLabel.Top = Navigator.Top + Navigator.Height + 3
+        NavGroupFirstContainer.Height = Navigator.Height + 24
+        HoverLabelSecond.Top = Navigator.Top + Navigator.Height + 3
+        HoverLabelFirst.Top = Navigator.Top + Navigator.Height + 3
 
     End Sub
 
     ''' <summary>
     ''' The four hover handlers only give a label a hot-flat border while the mouse is over it.
     ''' </summary>
-    Private Sub OnShrinkLabelMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles FewerMonthsLabel.MouseEnter
-        FewerMonthsLabel.BorderStyle = BorderStyles.HotFlat
+    Private Sub OnShrinkLabelMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelSecond.MouseEnter
+        HoverLabelSecond.BorderStyle = BorderStyles.HotFlat
     End Sub
 
-    Private Sub OnShrinkLabelMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles FewerMonthsLabel.MouseLeave
-        FewerMonthsLabel.BorderStyle = BorderStyles.NoBorder
+    Private Sub OnShrinkLabelMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelSecond.MouseLeave
+        HoverLabelSecond.BorderStyle = BorderStyles.NoBorder
     End Sub
 
-    Private Sub OnExpandLabelMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoreMonthsLabel.MouseEnter
-        MoreMonthsLabel.BorderStyle = BorderStyles.HotFlat
+    Private Sub OnExpandLabelMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelFirst.MouseEnter
+        HoverLabelFirst.BorderStyle = BorderStyles.HotFlat
     End Sub
 
-    Private Sub OnExpandLabelMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoreMonthsLabel.MouseLeave
-        MoreMonthsLabel.BorderStyle = BorderStyles.NoBorder
+    Private Sub OnExpandLabelMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverLabelFirst.MouseLeave
+        HoverLabelFirst.BorderStyle = BorderStyles.NoBorder
 
     End Sub
 
@@ -278,17 +278,17 @@ Partial Public Class FormMain
     ''' The button's text decides the action. The caption that the stop branch sets marks the
     ''' stopped state, so clicking it starts a run; any other text stops the run.
     ''' </summary>
-    Private Sub OnToggleButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopwatchStartButton.Click
-        If StopwatchStartButton.Text = App.ResourceStrings.GetString(67773) Then
-            StopwatchStartButton.Text = App.ResourceStrings.GetString(71440)
+    Private Sub OnToggleButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButtonSixth.Click
+        If ActionButtonSixth.Text = App.ResourceStrings.GetString(67773) Then
+            ActionButtonSixth.Text = App.ResourceStrings.GetString(71440)
             ' Reset is disabled while the stopwatch runs, so the total can only be cleared when it
             ' is stopped.
-            StopwatchResetButton.Enabled = False
+            ActionButtonFifth.Enabled = False
             StopwatchTimer.Enabled = True
             _stopwatchStart = Now
         Else
-            StopwatchStartButton.Text = App.ResourceStrings.GetString(67773)
-            StopwatchResetButton.Enabled = True
+            ActionButtonSixth.Text = App.ResourceStrings.GetString(67773)
+            ActionButtonFifth.Enabled = True
             StopwatchTimer.Enabled = False
             ' The finished run is measured with the same interval as the tick and added to the
             ' total, so the next run continues from it; for example, runs of 100 and 50 units
@@ -310,7 +310,7 @@ Partial Public Class FormMain
     ''' Clears the displayed parts and the stored total; _stopwatchStart needs no clearing because
     ''' every start sets it again.
     ''' </summary>
-    Private Sub OnResetClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopwatchResetButton.Click
+    Private Sub OnResetClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButtonFifth.Click
         _elapsedSeconds = 0
         _elapsedMinutes = 0
         _elapsedHours = 0
@@ -337,35 +337,35 @@ Partial Public Class FormMain
     ''' more show only their last two digits.
     ''' </summary>
     Private Sub RefreshTimerText()
-        Dim clockText As String
+        Dim zerodisplaystring As String
         If _showSeconds = True Then
-            clockText = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedSeconds, 2)
+            zerodisplaystring = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedSeconds, 2)
         Else
             ' In hours-and-minutes mode the separator string switches with whether the leftover
             ' seconds are even or odd.
             If _elapsedSeconds Mod 2 = 0 Then
-                clockText = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2)
+                zerodisplaystring = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35660) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2)
             Else
-                clockText = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35639) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2)
+                zerodisplaystring = Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedHours, 2) & App.ResourceStrings.GetString(35639) & Microsoft.VisualBasic.Right(App.ResourceStrings.GetString(35552) & _elapsedMinutes, 2)
             End If
         End If
         ' The color follows the tick timer, so it always matches whether the stopwatch is running.
         If StopwatchTimer.Enabled = True Then
-            StopwatchTimeLabel.ForeColor = System.Drawing.Color.Black
+            InfoLabelFourth.ForeColor = System.Drawing.Color.Black
         Else
-            StopwatchTimeLabel.ForeColor = System.Drawing.Color.Gray
+            InfoLabelFourth.ForeColor = System.Drawing.Color.Gray
 
 
         End If
 
-        StopwatchTimeLabel.Text = clockText
+        InfoLabelFourth.Text = zerodisplaystring
     End Sub
 
     ''' <summary>
     ''' Runs on a button click, not a timer; it flips the display mode and redraws at once, even
     ''' while the stopwatch is stopped.
     ''' </summary>
-    Private Sub OnSecondsButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopwatchSecondsButton.Click
+    Private Sub OnSecondsButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButtonFourth.Click
         If _showSeconds = True Then
             _showSeconds = False
         Else
@@ -381,8 +381,8 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub ShowStoppedState()
         _showSeconds = True
-        StopwatchTimeLabel.Text = App.ResourceStrings.GetString(68077)
-        StopwatchTimeLabel.ForeColor = System.Drawing.Color.Gray
+        InfoLabelFourth.Text = App.ResourceStrings.GetString(68077)
+        InfoLabelFourth.ForeColor = System.Drawing.Color.Gray
     End Sub
 
     Private Sub StartClock()

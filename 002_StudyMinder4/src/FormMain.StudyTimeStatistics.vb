@@ -8,15 +8,15 @@ Partial Public NotInheritable Class FormMain
         Dim ceMins As Long = 0
         Dim ceHrs As Long = 0
         Dim ceDuration As Long = 0
-        Dim totalMinutesLeft As Long = 0
+        Dim ceTotHrs As Long = 0
         Dim ceTotal As Long = 0
         Dim ceSessions As Integer = 0
         Dim ceAverage As String = 0
-        Dim totalTimeLeftText As String
+        Dim ceDatedue As String
         Dim ceDateCheck As Date
 
-        Dim sessionMinutes As New Collection 'duration nbr
-        Dim sessionDates As New Collection 'date due
+        Dim cap As New Collection 'duration nbr
+        Dim cad As New Collection 'date due
         Dim i As Integer
 
         If Not IsNothing(CurrentTermId) And Not CurrentTermId = 0 Then
@@ -35,11 +35,11 @@ Partial Public NotInheritable Class FormMain
                             ceHrs = CInt(Strings.Left((otl.TimeLeft.ToString), 2))            'hours of the time left
                             ceDuration = ceMins + (60 * ceHrs)
 
-                            totalMinutesLeft = totalMinutesLeft + ceMins + (60 * ceHrs)
+                            ceTotHrs = ceTotHrs + ceMins + (60 * ceHrs)
 
-                            'put the date in Collection 'sessionDates' and the duration in Collection 'sessionMinutes'
-                            sessionDates.Add(CDate(otl.StartDate).Date, Nothing, Nothing, Nothing)
-                            sessionMinutes.Add(ceDuration)
+                            'put the date in Collection 'cad' and the duration in Collection 'cap'
+                            cad.Add(CDate(otl.StartDate).Date, Nothing, Nothing, Nothing)
+                            cap.Add(ceDuration)
                         End If
                     End If
                 Next
@@ -47,51 +47,51 @@ Partial Public NotInheritable Class FormMain
                 ceMins = 0
                 ceHrs = 0
                 ceDuration = 0
-                totalMinutesLeft = 0
+                ceTotHrs = 0
                 ceTotal = 0
                 ceSessions = 0
                 ceAverage = 0
-                sessionMinutes.Clear()
-                sessionDates.Clear()
+                cap.Clear()
+                cad.Clear()
             End Try
 
             db.Dispose()
         End If
 
-        OpenAssignmentsEdit.Text = sessionMinutes.Count
+        OpenAssignmentsEdit.Text = cap.Count
 
         'total time left as hours and minutes
-        totalTimeLeftText = Strings.Right("" & CStr(totalMinutesLeft \ 60), 3) & "" & Strings.Right("00" & CStr(totalMinutesLeft Mod 60), 2)
-        If Strings.Left(totalTimeLeftText, 1) = "0" Then
-            totalTimeLeftText = Strings.Right(totalTimeLeftText, Len(totalTimeLeftText) - 1)
+        ceDatedue = Strings.Right("" & CStr(ceTotHrs \ 60), 3) & "" & Strings.Right("00" & CStr(ceTotHrs Mod 60), 2)
+        If Strings.Left(ceDatedue, 1) = "0" Then
+            ceDatedue = Strings.Right(ceDatedue, Len(ceDatedue) - 1)
         End If
-        TotalTimeLeftEdit.Text = totalTimeLeftText
+        TotalTimeLeftEdit.Text = ceDatedue
 
         Dim ceLast As Date
         ceLast = Now.Date
 
         ceDateCheck = Now.Date
 
-        Dim todayDate As Date
-        todayDate = Now.Date
+        Dim ceLastdate As Date
+        ceLastdate = Now.Date
 
-        For i = 1 To sessionDates.Count
-            If DateDiff("d", sessionDates.Item(i).Date, ceLast) > 0 Then
-                ceLast = sessionDates.Item(i).Date
+        For i = 1 To cad.Count
+            If DateDiff("d", cad.Item(i).Date, ceLast) > 0 Then
+                ceLast = cad.Item(i).Date
             Else
-                If DateDiff("d", sessionDates.Item(i).Date, ceDateCheck) < 0 Then
-                    ceDateCheck = sessionDates.Item(i).Date
+                If DateDiff("d", cad.Item(i).Date, ceDateCheck) < 0 Then
+                    ceDateCheck = cad.Item(i).Date
                 End If
             End If
 
         Next
 
         'total minutes of the items dated up to tomorrow
-        Dim minutesDueByTomorrow As Long
-        minutesDueByTomorrow = 0
-        For i = 1 To sessionMinutes.Count
-            If DateDiff("d", sessionDates.Item(i).Date, todayDate) > -2 Then
-                minutesDueByTomorrow = minutesDueByTomorrow + sessionMinutes.Item(i)
+        Dim ceHoursAvail As Long
+        ceHoursAvail = 0
+        For i = 1 To cap.Count
+            If DateDiff("d", cad.Item(i).Date, ceLastdate) > -2 Then
+                ceHoursAvail = ceHoursAvail + cap.Item(i)
             End If
         Next
 
@@ -102,7 +102,7 @@ Partial Public NotInheritable Class FormMain
         Dim ceExists As Boolean
 
         Dim ceDateRolling As Date
-        ceDateRolling = todayDate
+        ceDateRolling = ceLastdate
         Dim ceMaxAvg As Long = 0
         Do
             ceExists = False            'set to false as default
@@ -110,11 +110,11 @@ Partial Public NotInheritable Class FormMain
             ceAvg = 0
             ceGoal = 0
 
-            For i = 1 To sessionDates.Count
-                If DateDiff("d", sessionDates.Item(i).Date, DateAdd("d", ceDays, todayDate)) >= 0 Then
-                    ceGoal = ceGoal + sessionMinutes.Item(i)
+            For i = 1 To cad.Count
+                If DateDiff("d", cad.Item(i).Date, DateAdd("d", ceDays, ceLastdate)) >= 0 Then
+                    ceGoal = ceGoal + cap.Item(i)
                 End If
-                If DateDiff("d", sessionDates.Item(i).Date, DateAdd("d", ceDays, todayDate)) < 0 Then
+                If DateDiff("d", cad.Item(i).Date, DateAdd("d", ceDays, ceLastdate)) < 0 Then
                     ceExists = True
                 End If
             Next
@@ -130,10 +130,10 @@ Partial Public NotInheritable Class FormMain
 
         Loop While ceExists
 
-        MinimumTimeEdit.Text = Strings.Right("00" & CStr(minutesDueByTomorrow \ 60), 2) & "" & Strings.Right("00" & CStr(minutesDueByTomorrow Mod 60), 2)
+        MinimumTimeEdit.Text = Strings.Right("00" & CStr(ceHoursAvail \ 60), 2) & "" & Strings.Right("00" & CStr(ceHoursAvail Mod 60), 2)
 
-        If ceMaxAvg < minutesDueByTomorrow Then
-            SuggestedTimeEdit.Text = Strings.Right("00" & CStr(minutesDueByTomorrow \ 60), 2) & "" & Strings.Right("00" & CStr(minutesDueByTomorrow Mod 60), 2)
+        If ceMaxAvg < ceHoursAvail Then
+            SuggestedTimeEdit.Text = Strings.Right("00" & CStr(ceHoursAvail \ 60), 2) & "" & Strings.Right("00" & CStr(ceHoursAvail Mod 60), 2)
         Else
             SuggestedTimeEdit.Text = Strings.Right("00" & CStr(ceMaxAvg \ 60), 2) & "" & Strings.Right("00" & CStr(ceMaxAvg Mod 60), 2)
         End If

@@ -19,14 +19,14 @@ Partial Public NotInheritable Class FormMain
     ''' checked. _pendingCommand is changed away from the list-view value, so later resizes no
     ''' longer move the list controls.
     ''' </summary>
-    Private Sub SwitchToTasksView(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles TasksCheckItem.ItemClick
-        CalendarCategory.Visible = False
+    Private Sub SwitchToTasksView(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RibbonCheckThird.ItemClick
+        MainCategory.Visible = False
         StatusItem.Caption = ResourceStrings.GetString(71035)
         _pendingCommand = ResourceStrings.GetString(63957)
-        AssignmentsCheckItem.Checked = False
-        CalendarCheckItem.Checked = False
+        RibbonCheckFirst.Checked = False
+        RibbonCheckSecond.Checked = False
         ListCheckItem.Checked = False
-        TasksCheckItem.Checked = True
+        RibbonCheckThird.Checked = True
         NewClassButton.Enabled = False
         NewStudyTimeButton.Enabled = False
         NewEventButton.Enabled = False
@@ -34,13 +34,13 @@ Partial Public NotInheritable Class FormMain
         NewAssignmentButton.Enabled = False
         MainGrid.MainView = TasksGridView
         PopulateComboItems()
-        TodayDateLabel.Visible = False
-        TermCaptionLabel.Visible = False
-        TermNameLabel.Visible = False
-        DaysLeftCaptionLabel.Visible = False
-        DaysLeftLabel.Visible = False
-        PeriodCaptionLabel.Visible = False
-        PeriodComboBox.Visible = False
+        DetailLabelSecond.Visible = False
+        DetailLabelSeventh.Visible = False
+        DetailLabelFourth.Visible = False
+        DetailLabelSixth.Visible = False
+        DetailLabelThird.Visible = False
+        DetailLabelFifth.Visible = False
+        SelectionComboBox.Visible = False
         Scheduler.Visible = False
         Scheduler.SendToBack()
         ListGrid.Visible = False
@@ -50,11 +50,11 @@ Partial Public NotInheritable Class FormMain
         MainGrid.RefreshDataSource()
     End Sub
 
-    Private Sub SwitchToSchedulerView(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles CalendarCheckItem.ItemClick
+    Private Sub SwitchToSchedulerView(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RibbonCheckSecond.ItemClick
 
-        ' Shows the calendar. This is the only view that makes CalendarCategory visible and disables
+        ' Shows the calendar. This is the only view that makes MainCategory visible and disables
         ' NewTaskButton.
-        CalendarCategory.Visible = True
+        MainCategory.Visible = True
         StatusItem.Caption = ResourceStrings.GetString(71066)
 
         ' Commits any edit still pending in AppointmentsBindingSource before ResetGridData makes
@@ -62,23 +62,23 @@ Partial Public NotInheritable Class FormMain
         AppointmentsBindingSource.EndEdit()
 
         _pendingCommand = ResourceStrings.GetString(41827)
-        AssignmentsCheckItem.Checked = False
-        TasksCheckItem.Checked = False
+        RibbonCheckFirst.Checked = False
+        RibbonCheckThird.Checked = False
         ListCheckItem.Checked = False
-        CalendarCheckItem.Checked = True
+        RibbonCheckSecond.Checked = True
         NewClassButton.Enabled = True
         NewStudyTimeButton.Enabled = True
         NewEventButton.Enabled = True
         NewTaskButton.Enabled = False
         NewAssignmentButton.Enabled = True
 
-        TodayDateLabel.Visible = False
-        TermCaptionLabel.Visible = False
-        TermNameLabel.Visible = False
-        DaysLeftCaptionLabel.Visible = False
-        DaysLeftLabel.Visible = False
-        PeriodCaptionLabel.Visible = False
-        PeriodComboBox.Visible = False
+        DetailLabelSecond.Visible = False
+        DetailLabelSeventh.Visible = False
+        DetailLabelFourth.Visible = False
+        DetailLabelSixth.Visible = False
+        DetailLabelThird.Visible = False
+        DetailLabelFifth.Visible = False
+        SelectionComboBox.Visible = False
         MainGrid.Visible = False
         MainGrid.SendToBack()
         ListGrid.Visible = False
@@ -99,13 +99,13 @@ Partial Public NotInheritable Class FormMain
     ''' string.
     ''' </summary>
     Private Sub SwitchToListView()
-        CalendarCategory.Visible = False
+        MainCategory.Visible = False
         StatusItem.Caption = ResourceStrings.GetString(71097)
 
         _pendingCommand = ResourceStrings.GetString(70420)
-        AssignmentsCheckItem.Checked = False
-        CalendarCheckItem.Checked = False
-        TasksCheckItem.Checked = False
+        RibbonCheckFirst.Checked = False
+        RibbonCheckSecond.Checked = False
+        RibbonCheckThird.Checked = False
         ListCheckItem.Checked = True
         NewClassButton.Enabled = True
         NewStudyTimeButton.Enabled = True
@@ -113,22 +113,22 @@ Partial Public NotInheritable Class FormMain
         NewTaskButton.Enabled = True
         NewAssignmentButton.Enabled = True
 
-        ' Binds ListGridView to ListGrid before rows are loaded, so
+        ' Binds CustomDataGridView to ListGrid before rows are loaded, so
         ' RefreshAppointmentRows fills this view.
-        ListGrid.MainView = ListGridView
+        ListGrid.MainView = CustomDataGridView
         PopulateComboItems()
         LayoutListViewControls()
         Scheduler.Visible = False
         Scheduler.SendToBack()
         MainGrid.Visible = False
         MainGrid.SendToBack()
-        TodayDateLabel.Visible = True
-        TermCaptionLabel.Visible = True
-        TermNameLabel.Visible = True
-        DaysLeftCaptionLabel.Visible = True
-        DaysLeftLabel.Visible = True
-        PeriodCaptionLabel.Visible = True
-        PeriodComboBox.Visible = True
+        DetailLabelSecond.Visible = True
+        DetailLabelSeventh.Visible = True
+        DetailLabelFourth.Visible = True
+        DetailLabelSixth.Visible = True
+        DetailLabelThird.Visible = True
+        DetailLabelFifth.Visible = True
+        SelectionComboBox.Visible = True
         ListGrid.Visible = True
         ' Passing -1 loads the rows for the current period without moving the focused row.
         RefreshAppointmentRows(-1)
@@ -159,7 +159,7 @@ Partial Public NotInheritable Class FormMain
     ''' <summary>
     ''' Lays out the list view against ContentPanel. For an 800x600 panel, the grid sits at (15,100)
     ''' and is 770 by 485, so its right edge is 785. The combo box is then right-aligned to 785 at
-    ''' top 78, with PeriodCaptionLabel placed 8 pixels to its left.
+    ''' top 78, with DetailLabelFifth placed 8 pixels to its left.
     ''' </summary>
     Private Sub LayoutListViewControls()
         If _pendingCommand = ResourceStrings.GetString(70420) Then
@@ -167,65 +167,65 @@ Partial Public NotInheritable Class FormMain
             ListGrid.Left = 15
             ListGrid.Top = 100
             ListGrid.Height = ContentPanel.Height - 115
-            TodayDateLabel.Left = 15
-            TodayDateLabel.Top = 10
-            TodayDateLabel.Width = ContentPanel.Width - 30
-            TermCaptionLabel.Left = 15
-            TermCaptionLabel.Top = TodayDateLabel.Bottom + 5
-            DaysLeftCaptionLabel.Left = 15
-            DaysLeftCaptionLabel.Top = TermCaptionLabel.Bottom + 4
-            TermNameLabel.Left = 118
-            TermNameLabel.Top = TodayDateLabel.Bottom + 5
-            DaysLeftLabel.Left = 118
-            DaysLeftLabel.Top = TermNameLabel.Bottom + 4
-            PeriodComboBox.Left = ListGrid.Right - PeriodComboBox.Width
-            PeriodComboBox.Top = ListGrid.Top - 22
-            PeriodCaptionLabel.Left = PeriodComboBox.Left - PeriodCaptionLabel.Width - 8
-            PeriodCaptionLabel.Top = ListGrid.Top - 19
+            DetailLabelSecond.Left = 15
+            DetailLabelSecond.Top = 10
+            DetailLabelSecond.Width = ContentPanel.Width - 30
+            DetailLabelSeventh.Left = 15
+            DetailLabelSeventh.Top = DetailLabelSecond.Bottom + 5
+            DetailLabelSixth.Left = 15
+            DetailLabelSixth.Top = DetailLabelSeventh.Bottom + 4
+            DetailLabelFourth.Left = 118
+            DetailLabelFourth.Top = DetailLabelSecond.Bottom + 5
+            DetailLabelThird.Left = 118
+            DetailLabelThird.Top = DetailLabelFourth.Bottom + 4
+            SelectionComboBox.Left = ListGrid.Right - SelectionComboBox.Width
+            SelectionComboBox.Top = ListGrid.Top - 22
+            DetailLabelFifth.Left = SelectionComboBox.Left - DetailLabelFifth.Width - 8
+            DetailLabelFifth.Top = ListGrid.Top - 19
         End If
     End Sub
     ''' <summary>
     ''' Reloads the list whenever a different period is picked, with no row focused.
     ''' </summary>
-    Private Sub OnPeriodChanged(sender As System.Object, e As System.EventArgs) Handles PeriodComboBox.SelectedIndexChanged
+    Private Sub OnPeriodChanged(sender As System.Object, e As System.EventArgs) Handles SelectionComboBox.SelectedIndexChanged
         RefreshAppointmentRows(-1)
     End Sub
 
 
     ''' <summary>
-    ''' Builds the list rows for the period chosen in PeriodComboBox. passrecno is a row handle
+    ''' Builds the list rows for the period chosen in SelectionComboBox. passrecno is a row handle
     ''' to refocus afterwards, or a negative value to leave focus alone.
     ''' </summary>
     Private Sub RefreshAppointmentRows(ByVal passrecno As Int32)
 
         Dim startdate As DateTime, enddate As DateTime
-        Dim vw2 As ColumnView = ListGridView
+        Dim vw2 As ColumnView = CustomDataGridView
         ' With no item selected (index -1), neither date is set, and both stay at the default
         ' DateTime value.
-        If PeriodComboBox.SelectedIndex = 0 Then
+        If SelectionComboBox.SelectedIndex = 0 Then
 
             startdate = DateTime.Now.Date
             enddate = Date.Now.Date.AddDays(2)
-        ElseIf PeriodComboBox.SelectedIndex = 1 Then
+        ElseIf SelectionComboBox.SelectedIndex = 1 Then
 
             startdate = DateTime.Now.Date
             ' DayOfWeek counts from Sunday as 0. On a Wednesday (3) this adds 7-3+1 = 5 days, so
             ' the range runs from today up to the next Monday.
             enddate = Date.Now.Date.AddDays(7 - Today.DayOfWeek + 1)
 
-        ElseIf PeriodComboBox.SelectedIndex = 2 Then
+        ElseIf SelectionComboBox.SelectedIndex = 2 Then
             ' This period runs from next Monday to the Monday after. On a Wednesday that means
             ' from today+5 to today+12.
             startdate = Date.Now.Date.AddDays(7 - Today.DayOfWeek + 1)
             enddate = Date.Now.Date.AddDays(7 - Today.DayOfWeek + 8)
 
 
-        ElseIf PeriodComboBox.SelectedIndex = 3 Then
+        ElseIf SelectionComboBox.SelectedIndex = 3 Then
             startdate = Date.Now.Date
             ' This range ends on the first day of next month. In a 30-day month on the 10th, it
             ' adds 30-10+1 = 21 days.
             enddate = Date.Today.AddDays(DateTime.DaysInMonth(Year(Today), Month(Today)) - Today.Day + 1)
-        ElseIf PeriodComboBox.SelectedIndex = 4 Then
+        ElseIf SelectionComboBox.SelectedIndex = 4 Then
             ' DateSerial rolls month 13 or 14 into the next year, so in December this covers the
             ' whole of January.
             startdate = DateSerial(Year(Today), Month(Today) + 1, 1)
@@ -233,22 +233,22 @@ Partial Public NotInheritable Class FormMain
 
         End If
 
-        _periodAppointments = Storage.GetAppointments(startdate, enddate)
+        _appointmentCache = Storage.GetAppointments(startdate, enddate)
 
         ' Drops appointments whose custom field 1502 equals 4 while field 1881 is False. All other
         ' appointments are kept.
-        _listAppointments = _periodAppointments.FindAll(AddressOf IsVisibleAppointment)
+        _taskCache = _appointmentCache.FindAll(AddressOf IsVisibleAppointment)
 
         Dim myIBindingListTodayRecords As New GridIBindingListTodayRecords ' this collection will contain grid records for display
-        For i As Int32 = 0 To _listAppointments.Count - 1
+        For i As Int32 = 0 To _taskCache.Count - 1
 
 
-            Dim myapp As Appointment = _listAppointments(i)
+            Dim myapp As Appointment = _taskCache(i)
             ' Each record takes the type from custom field 1502 as an Int32, the label text, the
             ' subject, the start time twice and the 1872 flag (False when unset, as the editor
             ' leaves it on appointments, classes and goals). The last argument is i, the
-            ' appointment's position in _listAppointments. EditFocusedAppointment later converts a cell
-            ' back to an index into _listAppointments, so that cell must keep this position.
+            ' appointment's position in _taskCache. EditFocusedAppointment later converts a cell
+            ' back to an index into _taskCache, so that cell must keep this position.
             myIBindingListTodayRecords.Add(New GridIBindingListTodayRecord(myIBindingListTodayRecords, CType(myapp.CustomFields(ResourceStrings.GetString(1502)), Int32), Storage.Appointments.Labels.Item(myapp.LabelId).ToString, myapp.Subject, myapp.Start, myapp.Start, Equals(myapp.CustomFields(ResourceStrings.GetString(1872)), True), i.ToString))
         Next
 
@@ -262,16 +262,16 @@ Partial Public NotInheritable Class FormMain
             If passrecno > aaz - 1 Then
                 passrecno = aaz - 1
             End If
-            ListGridView.FocusedRowHandle = passrecno
+            CustomDataGridView.FocusedRowHandle = passrecno
         End If
 
-        TodayDateLabel.Text = Format(Now.Date, ResourceStrings.GetString(26365))
-        TermNameLabel.Text = CurrentTermName
+        DetailLabelSecond.Text = Format(Now.Date, ResourceStrings.GetString(26365))
+        DetailLabelFourth.Text = CurrentTermName
 
         ' Visual Basic names are case-insensitive, so EndDate is the local enddate. The label
         ' shows the days from today to the end of the range, for example 5 for this week on a
         ' Wednesday.
-        DaysLeftLabel.Text = CStr(DateDiff(DateInterval.Day, Now.Date, EndDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1))
+        DetailLabelThird.Text = CStr(DateDiff(DateInterval.Day, Now.Date, EndDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1))
         CurrentDateItem.Caption = Format(Now.Date, ResourceStrings.GetString(26365))
 
     End Sub
@@ -290,13 +290,13 @@ Partial Public NotInheritable Class FormMain
     ''' other than 0 or 4, the cell shows 1; for types 0 and 4 it shows the integer from column
     ''' 62146. For example, type 2 gives 1.
     ''' </summary>
-    Private Sub OnCustomColumnData(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomColumnDataEventArgs) Handles ListGridView.CustomUnboundColumnData
+    Private Sub OnCustomColumnData(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomColumnDataEventArgs) Handles CustomDataGridView.CustomUnboundColumnData
         If e.Column.FieldName = ResourceStrings.GetString(1872) And e.IsGetData Then
-            If ListGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(61923)) <> 0 And ListGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(61923)) <> 4 Then
+            If CustomDataGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(61923)) <> 0 And CustomDataGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(61923)) <> 4 Then
                 e.Value = 1
             Else
 
-                e.Value = CInt(ListGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(62146)))
+                e.Value = CInt(CustomDataGridView.GetListSourceRowCellValue(e.ListSourceRowIndex, ResourceStrings.GetString(62146)))
             End If
 
         End If
@@ -338,7 +338,7 @@ Partial Public NotInheritable Class FormMain
         rep.GlyphAlignment = DevExpress.Utils.HorzAlignment.Default
         ' The column is found by the same field name that OnCustomColumnData reads as the type.
         ' The values added above must match the type numbers stored in that column.
-        Dim column As GridColumn = ListGridView.Columns(ResourceStrings.GetString(61923))
+        Dim column As GridColumn = CustomDataGridView.Columns(ResourceStrings.GetString(61923))
         ' Assign the repository to the column.
         column.ColumnEdit = rep
     End Sub
@@ -351,24 +351,24 @@ Partial Public NotInheritable Class FormMain
     Private Sub EditFocusedAppointment(sender As System.Object, e As System.EventArgs) Handles ListGrid.DoubleClick
 
         Dim grvrecordnumber As Integer = 0
-        If _listAppointments.Count > 0 Then
-            If ListGridView.FocusedRowHandle >= 0 Then
-                Dim row1 As GridIBindingListTodayRecord = CType(ListGridView.GetRow(ListGridView.FocusedRowHandle), GridIBindingListTodayRecord)
+        If _taskCache.Count > 0 Then
+            If CustomDataGridView.FocusedRowHandle >= 0 Then
+                Dim row1 As GridIBindingListTodayRecord = CType(CustomDataGridView.GetRow(CustomDataGridView.FocusedRowHandle), GridIBindingListTodayRecord)
                 Dim ibind As GridIBindingListTodayRecords = CType(Me.ListGrid.DataSource, GridIBindingListTodayRecords)
                 Dim grlistindex As Integer = ibind.IndexOf(row1)
 
                 ' The index comes from the row's cell (column 1272), not from the row handle, so
-                ' it still points at the right _listAppointments item after the grid is sorted or
+                ' it still points at the right _taskCache item after the grid is sorted or
                 ' filtered.
-                grvrecordnumber = CType(ListGridView.GetRowCellValue(ListGridView.FocusedRowHandle, ListGridView.Columns(ResourceStrings.GetString(1272))), Int32)
+                grvrecordnumber = CType(CustomDataGridView.GetRowCellValue(CustomDataGridView.FocusedRowHandle, CustomDataGridView.Columns(ResourceStrings.GetString(1272))), Int32)
 
-                Dim appt As Appointment = _listAppointments.Item(grvrecordnumber)
+                Dim appt As Appointment = _taskCache.Item(grvrecordnumber)
 
                 Me.Scheduler.ShowEditAppointmentForm(appt)
 
                 ' Reloads the list after editing and tries to keep focus on the same handle.
                 ' RefreshAppointmentRows clamps that handle if rows disappear.
-                RefreshAppointmentRows(ListGridView.FocusedRowHandle)
+                RefreshAppointmentRows(CustomDataGridView.FocusedRowHandle)
             End If
         End If
     End Sub

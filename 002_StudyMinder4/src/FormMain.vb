@@ -417,8 +417,8 @@ Partial Public NotInheritable Class FormMain
     ''' Integer fields start at 0. Because Collection items begin at 1, passing 0 to a Collection's
     ''' Item throws.
     ''' </summary>
-    Private _quoteIndex As Integer
-    Private _quoteDate As Date
+    Private _currentIndex As Integer
+    Private _lastRefresh As Date
     ''' <summary>
     ''' This field shadows the form's WindowState property. Inside FormMain, or through a reference
     ''' typed as FormMain, WindowState means this field, so assigning it does not minimize, maximize

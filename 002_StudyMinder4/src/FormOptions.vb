@@ -91,11 +91,11 @@ Public NotInheritable Class FormOptions
             Catch ex As Exception
             End Try
         Else
-            Dim sourceLinkFile As String = My.Application.Info.DirectoryPath & "\StudyMinder.lnk"
+            Dim targetFile As String = My.Application.Info.DirectoryPath & "\StudyMinder.lnk"
             Dim linkFile As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Startup) & "\StudyMinder.lnk"
             Try
                 If Not My.Computer.FileSystem.FileExists(linkFile) Then
-                    My.Computer.FileSystem.CopyFile(sourceLinkFile, linkFile, False)
+                    My.Computer.FileSystem.CopyFile(targetFile, linkFile, False)
                 End If
             Catch ex As Exception
             End Try
@@ -158,11 +158,11 @@ Public NotInheritable Class FormOptions
         Dim selection As New List(Of String)()
         ' Each saved entry must equal a location name exactly, since Contains compares whole
         ' strings with no trimming.
-        Dim savedLocations() As String = Split(AppConfig.Settings.HolidayLocations, ",")
+        Dim holidayStartup() As String = Split(AppConfig.Settings.HolidayLocations, ",")
         Dim i As Integer = 0
 
-        For i = 0 To UBound(savedLocations)
-            selection.Add(savedLocations(i))
+        For i = 0 To UBound(holidayStartup)
+            selection.Add(holidayStartup(i))
         Next i
         ' The list repaints once after all items are added, and EndUpdate sits in Finally so
         ' repainting resumes even if adding an item throws.
@@ -191,16 +191,16 @@ Public NotInheritable Class FormOptions
         Dim list As List(Of String) = SelectedLocations()
         SetWorkdaysHolidays(GetHolidaysByLocations(list))
 
-        Dim locationsSetting As String = ""
+        Dim str As String = ""
         For Each item As String In list
-            locationsSetting = String.Format("{0},{1}", locationsSetting, item)
+            str = String.Format("{0},{1}", str, item)
         Next item
-        If Len(locationsSetting) > 1 Then
-            locationsSetting = Strings.Right(locationsSetting, Len(locationsSetting) - 1)
+        If Len(str) > 1 Then
+            str = Strings.Right(str, Len(str) - 1)
         Else
-            locationsSetting = ""
+            str = ""
         End If
-        AppConfig.Settings.HolidayLocations = locationsSetting
+        AppConfig.Settings.HolidayLocations = str
     End Sub
 
     Private Function GetHolidaysByLocations(ByVal locations As List(Of String)) As HolidayBaseCollection
