@@ -15,7 +15,7 @@ Partial Public NotInheritable Class FormGPA
         Dim thiscourse As Integer
         Dim hoursmin As Double
         Dim thisgrade As String
-        Dim totalcredit As Double = 0
+        Dim itemCount As Double = 0
         Dim totalhours As Double = 0
 
         'count items, minutes and scores per class
@@ -37,7 +37,7 @@ Partial Public NotInheritable Class FormGPA
                 ' adding 3 after it and removing position 3 leaves 3 at position 3.
                 Counts.Add(CDbl(Counts(thiscourse)) + 1, , , thiscourse)
                 Counts.Remove(thiscourse)
-                totalcredit = totalcredit + 1
+                itemCount = itemCount + 1
 
                 'hours worked
                 hoursmin = CInt(Microsoft.VisualBasic.Right(event4.EstTime, 2))
@@ -324,8 +324,8 @@ Partial Public NotInheritable Class FormGPA
 
         ' totalcourse holds the credit sum.
         TotalCreditsBox.Text = CStr(totalcourse)
-        ' totalcredit holds the number of items, not credits.
-        ItemCountBox.Text = totalcredit
+        ' itemCount holds the number of items, not credits.
+        ItemCountBox.Text = itemCount
 
         ' The minutes are split into hours padded to three digits and minutes padded to two. For
         ' example, 135 minutes gives "002:15".

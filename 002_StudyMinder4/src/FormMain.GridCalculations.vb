@@ -109,14 +109,14 @@ Partial Public NotInheritable Class FormMain
                 e.Handled = False
                 Exit Sub
             End If
-            Dim IsNull1 As Boolean = CBool(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex1, ResourceStrings.GetString(1881)))
-            Dim IsNull2 As Boolean = CBool(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex2, ResourceStrings.GetString(1881)))
+            Dim isDateSet1 As Boolean = CBool(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex1, ResourceStrings.GetString(1881)))
+            Dim isDateSet2 As Boolean = CBool(TasksGridView.GetListSourceRowCellValue(e.ListSourceRowIndex2, ResourceStrings.GetString(1881)))
             ' Two rows whose field 1881 is False compare equal, so their hidden values in 1520 do
             ' not order them among themselves.
-            If (Not IsNull1) And (Not IsNull2) Then
+            If (Not isDateSet1) And (Not isDateSet2) Then
                 e.Result = 0
                 e.Handled = True
-            ElseIf (Not IsNull1) Then
+            ElseIf (Not isDateSet1) Then
                 ' The sign is flipped with SortOrder, so rows whose flag is False stay at the same
                 ' end whether the column is sorted ascending or descending.
                 If e.SortOrder = DevExpress.Data.ColumnSortOrder.Ascending Then
@@ -125,7 +125,7 @@ Partial Public NotInheritable Class FormMain
                     e.Result = -1
                 End If
                 e.Handled = True
-            ElseIf (Not IsNull2) Then
+            ElseIf (Not isDateSet2) Then
                 If e.SortOrder = DevExpress.Data.ColumnSortOrder.Ascending Then
                     e.Result = -1
                 Else

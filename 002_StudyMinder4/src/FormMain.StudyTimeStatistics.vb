@@ -8,7 +8,7 @@ Partial Public NotInheritable Class FormMain
         Dim ceMins As Long = 0
         Dim ceHrs As Long = 0
         Dim ceDuration As Long = 0
-        Dim ceTotHrs As Long = 0
+        Dim totalMinutesLeft As Long = 0
         Dim ceTotal As Long = 0
         Dim ceSessions As Integer = 0
         Dim ceAverage As String = 0
@@ -35,7 +35,7 @@ Partial Public NotInheritable Class FormMain
                             ceHrs = CInt(Strings.Left((otl.TimeLeft.ToString), 2))            'hours of the time left
                             ceDuration = ceMins + (60 * ceHrs)
 
-                            ceTotHrs = ceTotHrs + ceMins + (60 * ceHrs)
+                            totalMinutesLeft = totalMinutesLeft + ceMins + (60 * ceHrs)
 
                             'put the date in Collection 'cad' and the duration in Collection 'cap'
                             cad.Add(CDate(otl.StartDate).Date, Nothing, Nothing, Nothing)
@@ -47,7 +47,7 @@ Partial Public NotInheritable Class FormMain
                 ceMins = 0
                 ceHrs = 0
                 ceDuration = 0
-                ceTotHrs = 0
+                totalMinutesLeft = 0
                 ceTotal = 0
                 ceSessions = 0
                 ceAverage = 0
@@ -61,7 +61,7 @@ Partial Public NotInheritable Class FormMain
         OpenAssignmentsEdit.Text = cap.Count
 
         'total time left as hours and minutes
-        ceDatedue = Strings.Right("" & CStr(ceTotHrs \ 60), 3) & "" & Strings.Right("00" & CStr(ceTotHrs Mod 60), 2)
+        ceDatedue = Strings.Right("" & CStr(totalMinutesLeft \ 60), 3) & "" & Strings.Right("00" & CStr(totalMinutesLeft Mod 60), 2)
         If Strings.Left(ceDatedue, 1) = "0" Then
             ceDatedue = Strings.Right(ceDatedue, Len(ceDatedue) - 1)
         End If
