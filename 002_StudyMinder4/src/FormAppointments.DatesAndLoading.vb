@@ -33,7 +33,7 @@ Partial Public NotInheritable Class FormAppointments
         For i = 1 To Len(value2)
 
             ' Only the characters 0 to 9 (codes 48 to 57) are accepted, so signs, spaces and
-            ' decimal points all reset the value2.
+            ' decimal points all reset the value.
             If Asc(Mid(value2, i, 1)) < 48 Or Asc(Mid(value2, i, 1)) > 57 Then
                 value2 = "0"
                 Exit For

@@ -250,8 +250,8 @@ Partial Public NotInheritable Class FormAppointments
                     PriorityLabel.Top = PriorityCombo.Top - indent
                     TaskPercentCombo.Top = 110 + sx
                     TaskPercentLabel.Top = TaskPercentCombo.Top - indent
-                    ' TaskDoneLabel sits 6 pixels above the 110 row rather than at the usual caption
-                    ' offset.
+                    ' TaskDoneLabel sits 6 pixels above the 110 row rather than at the usual label
+                    ' indent.
                     TaskDoneLabel.Top = 104 + sx
 
                     CheckEditTaskDone.Top = 110 + sx

@@ -32,7 +32,7 @@ Partial Public NotInheritable Class FormAppointments
         Dim si As String  ' Controls string manipulation later
         Dim temp_double_1, temp_double_2 As Double  ' Temporary value
         Dim TS_X As TimeSpan
-        ' Starts at zero, so input with no number or an unknown sUnit hands the controller a zero
+        ' Starts at zero, so input with no number or an unknown unit hands the controller a zero
         ' lead time.
         TS_X = New TimeSpan(0, 0, 0, 0, 0)
         Try
@@ -46,7 +46,7 @@ Partial Public NotInheritable Class FormAppointments
 
                 ' Get number
                 For ff = 1 To Len(InS)
-                    ' Stops at the first non-digit. A decimal si is dropped, and text that
+                    ' Stops at the first non-digit. A decimal part is dropped, and text that
                     ' starts with a letter yields no number.
                     If Mid(InS, ff, 1) = "0" Or (Mid(InS, ff, 1) >= "1" And Mid(InS, ff, 1) <= "9") Then
                         si = si & Mid(InS, ff, 1)
@@ -74,8 +74,8 @@ Partial Public NotInheritable Class FormAppointments
                     Next
 
                     si = LCase(si)
-                    ' Only the first letter picks the sUnit, so "m", "min" and "mins" all mean
-                    ' temp_double_2. Anything else jumps to A0 with the text cleared.
+                    ' Only the first letter picks the unit, so "m", "min" and "mins" all mean
+                    ' minutes. Anything else jumps to A0 with the text cleared.
                     If Strings.Left(si, 1) = "m" Then
                         sUnit = "minute"
                     ElseIf Strings.Left(si, 1) = "h" Then
@@ -90,31 +90,31 @@ Partial Public NotInheritable Class FormAppointments
 
                     ' Pluralize
                     If Not temp_double_1 = 1 Then
-                        ' Any count other than 1 gets a plural sUnit, such as "2 hours". The checks
+                        ' Any count other than 1 gets a plural unit, such as "2 hours". The checks
                         ' below still see the same first letter.
                         sUnit = sUnit & "s"
                     End If
 
                     ' Validate component
                     If Strings.Left(sUnit, 1) = "m" Then
-                        ' temp_double_2 are capped only by the general 250000 limit above.
+                        ' Minutes are capped only by the general 250000 limit above.
                         temp_double_1 = Int(temp_double_1)
                         TS_X = New TimeSpan(0, 0, temp_double_1, 0, 0)
                     ElseIf Strings.Left(sUnit, 1) = "h" Then
-                        ' Hours are capped at 4320 and converted to temp_double_2: 3 hours gives 180.
+                        ' Hours are capped at 4320 and converted to minutes: 3 hours gives 180.
                         If temp_double_1 > 4320 Then temp_double_1 = 4320
                         temp_double_2 = Int(temp_double_1 * 60)
                         TS_X = New TimeSpan(0, 0, temp_double_2, 0, 0)
                     ElseIf Strings.Left(sUnit, 1) = "d" Then
                         ' Days are capped at 180. Example: 2 days gives 2 × 24 × 60 = 2880
-                        ' temp_double_2.
+                        ' minutes.
                         If temp_double_1 > 180 Then temp_double_1 = 180
                         temp_double_2 = temp_double_1 * 24
                         temp_double_2 = Int(temp_double_2 * 60)
                         TS_X = New TimeSpan(0, 0, temp_double_2, 0, 0)
                     ElseIf Strings.Left(sUnit, 1) = "w" Then
                         ' Weeks are capped at 26. Example: 1 week gives 7 × 24 × 60 = 10080
-                        ' temp_double_2.
+                        ' minutes.
                         If temp_double_1 > 26 Then temp_double_1 = 26
                         temp_double_2 = temp_double_1 * 7
                         temp_double_2 = temp_double_2 * 24
@@ -125,14 +125,14 @@ Partial Public NotInheritable Class FormAppointments
                     InS = Format(temp_double_1, ScheduleFmtNo)
                     If Strings.Right(InS, 1) = "0" Then InS = Strings.Left(InS, Len(InS) - 1)
                     ' If formatting yields nothing, the editor is cleared instead of showing a
-                    ' bare sUnit.
+                    ' bare unit.
                     If InS <> "" Then
                         InS = InS & " " & sUnit
                     Else : InS = Nothing
                     End If
 
                 End If
-' Reached both after parsing and from the unknown-sUnit jump. It always stores the text and the
+' Reached both after parsing and from the unknown-unit jump. It always stores the text and the
 ' span together and marks the form dirty.
 A0:             ReminderTimeItem.EditValue = InS
                 _appointmentController.ReminderTimeBeforeStart = TS_X
@@ -245,7 +245,7 @@ A0:             ReminderTimeItem.EditValue = InS
         Dim sa As Object
 
         sa = AssignmentPercentCombo.EditValue
-        ' Strips the tab this method appends on write, so a committed sa can be committed again
+        ' Strips the tab this method appends on write, so a committed value can be committed again
         ' unchanged.
         sa = Replace(sa, vbTab, "")
         If Len(sa) > 3 Then sa = "0"
@@ -258,14 +258,14 @@ A0:             ReminderTimeItem.EditValue = InS
             End If
         Next
 
-        ' An empty or missing sa falls back to "0".
+        ' An empty or missing value falls back to "0".
         If sa = "" Or Not IsNumeric(sa) Then sa = "0"
         If CInt(sa) > 100 Or CInt(sa) < 0 Then sa = "0"
 
         _isUpdating = True
         AssignmentPercentCombo.EditValue = sa & vbTab
 
-        ' The committed sa is compared without the tab, which the editor's sa now carries.
+        ' The committed value is compared without the tab, which the editor's value now carries.
         If sa = "0" Then
             ' The CheckedChanged event this raises returns early, because _isUpdating is already
             ' True.
@@ -329,7 +329,7 @@ A0:             ReminderTimeItem.EditValue = InS
 
         ' Separate hours and minutes
         c = Split(sa, ":", 2)
-        ' Without a colon there are no separate hours and minutes, so the whole sa becomes "0".
+        ' Without a colon there are no separate hours and minutes, so the whole value becomes "0".
         If UBound(c) < 1 Then
             sa = "0"
 

@@ -60,7 +60,7 @@ Partial Public NotInheritable Class FormGPA
     ''' </summary>
     Private Sub ShowShortGradeSet()
 
-        'displays the str6 for a truegrades
+        'displays the marks for a truegrades
         Dim str4(), str6() As String
         Dim strX As String = "studiesmark"
         ' Keeps only the part before the first "||". For example, "80##75##90##60##85||notes.txt"
@@ -107,7 +107,7 @@ Partial Public NotInheritable Class FormGPA
     ''' </summary>
     Private Sub ShowFullGradeSet()
 
-        'displays the str6 for a subject's theoretical grades
+        'displays the marks for a subject's theoretical grades
         Dim str4(), str6() As String
         Dim strX As String = "theoryproposedmark"
         str4 = Split(strX, "||")

@@ -29,7 +29,7 @@ Partial Public NotInheritable Class FormGPA
                         di.ClassID = CInt(ClassIds(thiscourse))
                         Select di
 
-            ' Every matching row counts as one event4 and adds its time, whether or not it has a
+            ' Every matching row counts as one item and adds its time, whether or not it has a
             ' numeric score.
             For Each event4 In IQCouse
                 ' Adding the new value after position thiscourse and then removing position
@@ -120,8 +120,8 @@ Partial Public NotInheritable Class FormGPA
                 'split low boundaries
                 Dim subcourse1 As String() = Split(thisgrade, "|")
                 ' A scale string is made of lower bounds joined by ",", then "|", then grade
-                ' subparts joined by ",". For example, "90,80,70,60,0|4,3,2,1,0" gives bounds 90, 80,
-                ' 70, 60 and subparts 4, 3, 2, 1, 0.
+                ' points joined by ",". For example, "90,80,70,60,0|4,3,2,1,0" gives bounds 90, 80,
+                ' 70, 60 and points 4, 3, 2, 1, 0.
                 Dim subcourse As String() = Split(subcourse1(0), ",")
 
                 Dim subgpa As String() = Split(thisgrade, "|")
@@ -260,7 +260,7 @@ Partial Public NotInheritable Class FormGPA
                     If CDbl(ClassPercentages(thiscourse)) >= subcourse(0) Then
                         ClassLetters.Add(ShortGradeLetters(0), , , thiscourse)
                         ' Six or fewer point values are picked by the letter index. With more
-                        ' point values, short letters 0 to 4 take subparts 1, 4, 7, 10 and 12.
+                        ' point values, short letters 0 to 4 take points 1, 4, 7, 10 and 12.
                         If UBound(subparts) < 6 Then
                             cagreind = subparts(0)
                         Else
@@ -337,8 +337,8 @@ Partial Public NotInheritable Class FormGPA
         End If
         StudyTimeBox.Text = timespent
 
-        ' The average divides the summed subparts-times-credits by the credits of graded classes.
-        ' For example, 3 subparts on 3 credits plus 4 subparts on 4 credits gives 25 / 7, shown as
+        ' The average divides the summed points-times-credits by the credits of graded classes.
+        ' For example, 3 points on 3 credits plus 4 points on 4 credits gives 25 / 7, shown as
         ' "3.5714". With no graded classes the box shows "0".
         If Not totalcrediteval = 0 And Not (totalhoursworkedeval = 0) Then
             AverageBox.Text = Format((accumepa / totalhoursworkedeval), "0.####")

@@ -161,9 +161,9 @@ Partial Public NotInheritable Class FormGPA
                         ' letters; otherwise there are five levels with short letters.
                         If UBound(temp_array1) > 5 Then
 
-                            ' temp_array1 are tried from highest to lowest, and the first one the
-                            ' percentage reaches picks the GPAStr; a score below all of them falls
-                            ' to the last GPAStr.
+                            ' Cutoffs are tried from highest to lowest, and the first one the
+                            ' percentage reaches picks the letter; a score below all of them falls
+                            ' to the last letter.
                             If z >= temp_array1(0) Then
                                 GPAStr = LongGradeLetters(0)
 
@@ -205,7 +205,7 @@ Partial Public NotInheritable Class FormGPA
 
                             End If
                         Else
-                            ' For example, with temp_array1 90,80,70,60 a percentage of 85 fails 90,
+                            ' For example, with cutoffs 90,80,70,60 a percentage of 85 fails 90,
                             ' reaches 80, and takes ShortGradeLetters(1).
                             If z >= temp_array1(0) Then
                                 GPAStr = ShortGradeLetters(0)
@@ -227,8 +227,8 @@ Partial Public NotInheritable Class FormGPA
                         End If
 
 
-                        ' PercentageScore is rewritten only when the GPAStr changes, so a new
-                        ' percentage that keeps the same GPAStr is not stored.
+                        ' PercentageScore is rewritten only when the letter changes, so a new
+                        ' percentage that keeps the same letter is not stored.
                         If GPAStr <> matches(x).CustomFields("LetterGrade") Then
                             matches(x).CustomFields("PercentageScore") = CStr(z) & "%"
                             matches(x).CustomFields("LetterGrade") = GPAStr
